@@ -1,0 +1,104 @@
+''' <summary>
+''' The Pregeo install that the suite works with. DrivePregeoProg is the folder that holds
+''' pregeo\exe (Comunt.DAT, qualita.txt, Prosigle.txt, pregeo.config, pregeo.exe), pregeo\arch and
+''' fiducial; it is kept in CartellaOK_Geo\OK_GeoPregeo.TXT and asked for when Comunt.DAT is not
+''' there. pregeo.config (version 2.15) or PercorsoWindows\pregeo.ini (2.12) holds "key=value"
+''' lines: Distanze (the associated misurate) and Versione (the internal version).
+''' </summary>
+Public Module Pregeo
+    Public DrivePregeoProg As String
+    Public PercorsoWindows As String
+    Public Comuni As String
+    Public Prosigle As String
+    Public Qualita As String
+    Public VersionePregeo As String
+    Public InternalVersion As String
+    Public MisurateAssociate As String
+    Public PregeoINI As String
+    Public SplitPregeoINI
+
+    Public Class LibrettoSplit
+        Public Shared PregeoSiglaProvDiComp As String
+    End Class
+
+    Public Sub CaricaRisorsePregeo()
+        DrivePregeoProg = "C:"
+        If Dir(CartellaOK_Geo & "\OK_GeoPregeo.TXT") <> "" Then DrivePregeoProg = My.Computer.FileSystem.ReadAllText(CartellaOK_Geo & "\OK_GeoPregeo.TXT")
+        If Dir(DrivePregeoProg & "\pregeo\exe\Comunt.DAT") = "" Then
+            Dim Cartella As New System.Windows.Forms.FolderBrowserDialog
+            Cartella.Description = "Seleziona la cartella di Installazione di PREGEO"
+            Cartella.ShowDialog()
+            If Cartella.SelectedPath <> "" Then
+                DrivePregeoProg = Cartella.SelectedPath
+                My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\OK_GeoPregeo.TXT", DrivePregeoProg, False, System.Text.Encoding.ASCII)
+            End If
+        End If
+        PercorsoWindows = System.Environment.GetFolderPath(System.Environment.SpecialFolder.Windows)
+
+        CaricaComuni()
+        Prosigle = Leggi(DrivePregeoProg & "\pregeo\exe\Prosigle.txt")
+        Qualita = Leggi(DrivePregeoProg & "\pregeo\exe\qualita.txt")
+        LibrettoSplit.PregeoSiglaProvDiComp = Leggi(DrivePregeoProg & "\pregeo\Default")
+
+        VersionePregeo = "PREGEO NON riconosciuto"
+        PregeoINI = ""
+        If Dir(FilePregeoINI()) <> "" And Comuni <> "" Then
+            VersionePregeo = If(FilePregeoINI().EndsWith(".config"), "PREGEO 10.00-G,APAG 2.15", "PREGEO 10.00-G,APAG 2.12")
+            PregeoINI = Leggi(FilePregeoINI())
+        End If
+        MisurateAssociate = ValorePregeoINI("Distanze")
+        InternalVersion = ValorePregeoINI("Versione")
+    End Sub
+
+    Public Sub CaricaComuni()
+        Comuni = Leggi(DrivePregeoProg & "\pregeo\exe\Comunt.DAT")
+    End Sub
+
+    Private Function Leggi(NomeFile As String) As String
+        If Dir(NomeFile) = "" Then Return ""
+        Return My.Computer.FileSystem.ReadAllText(NomeFile, System.Text.Encoding.Default)
+    End Function
+
+    ''' <summary>pregeo.config where it exists (2.15), otherwise PercorsoWindows\pregeo.ini (2.12).</summary>
+    Private Function FilePregeoINI() As String
+        If Dir(DrivePregeoProg & "\pregeo\exe\pregeo.config") <> "" Then Return DrivePregeoProg & "\pregeo\exe\pregeo.config"
+        Return PercorsoWindows & "\pregeo.ini"
+    End Function
+
+    Private Function ValorePregeoINI(Chiave As String) As String
+        For Each Riga As String In Split(PregeoINI, vbCrLf)
+            If UCase(Riga).StartsWith(UCase(Chiave) & "=") Then Return Mid(Riga, Len(Chiave) + 2)
+        Next
+        Return ""
+    End Function
+
+    ''' <summary>
+    ''' Writes the province of competence to DrivePregeoProg\pregeo\Default and MisurateAssociate
+    ''' to the Distanze line of the Pregeo settings, then reads them again into PregeoINI.
+    ''' </summary>
+    Public Sub SalvaProvinciaCompetenza()
+        My.Computer.FileSystem.WriteAllText(DrivePregeoProg & "\pregeo\Default", Replace(LibrettoSplit.PregeoSiglaProvDiComp, vbCrLf, ""), False, System.Text.Encoding.ASCII)
+        If Dir(FilePregeoINI()) = "" Then Exit Sub
+        Dim Righe As New List(Of String)
+        For Each Riga As String In Split(Leggi(FilePregeoINI()), vbCrLf)
+            If Not UCase(Riga).StartsWith("DISTANZE=") Then Righe.Add(Riga)
+        Next
+        Righe.Insert(0, "Distanze=" & MisurateAssociate)
+        PregeoINI = Join(Righe.ToArray, vbCrLf)
+        My.Computer.FileSystem.WriteAllText(FilePregeoINI(), PregeoINI, False, System.Text.Encoding.ASCII)
+    End Sub
+
+    ''' <summary>Copies pregeo\arch\ARCH2.DB to pregeo\arch\Backup\ARCH2_yyyyMMdd_HHmmss.DB.</summary>
+    Public Sub SalvaArch2()
+        System.IO.Directory.CreateDirectory(DrivePregeoProg & "\pregeo\arch\Backup")
+        If Dir(DrivePregeoProg & "\pregeo\arch\ARCH2.DB") <> "" Then
+            FileCopy(DrivePregeoProg & "\pregeo\arch\ARCH2.DB", DrivePregeoProg & "\pregeo\arch\Backup\ARCH2_" & Format(Now, "yyyyMMdd_HHmmss") & ".DB")
+        End If
+    End Sub
+
+    ''' <summary>Backs up ARCH2.DB, then starts Pregeo.</summary>
+    Public Sub LancioPregeo()
+        SalvaArch2()
+        Process.Start(DrivePregeoProg & "\pregeo\exe\pregeo.exe")
+    End Sub
+End Module

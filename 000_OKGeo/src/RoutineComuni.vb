@@ -1,0 +1,42 @@
+''' <summary>
+''' Routines that every program of the suite shares: starting another module, going back to the
+''' launcher, taking a picture of the window.
+''' </summary>
+Public Module RoutineComuni
+
+    ''' <summary>
+    ''' Starts the program ModuloDaAttivare from the folder of this program. The name is matched
+    ''' whatever its case, with or without ".exe"; the user is told when it is not there.
+    ''' </summary>
+    Public Sub AttivaModulo()
+        Dim Nome As String = LCase(ModuloDaAttivare)
+        If Not Nome.EndsWith(".exe") Then Nome = Nome & ".exe"
+        For Each Programma As String In System.IO.Directory.GetFiles(System.Windows.Forms.Application.StartupPath)
+            If LCase(System.IO.Path.GetFileName(Programma)) = Nome Then
+                Process.Start(Programma)
+                Exit Sub
+            End If
+        Next
+        MsgBox("Il modulo " & ModuloDaAttivare & " non è installato!", MsgBoxStyle.Exclamation)
+    End Sub
+
+    Public Sub TornaAGeomappa()
+        ModuloDaAttivare = "OK_GeoMappa.EXE"
+        AttivaModulo()
+    End Sub
+
+    ''' <summary>
+    ''' Copies the picture of the active window to the clipboard, as Alt+PrintScreen does, and
+    ''' saves it as CartellaOK_Geo\temp\Foto_yyyyMMdd_HHmmss.PNG.
+    ''' </summary>
+    Public Sub ScattaUnaFoto()
+        Dim Finestra As System.Windows.Forms.Form = System.Windows.Forms.Form.ActiveForm
+        If Finestra Is Nothing AndAlso System.Windows.Forms.Application.OpenForms.Count > 0 Then Finestra = System.Windows.Forms.Application.OpenForms(0)
+        If Finestra Is Nothing Then Exit Sub
+        Using Foto As New System.Drawing.Bitmap(Finestra.Width, Finestra.Height)
+            Finestra.DrawToBitmap(Foto, New System.Drawing.Rectangle(0, 0, Finestra.Width, Finestra.Height))
+            System.Windows.Forms.Clipboard.SetImage(Foto)
+            Foto.Save(CartellaOK_Geo & "\temp\Foto_" & Format(Now, "yyyyMMdd_HHmmss") & ".PNG", System.Drawing.Imaging.ImageFormat.Png)
+        End Using
+    End Sub
+End Module

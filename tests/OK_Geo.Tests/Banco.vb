@@ -1,0 +1,127 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The test bench: where the repository is, a fresh OK_GEO data folder and Pregeo install for a
+''' test, the web stand-in, and the closing of the modal windows (MsgBox, InputBox) that a job
+''' opens, with what they said.
+''' </summary>
+Public Module Banco
+    Public Messaggi As New List(Of String)
+    ' Answers typed into the InputBox windows, in order; an empty queue answers "".
+    Public Risposte As New Queue(Of String)
+    Public RispostaMessaggio As DialogResult = DialogResult.OK
+    Private Chiudi As Timer
+    Private Servizio As Process
+
+    Public Function Radice() As String
+        Dim Cartella As String = AppDomain.CurrentDomain.BaseDirectory
+        Do Until File.Exists(Path.Combine(Cartella, "OK_Geo.sln"))
+            Cartella = Path.GetDirectoryName(Cartella.TrimEnd("/"c))
+        Loop
+        Return Cartella
+    End Function
+
+    ''' <summary>A new empty HOME (so a new OK_GEO), the Pregeo stand-in copied into it and named in
+    ''' OK_GeoPregeo.TXT, the stand-in programs of stubs/bin on PATH, their log emptied.</summary>
+    Public Function Prepara(Optional ConPregeo As Boolean = True) As String
+        Dim Casa As String = Path.Combine(Path.GetTempPath(), "okgeo_" & Guid.NewGuid().ToString("N").Substring(0, 8))
+        Directory.CreateDirectory(Casa)
+        Environment.SetEnvironmentVariable("HOME", Casa)
+        Environment.SetEnvironmentVariable("OK_GEO_LOG", Path.Combine(Casa, "programmi.log"))
+        Dim Bin As String = Path.Combine(Radice(), "stubs", "bin")
+        If Not Environment.GetEnvironmentVariable("PATH").Contains(Bin) Then
+            Environment.SetEnvironmentVariable("PATH", Bin & ":" & Environment.GetEnvironmentVariable("PATH"))
+        End If
+        Messaggi.Clear()
+        Risposte.Clear()
+        RispostaMessaggio = DialogResult.OK
+        Directory.CreateDirectory(Path.Combine(Casa, "OK_GEO"))
+        If ConPregeo Then
+            My.Computer.FileSystem.CopyDirectory(Path.Combine(Radice(), "stubs", "pregeo"), Path.Combine(Casa, "Pregeo"))
+            File.WriteAllText(Path.Combine(Casa, "OK_GEO", "OK_GeoPregeo.TXT"), Path.Combine(Casa, "Pregeo"))
+        End If
+        AvviaChiusura()
+        Return Casa
+    End Function
+
+    ''' <summary>What the stand-in programs of stubs/bin were started with, a line each.</summary>
+    Public Function ProgrammiAvviati() As String
+        Dim Registro As String = Environment.GetEnvironmentVariable("OK_GEO_LOG")
+        For Attesa As Integer = 1 To 20
+            If File.Exists(Registro) Then Return File.ReadAllText(Registro)
+            Threading.Thread.Sleep(100)
+        Next
+        Return ""
+    End Function
+
+    ''' <summary>Shows the form and lets it handle its messages for a while.</summary>
+    Public Sub Mostra(Finestra As Form)
+        Finestra.Show()
+        Attendi(200)
+    End Sub
+
+    Public Sub Attendi(Millisecondi As Integer)
+        Dim Fine As Date = Now.AddMilliseconds(Millisecondi)
+        Do While Now < Fine
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+    End Sub
+
+    ''' <summary>A timer on the test's thread, which keeps running inside a modal window's loop:
+    ''' it notes and closes each MessageBox, and answers each InputBox from Risposte.</summary>
+    Private Sub AvviaChiusura()
+        If Chiudi IsNot Nothing Then Exit Sub
+        Chiudi = New Timer With {.Interval = 100}
+        AddHandler Chiudi.Tick, AddressOf ChiudiFinestre
+        Chiudi.Start()
+    End Sub
+
+    Private Sub ChiudiFinestre(sender As Object, e As EventArgs)
+        For Each Finestra As Form In Application.OpenForms.Cast(Of Form).ToList()
+            Dim Tipo As String = Finestra.GetType().FullName
+            If Tipo.Contains("MessageBox") Then
+                Dim Campo = Finestra.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Messaggi.Add(If(Campo Is Nothing, Finestra.Text, CStr(Campo.GetValue(Finestra))))
+                Finestra.DialogResult = RispostaMessaggio
+                Finestra.Close()
+            ElseIf Finestra.Modal AndAlso Finestra.Controls.OfType(Of TextBox).Any() AndAlso Tipo.Contains("VisualBasic") Then
+                Finestra.Controls.OfType(Of TextBox).First().Text = If(Risposte.Count > 0, Risposte.Dequeue(), "")
+                Finestra.AcceptButton.PerformClick()
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Starts the web stand-in (stubs/web/server.py) once and points OK_GEO_WEB at it.</summary>
+    Public Sub AvviaServizioWeb()
+        If Servizio IsNot Nothing Then Exit Sub
+        Dim Porta As Integer = 18000 + (Process.GetCurrentProcess().Id Mod 1000)
+        Servizio = Process.Start(New ProcessStartInfo("python3", Path.Combine(Radice(), "stubs", "web", "server.py") & " " & Porta) With {.UseShellExecute = False})
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() Servizio.Kill()
+        Environment.SetEnvironmentVariable("OK_GEO_WEB", "http://127.0.0.1:" & Porta)
+        For Attesa As Integer = 1 To 50
+            Try
+                Using Client As New Net.WebClient()
+                    Client.DownloadString("http://127.0.0.1:" & Porta & "/")
+                End Using
+                Exit Sub
+            Catch ex As Net.WebException When ex.Response IsNot Nothing
+                Exit Sub
+            Catch ex As Exception
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
+    End Sub
+
+    ''' <summary>Runs a program of bin/ in its own process (for jobs that end with End), with the
+    ''' environment of the test; returns its exit code, or -1 when it is still running after
+    ''' Secondi seconds (then it is ended).</summary>
+    Public Function EseguiProgramma(Nome As String, Argomenti As String, Optional Secondi As Integer = 60) As Integer
+        Dim Avvio As New ProcessStartInfo("mono", """" & Path.Combine(Radice(), "bin", Nome) & """ " & Argomenti) With {.UseShellExecute = False}
+        Using Programma As Process = Process.Start(Avvio)
+            If Programma.WaitForExit(Secondi * 1000) Then Return Programma.ExitCode
+            Programma.Kill()
+            Return -1
+        End Using
+    End Function
+End Module
