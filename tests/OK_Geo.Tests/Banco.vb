@@ -10,7 +10,7 @@ Public Module Banco
     ' Answers typed into the InputBox windows, in order; an empty queue answers "".
     Public Risposte As New Queue(Of String)
     Public RispostaMessaggio As DialogResult = DialogResult.OK
-    Private Chiudi As Timer
+    <ThreadStatic> Private Chiudi As Timer
     Private Servizio As Process
 
     Public Function Radice() As String
@@ -21,13 +21,17 @@ Public Module Banco
         Return Cartella
     End Function
 
-    ''' <summary>A new empty HOME (so a new OK_GEO), the Pregeo stand-in copied into it and named in
+    ''' <summary>An empty OK_GEO data folder in HOME (the README's test command points HOME at a
+    ''' fresh temporary folder), the Pregeo stand-in copied to HOME/Pregeo and named in
     ''' OK_GeoPregeo.TXT, the stand-in programs of stubs/bin on PATH, their log emptied.</summary>
     Public Function Prepara(Optional ConPregeo As Boolean = True) As String
-        Dim Casa As String = Path.Combine(Path.GetTempPath(), "okgeo_" & Guid.NewGuid().ToString("N").Substring(0, 8))
-        Directory.CreateDirectory(Casa)
-        Environment.SetEnvironmentVariable("HOME", Casa)
+        Dim Casa As String = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
+        Assert.True(Casa.StartsWith(Path.GetTempPath().TrimEnd("/"c)), "HOME must be a temporary folder: " & Casa)
+        For Each Cartella As String In {"OK_GEO", "Pregeo"}
+            If Directory.Exists(Path.Combine(Casa, Cartella)) Then Directory.Delete(Path.Combine(Casa, Cartella), True)
+        Next
         Environment.SetEnvironmentVariable("OK_GEO_LOG", Path.Combine(Casa, "programmi.log"))
+        File.Delete(Path.Combine(Casa, "programmi.log"))
         Dim Bin As String = Path.Combine(Radice(), "stubs", "bin")
         If Not Environment.GetEnvironmentVariable("PATH").Contains(Bin) Then
             Environment.SetEnvironmentVariable("PATH", Bin & ":" & Environment.GetEnvironmentVariable("PATH"))
@@ -88,6 +92,12 @@ Public Module Banco
             ElseIf Finestra.Modal AndAlso Finestra.Controls.OfType(Of TextBox).Any() AndAlso Tipo.Contains("VisualBasic") Then
                 Finestra.Controls.OfType(Of TextBox).First().Text = If(Risposte.Count > 0, Risposte.Dequeue(), "")
                 Finestra.AcceptButton.PerformClick()
+            ElseIf Finestra.Modal Then
+                ' Any other modal window (a folder or file dialog of the library) is noted by its
+                ' title and cancelled.
+                Messaggi.Add(Finestra.Text)
+                Finestra.DialogResult = DialogResult.Cancel
+                Finestra.Close()
             End If
         Next
     End Sub
