@@ -27,7 +27,7 @@ namespace OK_DocfaBackup
             TEMPOSCADUTO.TempoScadutoNew();
             CaricaCartellaDefaultDocfa();
             AggiornaCartelle();
-            Label2.Text = OK_Geo.CartellaOK_Geo + @"\RISORSE\DocfaBackup";
+            Label2.Text = OK_Geo.CartellaOK_Geo + @"\risorse\DocfaBackup";
             var ToolTip1 = new System.Windows.Forms.ToolTip();
             ToolTip1.AutoPopDelay = 5000;
             ToolTip1.InitialDelay = 1000;
@@ -40,8 +40,8 @@ namespace OK_DocfaBackup
             Label5.Text = "Cartella Docfa : " + Module1.CartellaDocfa;
             WebBrowser1.Navigate(Module1.CartellaDocfa);
 
-            if (FileSystem.Dir(OK_Geo.CartellaOK_Geo + @"\RISORSE\DocfaBackup\Ultimo.TXT", FileAttribute.Normal) != "")
-                TextBox1.Text = OK_DocfaBackup.My.MyProject.Computer.FileSystem.ReadAllText(OK_Geo.CartellaOK_Geo + @"\RISORSE\DocfaBackup\Ultimo.TXT");
+            if (FileSystem.Dir(OK_Geo.CartellaOK_Geo + @"\risorse\DocfaBackup\Ultimo.TXT", FileAttribute.Normal) != "")
+                TextBox1.Text = OK_DocfaBackup.My.MyProject.Computer.FileSystem.ReadAllText(OK_Geo.CartellaOK_Geo + @"\risorse\DocfaBackup\Ultimo.TXT");
         }
 
         private void ListBox1_SelectedIndexChanged(object sender, EventArgs e)
@@ -67,7 +67,7 @@ namespace OK_DocfaBackup
                 string sCartella = FolderBrowserDialog1.SelectedPath;
                 if (Operators.CompareString(sCartella, "", false) != 0)
                 {
-                    OK_DocfaBackup.My.MyProject.Computer.FileSystem.CopyDirectory(OK_Geo.CartellaOK_Geo + @"\RISORSE\DocfaBackup\" + TextBox1.Text, sCartella + @"\" + TextBox1.Text, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing);
+                    OK_DocfaBackup.My.MyProject.Computer.FileSystem.CopyDirectory(OK_Geo.CartellaOK_Geo + @"\risorse\DocfaBackup\" + TextBox1.Text, sCartella + @"\" + TextBox1.Text, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing);
                     Interaction.MsgBox("Fatto!", MsgBoxStyle.OkOnly);
                 }
 
@@ -85,8 +85,8 @@ namespace OK_DocfaBackup
             string sCartella = FolderBrowserDialog1.SelectedPath;
             if (Operators.CompareString(sCartella, "", false) != 0)
             {
-                object TDirectory = Strings.Split(sCartella, @"\");
-                OK_DocfaBackup.My.MyProject.Computer.FileSystem.CopyDirectory(sCartella, Conversions.ToString(Operators.ConcatenateObject(OK_Geo.CartellaOK_Geo + @"\RISORSE\DocfaBackup\", NewLateBinding.LateIndexGet(TDirectory, new object[] { Information.UBound((Array)TDirectory, 1) }, null))), Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing);
+                object TDirectory = Strings.Split(sCartella, System.IO.Path.DirectorySeparatorChar.ToString());
+                OK_DocfaBackup.My.MyProject.Computer.FileSystem.CopyDirectory(sCartella, Conversions.ToString(Operators.ConcatenateObject(OK_Geo.CartellaOK_Geo + @"\risorse\DocfaBackup\", NewLateBinding.LateIndexGet(TDirectory, new object[] { Information.UBound((Array)TDirectory, 1) }, null))), Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing);
                 AggiornaCartelle();
                 Interaction.MsgBox("Fatto!", MsgBoxStyle.OkOnly);
             }
@@ -160,7 +160,7 @@ namespace OK_DocfaBackup
             OpenFileDialog1.RestoreDirectory = false;
             if (OpenFileDialog1.ShowDialog() == System.Windows.Forms.DialogResult.OK)
             {
-                object TDirectory = Strings.Split(OpenFileDialog1.FileName, @"\");
+                object TDirectory = Strings.Split(OpenFileDialog1.FileName, System.IO.Path.DirectorySeparatorChar.ToString());
                 TDirectory = Strings.Split(Conversions.ToString(NewLateBinding.LateIndexGet(TDirectory, new object[] { Information.UBound((Array)TDirectory, 1) }, null)), ".");
                 sDirectory = Conversions.ToString(NewLateBinding.LateIndexGet(TDirectory, new object[] { 0 }, null));
                 if (System.IO.Directory.Exists(OK_Geo.CartellaOK_Geo + @"\risorse\DocfaBackup\" + sDirectory))
@@ -194,7 +194,7 @@ namespace OK_DocfaBackup
                 string sDirectory;
                 sDirectory = OK_Geo.CartellaOK_Geo + @"\risorse\DocfaBackup\" + TextBox1.Text;
                 var Process1 = new Process();
-                Process.Start(sDirectory);
+                Process.Start("xdg-open", sDirectory);
                 AggiornaCartelle();
             }
         }
@@ -266,12 +266,12 @@ namespace OK_DocfaBackup
                 this.Refresh();
                 if (Interaction.MsgBox("Il ripristino sovrascriverà tutti i file omologhi esistenti in " + Module1.CartellaDocfa + " !!!" + "\r\n" + "Continuare???", MsgBoxStyle.YesNo) == MsgBoxResult.Yes)
                 {
-                    OK_DocfaBackup.My.MyProject.Computer.FileSystem.CopyDirectory(OK_Geo.CartellaOK_Geo + @"\RISORSE\DocfaBackup\" + TextBox1.Text, Module1.CartellaDocfa, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing);
+                    OK_DocfaBackup.My.MyProject.Computer.FileSystem.CopyDirectory(OK_Geo.CartellaOK_Geo + @"\risorse\DocfaBackup\" + TextBox1.Text, Module1.CartellaDocfa, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing);
                     Label3.Visible = false;
                     this.Refresh();
                     // Esegue il Programma di Docfa con la nuova cartella
                     string sPathName = Module1.CartellaDocfa + @"\PGM\docfa40.exe";
-                    FileSystem.ChDir(Module1.CartellaDocfa + @"\pgm");
+                    FileSystem.ChDir(Module1.CartellaDocfa + @"\PGM");
                     Interaction.Shell(sPathName, AppWinStyle.MinimizedFocus);
                 }
                 else
@@ -304,7 +304,7 @@ namespace OK_DocfaBackup
             System.IO.Directory.CreateDirectory(Module1.CartellaDocfa + @"\doc");
             // Esegue il Programma di Docfa con la nuova cartella
             string sPathName = Module1.CartellaDocfa + @"\PGM\docfa40.exe";
-            FileSystem.ChDir(Module1.CartellaDocfa + @"\pgm");
+            FileSystem.ChDir(Module1.CartellaDocfa + @"\PGM");
             Interaction.Shell(sPathName, AppWinStyle.MinimizedFocus);
         }
 
@@ -319,7 +319,7 @@ namespace OK_DocfaBackup
 
         private void ToolStripButton1_Click(object sender, EventArgs e)
         {
-            OK_DocfaBackup.My.MyProject.Computer.FileSystem.WriteAllText(OK_Geo.CartellaOK_Geo + @"\RISORSE\DocfaBackup\Ultimo.TXT", TextBox1.Text, false, System.Text.Encoding.ASCII);
+            OK_DocfaBackup.My.MyProject.Computer.FileSystem.WriteAllText(OK_Geo.CartellaOK_Geo + @"\risorse\DocfaBackup\Ultimo.TXT", TextBox1.Text, false, System.Text.Encoding.ASCII);
             RoutineComuni.TornaAGeomappa();
             base.Dispose();
         }
@@ -334,7 +334,7 @@ namespace OK_DocfaBackup
         {
             // Esegue il Programma di Docfa
             string sPathName = Module1.CartellaDocfa + @"\PGM\docfa40.exe";
-            FileSystem.ChDir(Module1.CartellaDocfa + @"\pgm");
+            FileSystem.ChDir(Module1.CartellaDocfa + @"\PGM");
             Interaction.Shell(sPathName, AppWinStyle.MinimizedFocus);
         }
 
@@ -397,7 +397,7 @@ namespace OK_DocfaBackup
                 string sCartella = FolderBrowserDialog1.SelectedPath;
                 if (Operators.CompareString(sCartella, "", false) != 0)
                 {
-                    OK_DocfaBackup.My.MyProject.Computer.FileSystem.CopyDirectory(OK_Geo.CartellaOK_Geo + @"\RISORSE\DocfaBackup\" + TextBox1.Text, sCartella, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing);
+                    OK_DocfaBackup.My.MyProject.Computer.FileSystem.CopyDirectory(OK_Geo.CartellaOK_Geo + @"\risorse\DocfaBackup\" + TextBox1.Text, sCartella, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing);
                     Interaction.MsgBox("Fatto!", MsgBoxStyle.OkOnly);
                 }
 
@@ -447,7 +447,7 @@ namespace OK_DocfaBackup
             if (Operators.CompareString(sCartella, "", false) != 0)
             {
                 object TDirectory = Strings.Split(sCartella, @"\");
-                OK_DocfaBackup.My.MyProject.Computer.FileSystem.CopyDirectory(sCartella, Conversions.ToString(Operators.ConcatenateObject(OK_Geo.CartellaOK_Geo + @"\RISORSE\DocfaBackup\", NewLateBinding.LateIndexGet(TDirectory, new object[] { Information.UBound((Array)TDirectory, 1) }, null))), Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing);
+                OK_DocfaBackup.My.MyProject.Computer.FileSystem.CopyDirectory(sCartella, Conversions.ToString(Operators.ConcatenateObject(OK_Geo.CartellaOK_Geo + @"\risorse\DocfaBackup\", NewLateBinding.LateIndexGet(TDirectory, new object[] { Information.UBound((Array)TDirectory, 1) }, null))), Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing);
                 AggiornaCartelle();
                 Interaction.MsgBox("Fatto!", MsgBoxStyle.OkOnly);
             }
@@ -509,7 +509,7 @@ namespace OK_DocfaBackup
 
         private void Form2_Closing(object sender, System.ComponentModel.CancelEventArgs e)
         {
-            OK_DocfaBackup.My.MyProject.Computer.FileSystem.WriteAllText(OK_Geo.CartellaOK_Geo + @"\RISORSE\DocfaBackup\Ultimo.TXT", TextBox1.Text, false, System.Text.Encoding.ASCII);
+            OK_DocfaBackup.My.MyProject.Computer.FileSystem.WriteAllText(OK_Geo.CartellaOK_Geo + @"\risorse\DocfaBackup\Ultimo.TXT", TextBox1.Text, false, System.Text.Encoding.ASCII);
         }
     }
 }
