@@ -94,7 +94,7 @@ Public Class Form1
         ' e.g. ...\DATI\A123.TAF gives A123. The .TAF test ignores case.
         For Each foundFile As String In My.Computer.FileSystem.GetFiles(DrivePregeoProg & "\FIDUCIAL\DATI")
             If InStr(UCase(foundFile), ".TAF") > 0 Then
-                xxx = Split(foundFile, "\")
+                xxx = Split(foundFile, IO.Path.DirectorySeparatorChar)
                 PartePiuPiccola = xxx(UBound(xxx))
                 xxx = Split(PartePiuPiccola, ".")
                 ListBox8.Items.Add(xxx(0))
@@ -118,7 +118,7 @@ Public Class Form1
 
     End Sub
     Sub CaricaListaMisurate()
-        Dim di As New IO.DirectoryInfo(DrivePregeoProg & "\fiducial\dati\")
+        Dim di As New IO.DirectoryInfo(DrivePregeoProg & "\FIDUCIAL\DATI\")
         Dim aryFi As IO.FileInfo() = di.GetFiles("*.DDD")
         Dim fi As IO.FileInfo
         ListBox9.Items.Clear()
@@ -135,7 +135,7 @@ Public Class Form1
         Me.Dispose()
     End Sub
     Private Sub Label6_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label6.Click
-        System.Diagnostics.Process.Start("http://www.vallatra.it/OK_GeoMappa/OK_GeoMappa.htm")
+        System.Diagnostics.Process.Start("xdg-open", "http://www.vallatra.it/OK_GeoMappa/OK_GeoMappa.htm")
     End Sub
     Sub AzzeraTutto()
         ListBox1.Items.Clear()
@@ -158,8 +158,8 @@ Public Class Form1
             Kill(DrivePregeoProg & "\pregeo\arch\DIST.zip")
         End If
 
-        If Dir(DrivePregeoProg & "\pregeo\arch\taf.zip") <> "" Then
-            Kill(DrivePregeoProg & "\pregeo\arch\taf.zip")
+        If Dir(DrivePregeoProg & "\pregeo\arch\TAF.zip") <> "" Then
+            Kill(DrivePregeoProg & "\pregeo\arch\TAF.zip")
         End If
 
         ScaricaTafIntera()
@@ -423,7 +423,7 @@ Public Class Form1
         Me.Refresh()
 
         Dim DestinationDirectory As String
-        DestinationDirectory = CartellaOK_Geo & "\Temp"
+        DestinationDirectory = CartellaOK_Geo & "\temp"
 
         ' Earlier extractions are removed because ZipFile.ExtractToDirectory throws when a target
         ' file already exists. Dir below also takes the first match, and that match must be the
@@ -452,7 +452,7 @@ Public Class Form1
 
         ' The working copy is named from the first two characters of the archive name, e.g.
         ' ABCDE.DIS becomes AB.DIS. It replaces any earlier copy with that prefix.
-        FileCopy(DestinationDirectory & "\" & NomeFileDis, DrivePregeoProg & "\fiducial\dati\" & Mid(NomeFileDis, 1, 2) & ".DIS")
+        FileCopy(DestinationDirectory & "\" & NomeFileDis, DrivePregeoProg & "\FIDUCIAL\DATI\" & Mid(NomeFileDis, 1, 2) & ".DIS")
         NomeFileDA = NomeFileDA & "Creato : " & DrivePregeoProg & "\fiducial\dati\" & Mid(NomeFileDis, 1, 2) & ".DIS" & vbNewLine
         Label1.Text = NomeFileDA
 
@@ -481,8 +481,8 @@ Public Class Form1
         'Cancellazione Taf.db
         Dim B As Long
         If CheckBox1.Checked = True Then
-            If Dir(DrivePregeoProg & "\fiducial\dati\TAF.DB") <> "" Then
-                Kill(DrivePregeoProg & "\fiducial\dati\TAF.DB")
+            If Dir(DrivePregeoProg & "\FIDUCIAL\DATI\TAF.DB") <> "" Then
+                Kill(DrivePregeoProg & "\FIDUCIAL\DATI\TAF.DB")
                 NomeFileDA = NomeFileDA & vbNewLine & "Eliminato file " & DrivePregeoProg & "\fiducial\dati\TAF.DB!" & vbNewLine
                 Label1.Text = NomeFileDA
                 Me.Refresh()
@@ -558,7 +558,7 @@ Public Class Form1
                     ' record then starts the next group.
                     Codice = ListaTaf.Count - 1
                     Dim NomeFileTaf As String
-                    NomeFileTaf = DrivePregeoProg & "\FIDUCIAL\dati\" & Comune & ".TAF"
+                    NomeFileTaf = DrivePregeoProg & "\FIDUCIAL\DATI\" & Comune & ".TAF"
                     Dim objWriter As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(NomeFileTaf, False, System.Text.Encoding.ASCII)
                     For B = 0 To Codice
                         objWriter.WriteLine(ListaTaf(B))
@@ -574,7 +574,7 @@ Public Class Form1
 
             'Scrive l'ultimo Comune del file
             If ListaTaf.Count > 0 And Len(Piccolo) > 5 Then
-                Dim objWriterUltimo As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(DrivePregeoProg & "\FIDUCIAL\dati\" & Comune & ".TAF", False, System.Text.Encoding.ASCII)
+                Dim objWriterUltimo As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(DrivePregeoProg & "\FIDUCIAL\DATI\" & Comune & ".TAF", False, System.Text.Encoding.ASCII)
                 For B = 0 To ListaTaf.Count - 1
                     objWriterUltimo.WriteLine(ListaTaf(B))
                 Next B
@@ -712,9 +712,9 @@ Public Class Form1
     Private Sub ListBox9_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ListBox9.SelectedIndexChanged
         If ListBox9.SelectedIndex < 0 Then Exit Sub
         Dim cFile As String
-        cFile = DrivePregeoProg & "\FIDUCIAL\dati\" & ListBox9.Items(ListBox9.SelectedIndex)
+        cFile = DrivePregeoProg & "\FIDUCIAL\DATI\" & ListBox9.Items(ListBox9.SelectedIndex)
         Dim appPath As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.System)
-        System.Diagnostics.Process.Start(appPath & "\NOTEPAD.EXE", cFile)
+        System.Diagnostics.Process.Start("NOTEPAD.EXE", cFile)
     End Sub
     Private Sub ListBox2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ListBox2.Click
         Dim cFile As String
@@ -723,7 +723,7 @@ Public Class Form1
         cFile = DrivePregeoProg & "\pregeo\arch\" & Microsoft.VisualBasic.Left(ComboBox1.Text, 2) & "_COMUNI.DAT"
 
         Dim appPath As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.System)
-        System.Diagnostics.Process.Start(appPath & "\NOTEPAD.EXE", cFile)
+        System.Diagnostics.Process.Start("NOTEPAD.EXE", cFile)
     End Sub
     '#######################################################################################################################################################################'
     '########################################################### APRE MODULO ###############################################################################################''
@@ -748,7 +748,7 @@ Public Class Form1
         cFile = CartellaOK_Geo & "\temp\Fiducial88.TXT"
 
         Dim appPath As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.System)
-        System.Diagnostics.Process.Start(appPath & "\NOTEPAD.EXE", cFile)
+        System.Diagnostics.Process.Start("NOTEPAD.EXE", cFile)
     End Sub
 
     ''' <summary>
@@ -758,7 +758,7 @@ Public Class Form1
     ''' </summary>
     Sub EsportaFiducial88()
         Dim cFile As String
-        cFile = DrivePregeoProg & "\FIDUCIAL\dati\" & ListBox8.Items(ListBox8.SelectedIndex) & ".TAF"
+        cFile = DrivePregeoProg & "\FIDUCIAL\DATI\" & ListBox8.Items(ListBox8.SelectedIndex) & ".TAF"
         ListBox1.Items.Clear()
 
         Dim Tutto As String = My.Computer.FileSystem.ReadAllText(cFile)
@@ -799,13 +799,13 @@ Public Class Form1
         ' without a file.
         Select Case VersionePregeo
             Case "PREGEO 10.00-G,APAG 2.15"
-                cFile = "c:\pregeo\exe\pregeo.config"
+                cFile = DrivePregeoProg & "\pregeo\exe\pregeo.config"
             Case "PREGEO 10.00-G,APAG 2.12"
                 cFile = PercorsoWindows & "\pregeo.ini"
         End Select
 
         Dim appPath As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.System)
-        System.Diagnostics.Process.Start(appPath & "\NOTEPAD.EXE", cFile)
+        System.Diagnostics.Process.Start("NOTEPAD.EXE", cFile)
     End Sub
 
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -822,7 +822,7 @@ Public Class Form1
 
         cFile = Label10.Text
         Dim appPath As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.System)
-        System.Diagnostics.Process.Start(appPath & "\NOTEPAD.EXE", cFile)
+        System.Diagnostics.Process.Start("NOTEPAD.EXE", cFile)
     End Sub
 
     Private Sub Label8_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label8.Click
@@ -833,7 +833,7 @@ Public Class Form1
 
     Private Sub Label5_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label5.Click
         Dim p As Process
-        p = Process.Start(DrivePregeoProg & "\fiducial\DATI\")
+        p = Process.Start("xdg-open", DrivePregeoProg & "\FIDUCIAL\DATI\")
     End Sub
 
     Private Sub ListBox8_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ListBox8.SelectedIndexChanged
