@@ -21,7 +21,7 @@ Public Class FusioneDXF
         Dim elempolylayer As String
         Dim ellayer, linea8 As Object
         Dim x1, x2, y1, y2 As Double
-        Dim PezziMappa As Object = Split(NomeDelFileFusione, "\")
+        Dim PezziMappa As Object = Split(Replace(NomeDelFileFusione, "/", "\"), "\")
 
         If VisualizzaContorno = 1 Then
             Linea = My.Computer.FileSystem.ReadAllText(Application.StartupPath & "\mosaicatura2.DXF")
@@ -113,6 +113,9 @@ Public Class FusioneDXF
             ellayer(19) = Trim(Replace(Format((ScalaXSuY - altezzaImg * RaggruppataScala), "#######0.000000"), ",", "."))
             ellayer(23) = Pezzo(4)
             ellayer(31) = Pezzo(4)
+            ' The image size in pixels (13/23) and its clip corners (14/24) are the PNG's own.
+            ellayer(35) = Trim(Str(LarghezzaImg)) : ellayer(37) = Trim(Str(altezzaImg))
+            ellayer(61) = Trim(Str(LarghezzaImg - 0.5)) : ellayer(63) = Trim(Str(altezzaImg - 0.5))
             IncrementaCodice5()
             ' This second handle is shared by the IMAGEDEF, its dictionary entry and the image's
             ' 340 pointer, which links the image to its definition.
@@ -121,11 +124,11 @@ Public Class FusioneDXF
             el(9) = EsaCodice5
             ellayer(39) = EsaCodice5
 
-            Nomefile = Split(Pezzo(5), "\")
+            Nomefile = Split(Replace(Pezzo(5), "/", "\"), "\")
             ' The written path puts the image name in the output DXF's folder, so the images must
             ' sit beside the merged drawing.
             PezziMappa(UBound(PezziMappa)) = Nomefile(UBound(Nomefile))
-            Pezzo(5) = Join(PezziMappa, "\")
+            Pezzo(5) = Join(PezziMappa, System.IO.Path.DirectorySeparatorChar)
             ellayer(9) = Replace(UCase(Nomefile(UBound(Nomefile))), ".PNG", "")
             DPP(1) = Nomefile(UBound(Nomefile))
             el(19) = Pezzo(5)
@@ -260,7 +263,7 @@ Public Class FusioneDXF
 
 
             VecchioElemento = Parti(UBound(Parti))
-            codice1 = Trim(Str(UBound(Parti) - 2))
+            codice1 = Trim(Str(UBound(Parti) - 1))
             el8(13) = codice1
             el8(9) = NomeDElLayer
 
