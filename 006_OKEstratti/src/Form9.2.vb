@@ -48,7 +48,7 @@ Partial Public Class Form9
 
         ' The folder must exist before AggiornaListon, because GetFiles throws on a missing
         ' directory.
-        Label1.Text = DrivePregeoProg & "\PREGEO\ESTRATTI"
+        Label1.Text = DrivePregeoProg & "\pregeo\estratti"
         If Not System.IO.Directory.Exists(Label1.Text) Then System.IO.Directory.CreateDirectory(Label1.Text)
         Directory.CreateDirectory(CartellaOK_Geo & "\ASEDM\TEMP")
 
@@ -127,7 +127,7 @@ Partial Public Class Form9
             ' folder.
             If InStr(UCase(foundFile), s) > 0 Then
                 path = foundFile
-                V = Split(path, "\")
+                V = Split(path, IO.Path.DirectorySeparatorChar)
                 path = V(UBound(V))
                 ListBox3.Items.Add(path)
             End If

@@ -20,14 +20,14 @@ Partial Public Class Form9
         OpenDialog.RestoreDirectory = False
 
         If OpenDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
-            FileEstratto = UCase(OpenDialog.FileName)
+            FileEstratto = OpenDialog.FileName
             NomeOrig = UCase(OpenDialog.SafeFileName)
 
             Aux = Label1.Text + "\" + NomeOrig
 
             ' The extension is the text after the last dot.
             Buff = Split(FileEstratto, ".")
-            Lungh = Buff(UBound(Buff))
+            Lungh = UCase(Buff(UBound(Buff)))
 
             Select Case Lungh
                 Case "EMP"
@@ -63,6 +63,7 @@ Partial Public Class Form9
                     FileCopy(CartellaOK_Geo & "\temp\" & NomeOrig, Label1.Text + "\" + NomeOrig)
 
                     EstrattoSelezione = NomeOrig
+                    AggiornaListon()
             End Select
         End If
 
@@ -95,7 +96,7 @@ Partial Public Class Form9
 
     Private Sub ToolStripButton6_Click(sender As Object, e As EventArgs) Handles ToolStripButton6.Click
         ' Removing the file means no extract stays associated when returning without choosing.
-        If Dir(CartellaOK_Geo & "\TEMP\" & "ESTRATTOASSOCIATO.txt") <> "" Then Kill(CartellaOK_Geo & "\TEMP\" & "ESTRATTOASSOCIATO.txt")
+        If Dir(CartellaOK_Geo & "\temp\" & "ESTRATTOASSOCIATO.txt") <> "" Then Kill(CartellaOK_Geo & "\temp\" & "ESTRATTOASSOCIATO.txt")
         SalvaEstrattoDefault()
 
         TornaAGeomappa()
@@ -111,15 +112,15 @@ Partial Public Class Form9
             Exit Sub
         End If
 
-        ss = UCase(Label1.Text + "\" & ListBox1.Items(ListBox1.SelectedIndex))
+        ss = Label1.Text + "\" & ListBox1.Items(ListBox1.SelectedIndex)
         Buff = Split(ss, ".")
         Buff(UBound(Buff)) = "EMP"
         ' Whatever extension is listed, the path is switched to the .EMP with the same stem. Only
         ' the text after the last dot is replaced.
-        ss = UCase(Join(Buff, "."))
+        ss = Join(Buff, ".")
 
         'FArea selezione 07/09/2023
-        If Mid(ss, 1, 19) <> DrivePregeoProg & "\PREGEO\ESTRATTI\" Then
+        If Mid(ss, 1, Len(DrivePregeoProg & "\pregeo\estratti\")) <> DrivePregeoProg & "\pregeo\estratti\" Then
             ' The prefix test checks 19 characters, which equals DrivePregeoProg plus
             ' "\PREGEO\ESTRATTI\" only when the drive part is two characters, e.g. "C:".
             If Dir(ss) = "" Then
@@ -127,25 +128,25 @@ Partial Public Class Form9
                 Exit Sub
             Else
                 Buff = Split(ss, "\")
-                FileCopy(ss, DrivePregeoProg & "\PREGEO\ESTRATTI\" & Buff(UBound(Buff)))
+                FileCopy(ss, DrivePregeoProg & "\pregeo\estratti\" & Buff(UBound(Buff)))
 
                 ss = Replace(ss, ".EMP", ".PNG")
                 Buff = Split(ss, "\")
-                FileCopy(ss, DrivePregeoProg & "\PREGEO\ESTRATTI\" & Buff(UBound(Buff)))
+                FileCopy(ss, DrivePregeoProg & "\pregeo\estratti\" & Buff(UBound(Buff)))
 
                 ' Buff still holds the PNG path here, so ss is first the PNG in ESTRATTI and is
                 ' switched back to .EMP below.
-                ss = DrivePregeoProg & "\PREGEO\ESTRATTI\" & Buff(UBound(Buff))
+                ss = DrivePregeoProg & "\pregeo\estratti\" & Buff(UBound(Buff))
 
                 Buff = Split(ss, ".")
                 Buff(UBound(Buff)) = "EMP"
-                ss = UCase(Join(Buff, "."))
+                ss = Join(Buff, ".")
             End If
         End If
 
         ' The file is overwritten, and Encoding.ASCII turns any non-ASCII character in the path
         ' into "?".
-        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\TEMP\ESTRATTOASSOCIATO.txt", ss, False, Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\temp\ESTRATTOASSOCIATO.txt", ss, False, Encoding.ASCII)
 
         If ToolStripButton7.Text = "Associa" Then
             ' Label13 reads "Provincia Estratto:" plus a Prosigle line, and its first two
@@ -172,7 +173,6 @@ Partial Public Class Form9
     End Sub
 
     Private Sub ListBox1_Click(sender As Object, e As EventArgs) Handles ListBox1.Click
-        VisualizzaEstrattoSelezionato()
     End Sub
 
     Private Sub ListBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListBox1.SelectedIndexChanged

@@ -24,10 +24,10 @@ Partial Public Class Form9
         Label4.Text = ""
         Label4.ForeColor = Color.Black
 
-        Linee = My.Computer.FileSystem.ReadAllText(UCase(Label1.Text & "\" & ListBox1.Items(ListBox1.SelectedIndex)))
+        Linee = My.Computer.FileSystem.ReadAllText(Label1.Text & "\" & ListBox1.Items(ListBox1.SelectedIndex))
         ' InStr is 1-based, so this matches "PDF" starting within the first 19 characters; such
         ' content is shown as text.
-        If InStr(Linee, "PDF") > 0 And InStr(Linee, "PDF") < 20 Then
+        If InStr(Linee, "PDF") > 0 And InStr(Linee, "PDF") < 20 And Mid(Linee, 1, 4) <> "%PDF" Then
             MsgBox(Linee)
             'Estratto Immagine
         ElseIf RadioButton2.Checked Then
@@ -38,9 +38,9 @@ Partial Public Class Form9
             PictureBox1.Visible = True
             ListBox2.Visible = True
 
-            FileLocale = UCase(Label1.Text & "\" & ListBox1.Items(ListBox1.SelectedIndex))
+            FileLocale = Label1.Text & "\" & ListBox1.Items(ListBox1.SelectedIndex)
 
-            Dim img As Bitmap = New Bitmap(FileLocale)
+            Dim img As Bitmap = New Bitmap(Replace(FileLocale, "\", "/"))
 
             Label14.Text = img.PixelFormat.ToString
 
@@ -187,7 +187,7 @@ Partial Public Class Form9
                 Exit Sub
             End If
             'Estratto PDF
-            Process.Start(Label1.Text & "\" & ListBox1.Items(ListBox1.SelectedIndex))
+            Process.Start("xdg-open", Label1.Text & "\" & ListBox1.Items(ListBox1.SelectedIndex))
 
         Else
 
@@ -299,17 +299,17 @@ Partial Public Class Form9
             Exit Sub
         End If
 
-        TESTO = UCase(Label1.Text & "\" & ListBox1.Items(ListBox1.SelectedIndex))
+        TESTO = Label1.Text & "\" & ListBox1.Items(ListBox1.SelectedIndex)
 
         Orario = Split(TESTO, ".")
 
         ' TESTO was upper-cased, so the extension is compared as "PNG"; PNG files go to the shell
         ' Print verb, everything else opens in Notepad.
-        Select Case Orario(UBound(Orario))
+        Select Case UCase(Orario(UBound(Orario)))
             Case "PNG"
 
                 p.StartInfo.Verb = "Print"
-                p.StartInfo.FileName = TESTO
+                p.StartInfo.FileName = "xdg-open" : p.StartInfo.Arguments = TESTO
                 p.Start()
 
             Case Else
@@ -339,7 +339,7 @@ Partial Public Class Form9
         ' The converter always gets the EMP path, even when the PNG is selected.
         FileLocale = Label1.Text & "\" & System.IO.Path.ChangeExtension(FileLocale, "EMP")
 
-        Dim NomeAppLanciata As Process = Process.Start(Application.StartupPath & "\Estratti2DXF.EXE", FileLocale)
+        Dim NomeAppLanciata As Process = Process.Start(Application.StartupPath & "\Estratti2DXF.exe", FileLocale)
         ' The form waits for the converter to exit, blocking the UI meanwhile.
         NomeAppLanciata.WaitForExit()
 

@@ -96,7 +96,7 @@ Partial Public Class Form9
 
 
         ' Expects the new copy to be listed right after the original.
-        ListBox1.SelectedIndex = LineaSelezionata + 1
+        ListBox1.SelectedIndex = ListBox1.FindString(fpoint & ".")
 
     End Sub
 
@@ -155,7 +155,7 @@ Partial Public Class Form9
 
         ' Selects the copy just created, then rewrites it with only its first line and the line
         ' before the final empty element. This assumes the text ends with a CRLF.
-        ListBox1.SelectedIndex = LineaSelezionata + 1
+        ListBox1.SelectedIndex = ListBox1.FindString(fpoint & ".")
         Nomefile = ListBox1.Items(ListBox1.SelectedIndex)
         oldspl = Split(Nomefile, ".")
         oldspl(UBound(oldspl)) = "EMP"
@@ -202,7 +202,7 @@ Partial Public Class Form9
     End Sub
 
     Private Sub ToolStripButton19_Click(sender As Object, e As EventArgs) Handles ToolStripButton19.Click 'automatizzazione libretto
-        If UCase(Label1.Text) = DrivePregeoProg + "\" + "PREGEO" + "\" + "ESTRATTI" Then
+        If UCase(Label1.Text) = UCase(DrivePregeoProg + "\" + "pregeo" + "\" + "estratti") Then
             MsgBox("Operazione non permessa su questa cartella." + vbCrLf + "Selezionare altra cartella!")
             Exit Sub
         End If
@@ -212,7 +212,7 @@ Partial Public Class Form9
             Exit Sub
         End If
 
-        PictureBox1.Image.Dispose()
+        PictureBox1.Image = Nothing
 
 
         ' Form4 reads the extract name from LibrettoSplit.EstrattoNome, with the extension changed
@@ -252,7 +252,7 @@ Partial Public Class Form9
         If PictureBox1.Image IsNot Nothing Then
 
             ' The shown image is disposed before files in this folder are overwritten.
-            PictureBox1.Image.Dispose()
+            PictureBox1.Image = Nothing
 
         End If
 
@@ -264,14 +264,14 @@ Partial Public Class Form9
 
 
     Private Sub ToolStripButton16_Click(sender As Object, e As EventArgs) Handles ToolStripButton16.Click
-        Label1.Text = UCase(DrivePregeoProg + "\" + "pregeo" + "\" + "Estratti")
+        Label1.Text = DrivePregeoProg + "\" + "pregeo" + "\" + "estratti"
         AggiornaListon()
     End Sub
 
     Private Sub ToolStripButton21_Click(sender As Object, e As EventArgs) Handles ToolStripButton21.Click  'collegamento desktop
 
         Dim WshShell
-        WshShell = CreateObject("WScript.Shell")
+        WshShell = New WScriptShell
 
         ' Saving to the same .lnk path replaces any earlier shortcut with that name.
         Dim WshShortcut = WshShell.CreateShortcut(My.Computer.FileSystem.SpecialDirectories.Desktop + "\" + "Gestione Estratti" + ".lnk")

@@ -58,11 +58,11 @@ Partial Public Class Form9
         A = ListBox1.Items(ListBox1.SelectedIndex)
         B = Split(A, ".")
         B(UBound(B)) = "PNG"
-        C = UCase(Label1.Text) & "\"
+        C = Label1.Text & "\"
         A = C & Join(B, ".")
         ' Bitmap.FromFile keeps the PNG locked while the image lives. The UI then stays blocked
         ' until the external program exits.
-        Clipboard.SetImage(Bitmap.FromFile(A))
+        Clipboard.SetImage(Bitmap.FromFile(Replace(A, "\", "/")))
         Dim proces As Process
         proces = Process.Start(Application.StartupPath & "\OK_SalvaIstantanea.EXE")
         proces.WaitForExit()
@@ -96,7 +96,7 @@ Partial Public Class Form9
             End If
         End If
         ' includeBaseDirectory True puts every entry under a COPIA folder inside the archive.
-        ZipFile.CreateFromDirectory(CartellaOK_Geo & "\risorse\COPIA", A, CompressionLevel.Optimal, True)
+        ZipFile.CreateFromDirectory(CartellaOK_Geo & "\risorse\COPIA", A, CompressionLevel.Optimal, False)
         MsgBox("Fatto!")
     End Sub
 
@@ -313,7 +313,7 @@ Partial Public Class Form9
 
 
     Private Sub Label8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label8.Click
-        Process.Start("http://www.geolibretti.example/OK_GeoLibretti/ASEDM.htm")
+        Process.Start("xdg-open", "http://www.geolibretti.example/OK_GeoLibretti/ASEDM.htm")
 
     End Sub
 
@@ -362,9 +362,9 @@ Partial Public Class Form9
         If Dir(A) <> "" Then
             ' The preview is loaded from a copy in TEMP, so the PNG it came from can still be
             ' deleted.
-            FileCopy(A, CartellaOK_Geo & "\TEMP\ERASE.PNG")
+            FileCopy(A, CartellaOK_Geo & "\temp\ERASE.PNG")
             ListBox1.SelectedIndex = -1
-            PictureBox1.Image = Bitmap.FromFile(CartellaOK_Geo & "\TEMP\ERASE.PNG")
+            PictureBox1.Image = Bitmap.FromFile(Replace(CartellaOK_Geo & "\temp\ERASE.PNG", "\", "/"))
             My.Computer.FileSystem.DeleteFile(
         A,
         Microsoft.VisualBasic.FileIO.UIOption.AllDialogs,

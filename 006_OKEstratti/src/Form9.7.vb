@@ -63,7 +63,7 @@ Partial Public Class Form9
                 ' A PNG signature has "PNG" at position 2, so a match near the start marks a PNG
                 ' file.
                 If InStr(Reading, "PNG") < 10 And InStr(Reading, "PNG") > 0 Then
-                    Dim ImmaginePng As Bitmap = Image.FromFile(fila)
+                    Dim ImmaginePng As Bitmap = Image.FromFile(Replace(fila, "\", "/"))
                     ' PNGs that are already 1-bit are dropped, leaving those still to be
                     ' converted.
                     If ImmaginePng.PixelFormat.ToString = "Format1bppIndexed" Then
@@ -85,22 +85,23 @@ Partial Public Class Form9
         Label15.Visible = True
         Refresh()
         ' The Dir check avoids calling Kill when TEMP has no files to match.
-        If Dir(CartellaOK_Geo & "\TEMP\*.*") <> "" Then Kill(CartellaOK_Geo & "\TEMP\*.*")
+        If Dir(CartellaOK_Geo & "\temp\*.*") <> "" Then Kill(CartellaOK_Geo & "\temp\*.*")
 
         Dim fila As String
         For indice = 0 To ListBox1.Items.Count - 1
             Me.Text = indice.ToString
             fila = Label1.Text & "\" & ListBox1.Items(indice)
-            Clipboard.SetImage(Image.FromFile(fila))
+            Clipboard.SetImage(Image.FromFile(Replace(fila, "\", "/")))
             Dim OriginalImage As Bitmap = New Bitmap(Clipboard.GetImage())
             Dim CloneRectangle As New Rectangle(0, 0, OriginalImage.Width, OriginalImage.Height)
             Dim ClonedDuplicate As Bitmap = OriginalImage.Clone(CloneRectangle, Imaging.PixelFormat.Format1bppIndexed)
             OriginalImage.Dispose()
             ' The copy is saved under the same name, which is how ToolStripButton28 copies it back
             ' over the original.
-            ClonedDuplicate.Save(CartellaOK_Geo & "\temp\" & ListBox1.Items(indice))
+            ClonedDuplicate.Save(Replace(CartellaOK_Geo & "\temp\" & ListBox1.Items(indice), "\", "/"))
         Next
         Clipboard.Clear()
+        Label15.Visible = False
         MsgBox("Fatto!")
     End Sub
 
@@ -108,7 +109,7 @@ Partial Public Class Form9
         If ListBox1.SelectedIndex < 0 Then Exit Sub
         Selezione = ListBox1.SelectedIndex
         EstrattoSelezione = UCase(ListBox1.Items(Selezione))
-        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\TEMP\EstrattoDefault.TXT", Label1.Text & "\" & EstrattoSelezione, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\temp\EstrattoDefault.TXT", Label1.Text & "\" & EstrattoSelezione, False, System.Text.Encoding.ASCII)
     End Sub
 
     Private Sub ToolStripButton28_Click(sender As Object, e As EventArgs) Handles ToolStripButton28.Click
