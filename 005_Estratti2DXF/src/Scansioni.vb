@@ -262,6 +262,7 @@ Public Class Scansioni
         ' The archive subfolder is named after the first two characters of the new name, the
         ' province code.
         FileRemoto = CartellaOK_Geo & "\ASEDM\" & Mid(NomeFilePiano, 1, 2) & "\" & NomeFilePiano & ".PNG"
+        Directory.CreateDirectory(CartellaOK_Geo & "\ASEDM\" & Mid(NomeFilePiano, 1, 2))
         ' This only warns. The copy below still runs onto the existing file.
         If Dir(FileRemoto, vbNormal) <> "" Then
             MsgBox("Esistente!")
@@ -324,19 +325,19 @@ Public Class Scansioni
         NomeFilePiano = Path.GetFileNameWithoutExtension(TextBox1.Text)
         Dim ct As Integer
         For ct = 1 To 6
-            If Dir("c:\docs\immagine" & ct.ToString & ".PNG", vbNormal) <> "" Then
-                FileCopy("c:\docs\" & "IMMAGINE" & ct.ToString & ".PNG", "G:\0 Solo Mosaicati\" & NomeFilePiano & ct.ToString & ".PNG")
+            If Dir(CartellaOK_Geo & "\docs\Immagine" & ct.ToString & ".PNG", vbNormal) <> "" Then
+                FileCopy(CartellaOK_Geo & "\docs\" & "Immagine" & ct.ToString & ".PNG", CartellaOK_Geo & "\ASEDM\0 Solo Mosaicati\" & NomeFilePiano & ct.ToString & ".PNG")
             End If
         Next
 
         Dim EMP As String
         EMP = Label12.Text
-        If Dir("G:\0 Archivio EStratti pdf\" & IO.Path.GetFileNameWithoutExtension(NomeFilePNG) & ".PDF", vbNormal) <> "" Then
-            Kill("G:\0 Archivio EStratti pdf\" & IO.Path.GetFileNameWithoutExtension(NomeFilePNG) & ".PDF")
+        If Dir(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileNameWithoutExtension(NomeFilePNG) & ".PDF", vbNormal) <> "" Then
+            Kill(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileNameWithoutExtension(NomeFilePNG) & ".PDF")
         End If
 
-        If Dir("G:\0 Archivio EStratti pdf\" & IO.Path.GetFileNameWithoutExtension(NomeFilePNG) & ".PNG", vbNormal) <> "" Then
-            Kill("G:\0 Archivio EStratti pdf\" & IO.Path.GetFileNameWithoutExtension(NomeFilePNG) & ".PNG")
+        If Dir(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileNameWithoutExtension(NomeFilePNG) & ".PNG", vbNormal) <> "" Then
+            Kill(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileNameWithoutExtension(NomeFilePNG) & ".PNG")
         End If
 
         ListBox1.Items.RemoveAt(ListBox1.SelectedIndex)
@@ -478,9 +479,9 @@ Public Class Scansioni
 
         ' c:\docs is emptied so images left from the previous PDF are neither counted nor copied
         ' as the new ones.
-        Directory.CreateDirectory("c:\docs")
-        If Dir("c:\docs\*.*", vbNormal) <> "" Then
-            Kill("c:\docs\*.*")
+        Directory.CreateDirectory(CartellaOK_Geo & "\docs")
+        If Dir(CartellaOK_Geo & "\docs\*.*", vbNormal) <> "" Then
+            Kill(CartellaOK_Geo & "\docs\*.*")
         End If
         If ListBox1.Items.Count > 0 Then
             ct = ListBox1.SelectedIndex
@@ -499,7 +500,7 @@ Public Class Scansioni
         DecoMappa.ParolaData = data_mappa1
 
         ' PDFtoIMG.exe gets no arguments. The only input prepared for it is this fixed-name copy.
-        File.Copy(NomeFilePNG, "c:\docs\OK_pdftopng.PDF", True)
+        File.Copy(NomeFilePNG, CartellaOK_Geo & "\docs\OK_pdftopng.PDF", True)
 
         If Dir(Application.StartupPath & "\PDFtoIMG.exe", vbNormal) = "" Then
             MsgBox("Il file : " & Application.StartupPath & "\PDFtoIMG.exe" & vbCrLf & "Non è stato trovato!")
@@ -510,10 +511,10 @@ Public Class Scansioni
         ' Blocks the form until the conversion ends, because the images are read right after.
         processo.WaitForExit()
         processo.Dispose()
-        NumeroFileInCartella("C:\docs")
+        NumeroFileInCartella(CartellaOK_Geo & "\docs")
         Label9.Text = "VAX " & DecoMappa.MosaicatoSiNo
 
-        FileRemoto = "c:\docs\Immagine1.PNG"
+        FileRemoto = CartellaOK_Geo & "\docs\Immagine1.PNG"
         ' Any older PNG beside the PDF is removed before MakeTrasparent, so the file opened below
         ' is the one produced for this scan.
         FileLocale = Path.ChangeExtension(NomeFilePNG, "PNG")
@@ -523,13 +524,13 @@ Public Class Scansioni
 
         MakeTrasparent()
 
-        Dim ImmagineVera As Bitmap = CType(Image.FromFile(Path.ChangeExtension(NomeFilePNG, "PNG")), Bitmap)
+        Dim ImmagineVera As Bitmap = CType(Image.FromFile(Replace(Path.ChangeExtension(NomeFilePNG, "PNG"), "\", "/")), Bitmap)
         ScalaAutomatica(ImmagineVera)
         Label10.Text = DecoMappa.NuparX.ToString
         Label11.Text = DecoMappa.NuparY.ToString
 
         Leggiscritte()
-        PictureBox1.Image = Image.FromFile(Path.ChangeExtension(NomeFilePNG, "PNG"))
+        PictureBox1.Image = Image.FromFile(Replace(Path.ChangeExtension(NomeFilePNG, "PNG"), "\", "/"))
         PictureBox2.Image = PictureBox1.Image
 
         Dim immaginedainvertire As New Bitmap(PictureBox2.Image)
@@ -618,21 +619,17 @@ Public Class Scansioni
         End If
 
         allegato1 = Trim(allegato1)
-        ' Every branch below sets attachment to "0", so the letter found above never reaches
-        ' TextBox8. MosaicatoSiNo above 2 overrides both types, and "MOSAICATO" sends
+        ' The letter found above reaches TextBox8. MosaicatoSiNo above 2 overrides both types, and "MOSAICATO" sends
         ' Button1_Click down the mosaic archive path.
         If DecoMappa.NuparX > 10 Or DecoMappa.NuparY > 10 Then
 
             TextBox7.Text = "INTERO"
-            allegato = "0"
         Else
             TextBox7.Text = "VAX"
-            allegato = "0"
         End If
 
         If DecoMappa.MosaicatoSiNo > 2 Then
             TextBox7.Text = "MOSAICATO"
-            allegato = "0"
         End If
 
         Dim comune1 As String = DecoMappa.ParolaComune
@@ -717,8 +714,29 @@ Public Class Scansioni
         ComponiNome()
     End Sub
 
+    ''' <summary>
+    ''' "Preponi data ai PDF": each PDF of the list (and its PNG) gets its file date, yyyyMMdd_, in
+    ''' front of its name; then the list is read again and the first PDF scanned.
+    ''' </summary>
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
+        For Each nomefile As String In ListBox1.Items
+            Dim Data As String = Format(FileDateTime(nomefile), "yyyyMMdd") & "_"
+            If Dir(Path.ChangeExtension(nomefile, "PNG"), vbNormal) <> "" Then Rename(Path.ChangeExtension(nomefile, "PNG"), CartellaOK_Geo & "\ASEDM\PDF\" & Data & Path.GetFileNameWithoutExtension(nomefile) & ".PNG")
+            Rename(nomefile, CartellaOK_Geo & "\ASEDM\PDF\" & Data & Path.GetFileName(nomefile))
+        Next
+        ElencoPDF()
+        If ListBox1.Items.Count > 0 Then
+            ListBox1.SelectedIndex = 0
+            ScansionePDF()
+        End If
+    End Sub
 
+    Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
+        Me.Close()
+    End Sub
+
+    Private Sub ToolStripButton8_Click(sender As Object, e As EventArgs) Handles ToolStripButton8.Click
+        ScattaUnaFoto()
     End Sub
 
     ''' <summary>
@@ -726,7 +744,7 @@ Public Class Scansioni
     ''' skipped.
     ''' </summary>
     Private Sub ToolStripLabel1_Click(sender As Object, e As EventArgs) Handles ToolStripLabel1.Click
-        Dim testo As String
+        Dim testo As String = "SIGLA_CODICE_COMUNE_PROVINCIA" & vbCrLf
         Dim ct As Long
         For ct = 0 To ListBox3.Items.Count - 1
             testo = testo & Trim(ListBox3.Items(ct)) & vbCrLf
@@ -738,7 +756,7 @@ Public Class Scansioni
         testo = My.Computer.FileSystem.ReadAllText(CartellaOK_Geo & "\risorse\cfg\Comuni.TXT")
         Dim ListaComuni = Split(testo, vbCrLf)
         ListBox3.Items.Clear()
-        For ct = 0 To UBound(ListaComuni) - 1
+        For ct = 1 To UBound(ListaComuni) - 1
             If Trim(ListaComuni(ct)) <> "" Then
                 ListBox3.Items.Add(ListaComuni(ct))
             End If
