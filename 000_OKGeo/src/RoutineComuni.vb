@@ -36,7 +36,22 @@ Public Module RoutineComuni
         Using Foto As New System.Drawing.Bitmap(Finestra.Width, Finestra.Height)
             Finestra.DrawToBitmap(Foto, New System.Drawing.Rectangle(0, 0, Finestra.Width, Finestra.Height))
             System.Windows.Forms.Clipboard.SetImage(Foto)
-            Foto.Save(CartellaOK_Geo & "\temp\Foto_" & Format(Now, "yyyyMMdd_HHmmss") & ".PNG", System.Drawing.Imaging.ImageFormat.Png)
+            Using Flusso As System.IO.Stream = System.IO.File.Create(CartellaOK_Geo & "\temp\Foto_" & Format(Now, "yyyyMMdd_HHmmss") & ".PNG")
+                Foto.Save(Flusso, System.Drawing.Imaging.ImageFormat.Png)
+            End Using
         End Using
     End Sub
+
+    ''' <summary>
+    ''' The settings and the scratch values of the drawing commands of OK_GeoVisualizza (011), kept as
+    ''' Shared fields: the layer switches (1 shown, -1 hidden), the symbol and name sizes, the name,
+    ''' step and description of the next new point, and the last computed point (Nome, X, Y, Z, D, AZ).
+    ''' </summary>
+    Public Class Configura
+        Public Shared PuntiSiNo As Integer = 1, GraffaSINO As Integer = 1, ToponimiSINO As Integer = 1, GrigliaSINO As Integer = -1
+        Public Shared HSimboli As Single = 100, HNomi As Double = 12
+        Public Shared NuovoNomePunto As String = "1", NuovaDescrizione As String = "", Incrementa As Integer = 1
+        Public Shared Nome As String, Des As String, Codice As String
+        Public Shared X, Y, Z, X1, Y1, Z1, D, Distanza1, AZ, AZCent As Double
+    End Class
 End Module

@@ -53,7 +53,7 @@ Partial Public Class Form1
         Else
             ModuloDaAttivare = "OK_modulodicontatto.exe"
 
-            Process.Start(Application.StartupPath + "\" + ModuloDaAttivare)
+            AttivaModulo()
             End
         End If
 
@@ -92,7 +92,7 @@ Partial Public Class Form1
         ttip.SetToolTip(Button46, "Effettua il Backup di Docfa")
         ttip.SetToolTip(Button48, "Scarica e gestisce gli archivi provinciali Docfa")
 
-        LENOMEDELPROGRAMMA = Application.StartupPath + "\" + Application.ProductName
+        LENOMEDELPROGRAMMA = Application.StartupPath + "\" + Application.ProductName + ".exe"
         Dim myFileVersionInfo As FileVersionInfo
         myFileVersionInfo = System.Diagnostics.FileVersionInfo.GetVersionInfo(LENOMEDELPROGRAMMA)
 
@@ -123,7 +123,7 @@ Partial Public Class Form1
             ' DateTime.Parse uses the current culture, so this string is read correctly only where
             ' the day comes first. Non-digit characters in those positions throw a
             ' FormatException, which nothing here catches.
-            Dim today5 As DateTime = DateTime.Parse(misurata)
+            Dim today5 As DateTime = DateTime.ParseExact(misurata, "dd/MM/yy", Nothing)
             Dim today7 As DateTime = CDate(oggi)
 
             Dim myint As Long
@@ -137,8 +137,8 @@ Partial Public Class Form1
                 '' File che se contiene un 1 NON CHIEDIAMO
                 '' SE AGGIORNATO DALLA VOLTA PRECEDENTE
                 '' SE Ci sono nuove TAF/Misurate chiede se scaricare anche quelle NUOVE
-                If Dir(CartellaOK_Geo + "\RISORSE\CFG\NONCHIEDERMELOPIUAggiornaTaf.TXT") <> "" Then
-                    oggi = My.Computer.FileSystem.ReadAllText(CartellaOK_Geo + "\RISORSE\CFG\NONCHIEDERMELOPIUAggiornaTaf.TXT")
+                If Dir(CartellaOK_Geo + "\risorse\cfg\NONCHIEDERMELOPIUAggiornaTaf.TXT") <> "" Then
+                    oggi = My.Computer.FileSystem.ReadAllText(CartellaOK_Geo + "\risorse\cfg\NONCHIEDERMELOPIUAggiornaTaf.TXT")
                 End If
 
                 ' Only content exactly "1" suppresses the dialog; "1" followed by a newline does
@@ -201,7 +201,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub ToolStripButton5_Click(sender As Object, e As EventArgs) Handles ToolStripButton5.Click
-        Process.Start("https://www.studiotopo.example")
+        Process.Start("xdg-open", "https://www.studiotopo.example")
     End Sub
 
     ''' <summary>
@@ -236,7 +236,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Label6_Click(sender As Object, e As EventArgs) Handles Label6.Click
-        Process.Start("https://www.studiotopo.example")
+        Process.Start("xdg-open", "https://www.studiotopo.example")
     End Sub
 
     Private Sub Button9_Click(sender As Object, e As EventArgs) Handles Button9.Click
@@ -347,7 +347,7 @@ Partial Public Class Form1
         temp = "0"
         ' Resets the flag to "0" so TafScaduta asks again. WriteAllText throws
         ' DirectoryNotFoundException if RISORSE\CFG does not exist.
-        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo + "\RISORSE\CFG\NONCHIEDERMELOPIUAggiornaTaf.TXT",
+        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo + "\risorse\cfg\NONCHIEDERMELOPIUAggiornaTaf.TXT",
                                                 temp, False, System.Text.Encoding.ASCII)
 
         ModuloDaAttivare = "OK_TAFMIS"
@@ -452,7 +452,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub CADXXToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CADXXToolStripMenuItem.Click
-        Process.Start(Application.StartupPath + "\OK_GeoMappa.DWT")
+        Process.Start("xdg-open", """" + Application.StartupPath + "\OK_GeoMappa.DWT""")
     End Sub
 
     Private Sub Button32_Click_1(sender As Object, e As EventArgs) Handles Button32.Click
@@ -487,7 +487,7 @@ Partial Public Class Form1
     Private Sub QualitàToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles QualitàToolStripMenuItem.Click
         ''PREGEO"
 
-        Process.Start("notepad.exe", Pregeo.DrivePregeoProg + "\pregeo\exe\qualita.txt")
+        Process.Start("notepad.exe", """" + Pregeo.DrivePregeoProg + "\pregeo\exe\qualita.txt""")
 
     End Sub
 
@@ -528,8 +528,8 @@ Partial Public Class Form1
                                             NEWTESTO, False, System.Text.Encoding.ASCII)
         ' The case differs from the name written above, but Windows paths are case-insensitive, so
         ' this is the same file.
-        NEWTESTO = CartellaOK_Geo + "\temp\Qualita.txt"
-        Process.Start("NOTEPAD.EXE", NEWTESTO)
+        NEWTESTO = CartellaOK_Geo + "\temp\qualita.TXT"
+        Process.Start("NOTEPAD.EXE", """" + NEWTESTO + """")
 
     End Sub
 
@@ -537,7 +537,7 @@ Partial Public Class Form1
         Dim startPath As String
         startPath = Application.StartupPath + "\quotamedia.txt"
 
-        Process.Start("NOTEPAD.EXE", startPath)
+        Process.Start("NOTEPAD.EXE", """" + startPath + """")
 
     End Sub
 
@@ -548,7 +548,7 @@ Partial Public Class Form1
         startPath = System.Environment.GetFolderPath(
             System.Environment.SpecialFolder.Personal
         )
-        Process.Start(startPath)
+        Process.Start("xdg-open", """" + startPath + """")
 
     End Sub
 
@@ -584,15 +584,15 @@ Partial Public Class Form1
         My.Computer.FileSystem.WriteAllText(CartellaOK_Geo + "\temp\comuni.TXT",
                                             myComuni, False, System.Text.Encoding.ASCII)
 
-        myComuni = CartellaOK_Geo + "\temp\comuni.txt"
-        Process.Start("NOTEPAD.EXE", myComuni)
+        myComuni = CartellaOK_Geo + "\temp\comuni.TXT"
+        Process.Start("NOTEPAD.EXE", """" + myComuni + """")
     End Sub
 
     Private Sub ToolStripMenuItem7_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem7.Click
 
         '' apre C:\Users\Administrator\Downloads
 
-        Process.Start("C:\Users\Administrator\Downloads")
+        Process.Start("xdg-open", """" + System.Environment.GetFolderPath(System.Environment.SpecialFolder.UserProfile) + "\Downloads""")
 
     End Sub
 
@@ -601,7 +601,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub IOPreToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles IOPreToolStripMenuItem.Click
-        Process.Start(Application.StartupPath + "\IOPre.EXE")
+        ModuloDaAttivare = "IOPre.EXE" : AttivaModulo()
     End Sub
 
     Private Sub ToolStripMenuItem8_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem8.Click
@@ -610,7 +610,7 @@ Partial Public Class Form1
         Dim startPath As String
         startPath = Application.StartupPath + "\quotamedia.estesa.txt"
 
-        Process.Start("NOTEPAD.EXE", startPath)
+        Process.Start("NOTEPAD.EXE", """" + startPath + """")
 
     End Sub
 
@@ -653,7 +653,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub ToolStripButton9_Click(sender As Object, e As EventArgs) Handles ToolStripButton9.Click
-        Process.Start("https://www.studiotopo.example/OK_GeoMappa2025/donazioni/donazionegeomappa.htm")
+        Process.Start("xdg-open", "https://www.studiotopo.example/OK_GeoMappa2025/donazioni/donazionegeomappa.htm")
     End Sub
 
     Private Sub Button12_Click(sender As Object, e As EventArgs) Handles Button12.Click
@@ -704,7 +704,7 @@ Partial Public Class Form1
 
         ModuloDaAttivare = "OK_modulodicontatto.exe"
 
-        Process.Start(Application.StartupPath + "\" + ModuloDaAttivare)
+        AttivaModulo()
         Me.Dispose()
     End Sub
 
@@ -772,7 +772,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub GeoPortaleToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GeoPortaleToolStripMenuItem.Click
-        Process.Start("https://geoportale.cartografia.agenziaentrate.gov.it/age-inspire/srv/ita/catalog.search#/home?pg=homegeopoimap")
+        Process.Start("xdg-open", "https://geoportale.cartografia.agenziaentrate.gov.it/age-inspire/srv/ita/catalog.search#/home?pg=homegeopoimap")
     End Sub
 
     Private Sub TeamGeoCadToolStripMenuItem_Click(sender As Object, e As EventArgs)
@@ -873,7 +873,7 @@ Partial Public Class Form1
 
     Private Sub ToolStripButton7_Click(sender As Object, e As EventArgs) Handles ToolStripButton7.Click
 
-        Process.Start("https://t.me/gruppo_esempio")
+        Process.Start("xdg-open", "https://t.me/gruppo_esempio")
 
     End Sub
 
@@ -887,11 +887,11 @@ Partial Public Class Form1
         Dim mypregeoconfig As String
         ' Works on a fixed path on drive C, independent of Pregeo.DrivePregeoProg used by the
         ' other Pregeo menu items.
-        If Dir("c:\pregeo\exe\pregeo.config") = "" Then
-            MsgBox("c:\pregeo\exe\pregeo.config" + vbCrLf + vbCrLf + "Non trovato!")
+        If Dir(Pregeo.DrivePregeoProg + "\pregeo\exe\pregeo.config") = "" Then
+            MsgBox(Pregeo.DrivePregeoProg + "\pregeo\exe\pregeo.config" + vbCrLf + vbCrLf + "Non trovato!")
             Exit Sub
         End If
-        mypregeoconfig = "c:\pregeo\exe\pregeo.config"
+        mypregeoconfig = Pregeo.DrivePregeoProg + "\pregeo\exe\pregeo.config"
         Dim NEWTXT As String = ""
         NEWTXT = My.Computer.FileSystem.ReadAllText(mypregeoconfig)
         ' CRLF is replaced before lone LF and CR, so each Windows line break becomes a single "#".
@@ -910,11 +910,11 @@ Partial Public Class Form1
         ' neighbours. Encoding.ASCII then writes non-ASCII characters as "?".
         NEWTXT = Replace(NEWTXT, "#", vbCrLf)
 
-        My.Computer.FileSystem.WriteAllText("c:\pregeo\exe\pregeo.config",
+        My.Computer.FileSystem.WriteAllText(mypregeoconfig,
                                                 NEWTXT, False, System.Text.Encoding.ASCII)
         MsgBox("Fatto!.")
 
-        Process.Start("c:\pregeo\exe\pregeo.exe")
+        Process.Start(Pregeo.DrivePregeoProg + "\pregeo\exe\pregeo.exe")
     End Sub
 
     Private Sub InternalVersionToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles InternalVersionToolStripMenuItem.Click
@@ -971,9 +971,9 @@ Partial Public Class Form1
 
     Private Sub ScadeIlToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ScadeIlToolStripMenuItem.Click
         Dim temp As String
-        If Dir(CartellaOK_Geo + "\RISORSE\utente\Scadenza.txt") <> "" Then
+        If Dir(CartellaOK_Geo + "\risorse\utente\Scadenza.txt") <> "" Then
             ' The file text is shown as it is, with no check that it is a number.
-            temp = My.Computer.FileSystem.ReadAllText(CartellaOK_Geo + "\RISORSE\utente\Scadenza.txt")
+            temp = My.Computer.FileSystem.ReadAllText(CartellaOK_Geo + "\risorse\utente\Scadenza.txt")
             MsgBox("Scade tra : " + temp + " giorni.")
 
         Else
@@ -983,11 +983,11 @@ Partial Public Class Form1
     End Sub
 
     Private Sub VersioneToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles VersioneToolStripMenuItem.Click
-        If Dir(CartellaOK_Geo + "\RISORSE\DisattivaAvvisoAggiornamenti.TXT") <> "" Then
-            Kill(CartellaOK_Geo + "\RISORSE\DisattivaAvvisoAggiornamenti.TXT")
+        If Dir(CartellaOK_Geo + "\risorse\DisattivaAvvisoAggiornamenti.TXT") <> "" Then
+            Kill(CartellaOK_Geo + "\risorse\DisattivaAvvisoAggiornamenti.TXT")
         End If
 
-        Process.Start("https://www.studiotopo.example/collaudo/collaudo.pdf")
+        Process.Start("xdg-open", "https://www.studiotopo.example/collaudo/collaudo.pdf")
     End Sub
 
     Private Sub DDToolStripMenuItem_Click(sender As Object, e As EventArgs)
@@ -1010,13 +1010,13 @@ Partial Public Class Form1
         End If
 
         ModuloDaAttivare = "OK_modulodicontatto.exe"
-        Process.Start(Application.StartupPath + "\" + ModuloDaAttivare)
+        AttivaModulo()
         Me.Dispose()
 
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        Process.Start(Application.StartupPath + "\ESTRATTI2DXF.EXE", "CXF2WEGIS")
+        Process.Start(Application.StartupPath + "\Estratti2DXF.exe", "CXF2WEGIS")
         End
 
     End Sub
@@ -1026,7 +1026,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub DownloadPregeoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DownloadPregeoToolStripMenuItem.Click
-        Process.Start("https://www.agenziaentrate.gov.it/portale/schede/fabbricatiterreni/aggiornamento-catasto-terreni-pregeo/software-pregeo/versioni-precedenti-del-software-pregeo")
+        Process.Start("xdg-open", "https://www.agenziaentrate.gov.it/portale/schede/fabbricatiterreni/aggiornamento-catasto-terreni-pregeo/software-pregeo/versioni-precedenti-del-software-pregeo")
 
     End Sub
 
@@ -1041,12 +1041,12 @@ Partial Public Class Form1
 
             ' Quotes are removed and the name is upper-cased, so ".cxf" and ".p7m" match
             ' regardless of case. Other extensions are ignored silently.
-            myNomeFile = UCase(Replace(myFile, """", ""))
-            If Path.GetExtension(myNomeFile) = ".P7M" Or Path.GetExtension(myNomeFile) = ".CXF" Then
+            myNomeFile = Replace(myFile, """", "")
+            If UCase(Path.GetExtension(myNomeFile)) = ".P7M" Or UCase(Path.GetExtension(myNomeFile)) = ".CXF" Then
                 SalvaLinkCXF(myNomeFile)
                 ' End terminates the launcher right after the converter starts, so nothing after
                 ' this line runs.
-                Process.Start(Application.StartupPath + "\ESTRATTI2DXF.EXE", "CXF2WEGIS")
+                Process.Start(Application.StartupPath + "\Estratti2DXF.exe", "CXF2WEGIS")
                 End
             End If
 
@@ -1161,11 +1161,11 @@ Partial Public Class Form1
     End Sub
 
     Private Sub INostriVideoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles INostriVideoToolStripMenuItem.Click
-        Process.Start("https://www.youtube.com/channel/CHANNEL_ID")
+        Process.Start("xdg-open", "https://www.youtube.com/channel/CHANNEL_ID")
     End Sub
 
     Private Sub LeNostraGuideToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LeNostraGuideToolStripMenuItem.Click
-        Process.Start("https://www.studiotopo.example/Guida/guida.PDF")
+        Process.Start("xdg-open", "https://www.studiotopo.example/Guida/guida.PDF")
 
     End Sub
 
@@ -1187,6 +1187,6 @@ Partial Public Class Form1
     End Sub
 
     Private Sub PictureBox2_Click(sender As Object, e As EventArgs) Handles PictureBox2.Click
-        Process.Start("https://www.studiotopo.example")
+        Process.Start("xdg-open", "https://www.studiotopo.example")
     End Sub
 End Class

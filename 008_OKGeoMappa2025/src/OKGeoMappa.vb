@@ -14,7 +14,7 @@ Module OKGeoMappa
             MsgBox("Guida " & NomeGuida & " non disponibile." & vbCrLf & "Verificare connessione Internet!")
             Exit Sub
         End If
-        Process.Start("xdg-open", FileLocale)
+        Process.Start("xdg-open", """" & FileLocale & """")
     End Sub
 
     Public Sub MostraVersione()

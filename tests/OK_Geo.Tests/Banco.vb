@@ -10,6 +10,9 @@ Public Module Banco
     ' Answers typed into the InputBox windows, in order; an empty queue answers "".
     Public Risposte As New Queue(Of String)
     Public RispostaMessaggio As DialogResult = DialogResult.OK
+    ' What the next file or folder dialogs choose, one entry each: a path, or for a multiple choice
+    ' the paths each in quotes ("a" "b"); an empty queue cancels them.
+    Public FileScelti As New Queue(Of String)
     <ThreadStatic> Private Chiudi As Timer
     Private Servizio As Process
 
@@ -39,6 +42,7 @@ Public Module Banco
         Messaggi.Clear()
         Risposte.Clear()
         RispostaMessaggio = DialogResult.OK
+        FileScelti.Clear()
         Directory.CreateDirectory(Path.Combine(Casa, "OK_GEO"))
         If ConPregeo Then
             My.Computer.FileSystem.CopyDirectory(Path.Combine(Radice(), "stubs", "pregeo"), Path.Combine(Casa, "Pregeo"))
@@ -51,17 +55,29 @@ Public Module Banco
     ''' <summary>What the stand-in programs of stubs/bin were started with, a line each.</summary>
     Public Function ProgrammiAvviati() As String
         Dim Registro As String = Environment.GetEnvironmentVariable("OK_GEO_LOG")
+        ' The programs are started and not waited for: give the last ones time to write.
         For Attesa As Integer = 1 To 20
-            If File.Exists(Registro) Then Return File.ReadAllText(Registro)
+            If File.Exists(Registro) Then Exit For
             Threading.Thread.Sleep(100)
         Next
-        Return ""
+        Threading.Thread.Sleep(500)
+        Return If(File.Exists(Registro), File.ReadAllText(Registro), "")
     End Function
 
     ''' <summary>Shows the form and lets it handle its messages for a while.</summary>
     Public Sub Mostra(Finestra As Form)
         Finestra.Show()
         Attendi(200)
+    End Sub
+
+    ''' <summary>Clicks a control as the user does: Button.PerformClick does nothing on a form that
+    ''' is not shown (as the launcher's, whose Load ends the process), so its OnClick is raised.</summary>
+    Public Sub Clic(Controllo As Object)
+        If TypeOf Controllo Is ToolStripItem Then
+            Controllo.PerformClick()
+        Else
+            Controllo.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Controllo, {EventArgs.Empty})
+        End If
     End Sub
 
     Public Sub Attendi(Millisecondi As Integer)
@@ -92,6 +108,17 @@ Public Module Banco
             ElseIf Finestra.Modal AndAlso Finestra.Controls.OfType(Of TextBox).Any() AndAlso Tipo.Contains("VisualBasic") Then
                 Finestra.Controls.OfType(Of TextBox).First().Text = If(Risposte.Count > 0, Risposte.Dequeue(), "")
                 Finestra.AcceptButton.PerformClick()
+            ElseIf Finestra.Modal AndAlso FileScelti.Count > 0 AndAlso TypeOf Finestra.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(Finestra) Is CommonDialog Then
+                Dim Dialogo As Object = Finestra.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Finestra)
+                Dim Privato As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                If TypeOf Dialogo Is FileDialog Then
+                    CType(GetType(FileDialog).GetField("fileNameComboBox", Privato).GetValue(Dialogo), ComboBox).Text = FileScelti.Dequeue()
+                    GetType(FileDialog).GetMethod("OnClickOpenSaveButton", Privato).Invoke(Dialogo, {Nothing, EventArgs.Empty})
+                Else
+                    GetType(FolderBrowserDialog).GetField("selectedPath", Privato).SetValue(Dialogo, FileScelti.Dequeue())
+                    Finestra.DialogResult = DialogResult.OK
+                    Finestra.Close()
+                End If
             ElseIf Finestra.Modal Then
                 ' Any other modal window (a folder or file dialog of the library) is noted by its
                 ' title and cancelled.
@@ -132,6 +159,36 @@ Public Module Banco
             If Programma.WaitForExit(Secondi * 1000) Then Return Programma.ExitCode
             Programma.Kill()
             Return -1
+        End Using
+    End Function
+
+    ''' <summary>A temporary folder holding a copy of bin/Programma, the licence stand-in, the
+    ''' test tool Clicca and, for each name in Finti, a stand-in script that notes its start in
+    ''' OK_GEO_LOG (the programs that the job starts from StartupPath).</summary>
+    Public Function CartellaProgramma(Programma As String, ParamArray Finti() As String) As String
+        Dim Cartella As String = Path.Combine(Path.GetTempPath(), "okgeo_bin_" & Guid.NewGuid().ToString("N").Substring(0, 8))
+        Directory.CreateDirectory(Cartella)
+        For Each Nome As String In {Path.Combine(Radice(), "bin", Programma), Path.Combine(Radice(), "bin", "OK_GeoAccessi.exe"), Path.Combine(Radice(), "tests", "Clicca", "bin", "Clicca.exe")}
+            File.Copy(Nome, Path.Combine(Cartella, Path.GetFileName(Nome)))
+        Next
+        For Each Nome As String In Finti
+            File.WriteAllText(Path.Combine(Cartella, Nome), "#!/bin/sh" & vbLf & "printf '%s %s\n' """ & Nome & """ ""$*"" >> ""$OK_GEO_LOG""" & vbLf)
+            Process.Start("chmod", "+x """ & Path.Combine(Cartella, Nome) & """").WaitForExit()
+        Next
+        Return Cartella
+    End Function
+
+    ''' <summary>Runs a job that ends with End in its own process: Clicca loads Programma from
+    ''' CartellaProgramma(Programma, Finti), passes the licence check with Logato set to 1 as a
+    ''' test may, and clicks Controllo of Finestra (or drops FileTrascinato on it). Returns what it
+    ''' wrote ("MsgBox: ..." lines, "fatto" when the job did not end the process).</summary>
+    Public Function Clicca(Programma As String, Finestra As String, Controllo As String, Optional FileTrascinato As String = Nothing, Optional Finti() As String = Nothing) As String
+        Dim Cartella As String = CartellaProgramma(Programma, If(Finti, {}))
+        Dim Avvio As New ProcessStartInfo("mono", "Clicca.exe " & Programma & " " & Finestra & " " & Controllo & If(FileTrascinato Is Nothing, "", " """ & FileTrascinato & """")) With {.UseShellExecute = False, .RedirectStandardOutput = True, .WorkingDirectory = Cartella}
+        Using Lavoro As Process = Process.Start(Avvio)
+            Dim Uscita As String = Lavoro.StandardOutput.ReadToEnd()
+            Lavoro.WaitForExit()
+            Return Uscita
         End Using
     End Function
 End Module
