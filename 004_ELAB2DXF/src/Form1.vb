@@ -33,7 +33,7 @@ Public Class Form1
         ' The command line selects a conversion at startup. An argument starting with "OUTDXF" is
         ' stored whole in Libretto2DXF before the dialog opens.
         If Parametro = "DaElaborazionePregeoADXF" Then
-            DaElaborazionePregeoADXF()
+            DaElaborazionePregeoADXF1()
         ElseIf Mid(Parametro, 1, 6) = "OUTDXF" Then
             Libretto2DXF = Parametro
             Dapregeoadxf.ShowDialog()
@@ -89,7 +89,7 @@ Public Class Form1
             FileRemoto = DialogoFile.FileName
             Riga = My.Computer.FileSystem.ReadAllText(FileRemoto)
             ' Every occurrence of "9999." becomes "0." before any field is split.
-            Riga = Replace(Riga, "9999.", "0.")
+            Riga = Replace(Replace(Riga, " ", ""), ",9999.", ",0.")
             ' Spaces are removed so that fields split on commas alone.
             Riga = Replace(Riga, " ", "")
 
@@ -144,8 +144,8 @@ Public Class Form1
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         ' Waits for the contact module to exit, then restarts so the Demo/Attivo state is read
         ' again.
-        Dim myProcess As Process = Process.Start(Application.StartupPath & "\OK_ModuloDiContatto.EXE", "PLANIMETRIE2DXF")
-        myProcess.WaitForExit()
+        ModuloDaAttivare = "OK_modulodicontatto.exe"
+        AttivaModulo()
         Application.Restart()
 
     End Sub
@@ -155,7 +155,12 @@ Public Class Form1
     End Sub
 
     Private Sub Form1_DragDrop(sender As Object, e As DragEventArgs) Handles Me.DragDrop
-
+        ' A dropped libretto (or its XYZ) goes to DXF as the OUTDXF command line does.
+        For Each Trascinato As String In e.Data.GetData(DataFormats.FileDrop)
+            Libretto2DXF = "OUTDXF" & Trascinato
+            Dapregeoadxf.ShowDialog()
+        Next
+        Libretto2DXF = ""
     End Sub
 
     Private Sub Form1_DragEnter(sender As Object, e As DragEventArgs) Handles Me.DragEnter
@@ -342,6 +347,20 @@ Public Class Form1
 
                 Select Case Trim(Appoggio(Indice))
                     Case 0
+                        ' A new entity: the one read before it is stored with its text and its
+                        ' position, whatever the order of its groups.
+                        Select Case Layer
+                            Case LayerPunti
+                                PuntiNOK = PuntiNOK & "|" & X & "|" & Y & "|" & vbCrLf
+                            Case LayerNomi
+                                NomiNOK = NomiNOK & Nomino & "|" & X & "|" & Y & "|" & vbCrLf
+                            Case LayerQuote
+
+                                Quoteok = Quoteok & QuotaGir & "|" & X & "|" & Y & "|" & vbCrLf
+                            Case LayerDescrizioni
+                                DescrizioniNOK = DescrizioniNOK & DescrizioneGir & "|" & X & "|" & Y & "|" & vbCrLf
+                        End Select
+                        Layer = ""
                         ID = UCase(Appoggio(Indice + 1))
                         ID = Trim(ID)
                     Case 1
@@ -368,21 +387,6 @@ Public Class Form1
                     Case 20
                         Y = UCase(Appoggio(Indice + 1))
                         Y = Trim(Y)
-
-                        ' At group code 20 a record is stored with the last name, height or
-                        ' description read on that layer. The pairing therefore depends on the
-                        ' order of the groups in the file.
-                        Select Case Layer
-                            Case LayerPunti
-                                PuntiNOK = PuntiNOK & "|" & X & "|" & Y & "|" & vbCrLf
-                            Case LayerNomi
-                                NomiNOK = NomiNOK & Nomino & "|" & X & "|" & Y & "|" & vbCrLf
-                            Case LayerQuote
-
-                                Quoteok = Quoteok & QuotaGir & "|" & X & "|" & Y & "|" & vbCrLf
-                            Case LayerDescrizioni
-                                DescrizioniNOK = DescrizioniNOK & DescrizioneGir & "|" & X & "|" & Y & "|" & vbCrLf
-                        End Select
 
                 End Select
 
