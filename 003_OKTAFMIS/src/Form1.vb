@@ -714,7 +714,7 @@ Public Class Form1
         Dim cFile As String
         cFile = DrivePregeoProg & "\FIDUCIAL\DATI\" & ListBox9.Items(ListBox9.SelectedIndex)
         Dim appPath As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.System)
-        System.Diagnostics.Process.Start("NOTEPAD.EXE", cFile)
+        System.Diagnostics.Process.Start("NOTEPAD.EXE", """" & cFile & """")
     End Sub
     Private Sub ListBox2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ListBox2.Click
         Dim cFile As String
@@ -723,7 +723,7 @@ Public Class Form1
         cFile = DrivePregeoProg & "\pregeo\arch\" & Microsoft.VisualBasic.Left(ComboBox1.Text, 2) & "_COMUNI.DAT"
 
         Dim appPath As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.System)
-        System.Diagnostics.Process.Start("NOTEPAD.EXE", cFile)
+        System.Diagnostics.Process.Start("NOTEPAD.EXE", """" & cFile & """")
     End Sub
     '#######################################################################################################################################################################'
     '########################################################### APRE MODULO ###############################################################################################''
@@ -748,7 +748,7 @@ Public Class Form1
         cFile = CartellaOK_Geo & "\temp\Fiducial88.TXT"
 
         Dim appPath As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.System)
-        System.Diagnostics.Process.Start("NOTEPAD.EXE", cFile)
+        System.Diagnostics.Process.Start("NOTEPAD.EXE", """" & cFile & """")
     End Sub
 
     ''' <summary>
@@ -805,7 +805,7 @@ Public Class Form1
         End Select
 
         Dim appPath As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.System)
-        System.Diagnostics.Process.Start("NOTEPAD.EXE", cFile)
+        System.Diagnostics.Process.Start("NOTEPAD.EXE", """" & cFile & """")
     End Sub
 
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -822,7 +822,7 @@ Public Class Form1
 
         cFile = Label10.Text
         Dim appPath As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.System)
-        System.Diagnostics.Process.Start("NOTEPAD.EXE", cFile)
+        System.Diagnostics.Process.Start("NOTEPAD.EXE", """" & cFile & """")
     End Sub
 
     Private Sub Label8_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label8.Click
@@ -833,7 +833,7 @@ Public Class Form1
 
     Private Sub Label5_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label5.Click
         Dim p As Process
-        p = Process.Start("xdg-open", DrivePregeoProg & "\FIDUCIAL\DATI\")
+        p = Process.Start("xdg-open", """" & DrivePregeoProg & "\FIDUCIAL\DATI""")
     End Sub
 
     Private Sub ListBox8_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ListBox8.SelectedIndexChanged
@@ -844,7 +844,7 @@ Public Class Form1
         Dim Dato As String = Label1.Text
         ' ASCII encoding turns any non-ASCII character of the log into '?'.
         My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\temp\InfoScaricoTAF_DIS.TXT", Dato, False, System.Text.Encoding.ASCII)
-        System.Diagnostics.Process.Start("NOTEPAD.EXE", CartellaOK_Geo & "\temp\InfoScaricoTAF_DIS.TXT")
+        System.Diagnostics.Process.Start("NOTEPAD.EXE", """" & CartellaOK_Geo & "\temp\InfoScaricoTAF_DIS.TXT""")
     End Sub
 
     Private Sub ToolStripButton5_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton5.Click
@@ -896,6 +896,7 @@ Public Class Form1
     End Sub
 
     Sub SalvaConfiguraTAFMIS()
+        If Not IsHandleCreated Then Exit Sub ' not while InitializeComponent sets the boxes, before the load has read the file
         ' Writes three lines in check-box order. CaricaConfiguraTAFMIS reads them back by
         ' position.
         Dim Dato As String = CheckBox1.Checked & vbNewLine _

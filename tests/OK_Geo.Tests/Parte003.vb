@@ -1,0 +1,153 @@
+Public Class Parte003
+    Private Casa As String
+
+    ''' <summary>The bench, the web stand-in, then OK_TAFMIS's main window shown (its start).</summary>
+    Private Function Avvia(Optional Prima As Action = Nothing) As OK_TAFMIS.Form1
+        Casa = Prepara()
+        AvviaServizioWeb()
+        Directory.CreateDirectory(Pregeo("FIDUCIAL/DATI"))
+        If Prima IsNot Nothing Then Prima()
+        Dim F As New OK_TAFMIS.Form1
+        Mostra(F)
+        Return F
+    End Function
+
+    Private Function Pregeo(Nome As String) As String
+        Return Path.Combine(Casa, "Pregeo", Nome)
+    End Function
+
+    Private Function OKGeo(Nome As String) As String
+        Return Path.Combine(Casa, "OK_GEO", Nome)
+    End Function
+
+    ''' <summary>Whether a stand-in program of stubs/bin was started on a file of that name.</summary>
+    Private Function Avviato(Programma As String, NomeFile As String) As Boolean
+        Return ProgrammiAvviati().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Any(Function(Riga) Riga.StartsWith(Programma & " ") And Riga.EndsWith(NomeFile))
+    End Function
+
+    ''' <summary>A click on a control that has no PerformClick (labels, list boxes).</summary>
+    Private Sub Clic(Controllo As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Controllo, {EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub AvvioProvinciaComuniPregeoEFileGiaScaricati()
+        Dim F = Avvia(Sub()
+                          File.WriteAllText(Pregeo("FIDUCIAL/DATI/H501.TAF"), "")
+                          File.WriteAllText(Pregeo("FIDUCIAL/DATI/RM.DDD"), "")
+                      End Sub)
+        Assert.Equal("RM,ROMA", F.ComboBox1.Text)
+        Assert.Equal(2, F.ListBox2.Items.Count)
+        Assert.StartsWith("RM|M297|1|0000|FIUMICINO", F.ListBox2.Items(1))
+        Assert.Equal("C:\pregeo\arch\RM240315.DIS", F.Label10.Text)
+        Assert.Contains("Distanze=C:\pregeo\arch\RM240315.DIS", F.ListBox3.Items.Cast(Of String))
+        Assert.Equal("Pregeo.CONFIG   Versione = PREGEO 10.00-G,APAG 2.15", F.Label4.Text)
+        Assert.Equal({"H501"}, F.ListBox8.Items.Cast(Of String))
+        Assert.Equal({"RM.DDD"}, F.ListBox9.Items.Cast(Of String))
+        Assert.True(F.Button4.Enabled)
+        Assert.True(F.CheckBox3.Checked)
+    End Sub
+
+    <Fact>
+    Public Sub AvvioUltimaProvinciaScaricataESenzaRete()
+        Dim Servizio As String = ""
+        Dim F = Avvia(Sub()
+                          Directory.CreateDirectory(OKGeo("risorse/cfg"))
+                          File.WriteAllText(OKGeo("risorse/cfg/UltimaTAF.TXT"), "MI,MILANO")
+                          Servizio = Environment.GetEnvironmentVariable("OK_GEO_WEB")
+                          Environment.SetEnvironmentVariable("OK_GEO_WEB", "http://127.0.0.1:9")
+                      End Sub)
+        Environment.SetEnvironmentVariable("OK_GEO_WEB", Servizio)
+        Assert.Equal("MI,MILANO", F.ComboBox1.Text)
+        Assert.StartsWith("MI|F205|1|0000|MILANO", F.ListBox2.Items(0))
+        Assert.False(F.Button4.Enabled)
+        Assert.False(F.ToolStripButton9.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub ScaricaTafEMisurateConTutteLeOpzioni()
+        Dim F = Avvia()
+        File.WriteAllText(Pregeo("FIDUCIAL/DATI/TAF.DB"), "vecchio")
+        F.Button4.PerformClick()
+        Assert.EndsWith("Fatto!", Messaggi.Last())
+        Assert.True(File.Exists(Pregeo("pregeo/arch/TAF.zip")))
+        Assert.Equal(File.ReadAllText(Path.Combine(Radice(), "stubs/tafdis/RM/RM251201.DIS")), File.ReadAllText(Pregeo("FIDUCIAL/DATI/RM.DIS")))
+        Assert.StartsWith("RM|H501|1|0000|ROMA", File.ReadAllText(Pregeo("pregeo/arch/RM_COMUNI.DAT")))
+        Assert.False(File.Exists(Pregeo("FIDUCIAL/DATI/TAF.DB")))
+        ' Aggiorna Pregeo: the misurate and the province of competence.
+        Assert.Equal("RM", File.ReadAllText(Pregeo("pregeo/Default")))
+        Assert.EndsWith("\pregeo\arch\RM251201.DIS", F.Label10.Text)
+        Assert.Contains("Distanze=" & F.Label10.Text, File.ReadAllText(Pregeo("pregeo/exe/pregeo.config")))
+        Assert.Equal("Distanze=" & F.Label10.Text, F.ListBox3.Items(0))
+        ' Dividi per Comune: a TAF per comune and the readable misurate.
+        Assert.Equal({"H501", "M297"}, F.ListBox8.Items.Cast(Of String))
+        Assert.Equal(36, File.ReadAllLines(Pregeo("FIDUCIAL/DATI/H501.TAF")).Length)
+        Assert.Equal(250, File.ReadAllLines(Pregeo("FIDUCIAL/DATI/M297.TAF"))(17).Length)
+        Assert.Equal({"RM.DDD"}, F.ListBox9.Items.Cast(Of String))
+        Assert.Contains(" Media = ", File.ReadAllText(Pregeo("FIDUCIAL/DATI/RM.DDD")))
+        Assert.Equal("RM,ROMA", File.ReadAllText(OKGeo("risorse/cfg/UltimaTAF.TXT")))
+    End Sub
+
+    <Fact>
+    Public Sub ScaricaSenzaOpzioniLeConservaInOK_TAFMIS()
+        Dim F = Avvia()
+        File.WriteAllText(Pregeo("FIDUCIAL/DATI/TAF.DB"), "vecchio")
+        F.CheckBox1.Checked = False
+        F.CheckBox2.Checked = False
+        F.CheckBox3.Checked = False
+        Assert.Equal("False" & vbCrLf & "False" & vbCrLf & "False" & vbCrLf, File.ReadAllText(OKGeo("OK_TAFMIS.TXT")))
+        F.Button4.PerformClick()
+        Assert.EndsWith("Fatto!", Messaggi.Last())
+        Assert.True(File.Exists(Pregeo("pregeo/arch/RM251201.TAF")))
+        Assert.True(File.Exists(Pregeo("FIDUCIAL/DATI/TAF.DB")))
+        Assert.Equal("RM", File.ReadAllText(Pregeo("pregeo/Default")))
+        Assert.Contains("Distanze=C:\pregeo\arch\RM240315.DIS", File.ReadAllText(Pregeo("pregeo/exe/pregeo.config")))
+        Assert.False(File.Exists(Pregeo("FIDUCIAL/DATI/H501.TAF")))
+        Dim G As New OK_TAFMIS.Form1
+        Mostra(G)
+        Assert.False(G.CheckBox3.Checked)
+    End Sub
+
+    <Fact>
+    Public Sub ScaricaErrori()
+        Dim F = Avvia()
+        ' A province that the service does not have: every try fails.
+        F.ComboBox1.Text = "VV,VIBO VALENTIA"
+        F.Button4.PerformClick()
+        Assert.Contains("NON RIUSCITO!", F.Label1.Text)
+        ' Too small an archive.
+        F.ComboBox1.Text = "MI,MILANO"
+        F.Button4.PerformClick()
+        Assert.Contains("POTREBBE NON ESSERE VALIDO!", F.Label1.Text)
+        Assert.Equal("Il file scaricato non è corretto!", Messaggi.Last())
+        Assert.False(File.Exists(Pregeo("pregeo/arch/TAF.zip")))
+        ' No comma in the province.
+        F.ComboBox1.Text = "RM"
+        Assert.Throws(Of IndexOutOfRangeException)(Sub() F.Button4.PerformClick())
+        F.ComboBox1.Text = ""
+        F.Button4.PerformClick()
+        Assert.Equal("Selezionare una Provincia!", Messaggi.Last())
+    End Sub
+
+    <Fact>
+    Public Sub CambioProvincia()
+        Dim F = Avvia()
+        F.ComboBox1.SelectedItem = "MI,MILANO"
+        Assert.Equal("Scarica (TAF - MIS) MI,MILANO", F.Button4.Text)
+        Assert.Equal(1, F.ListBox2.Items.Count)
+        Assert.StartsWith("MI|F205|", F.ListBox2.Items(0))
+    End Sub
+
+    <Fact>
+    Public Sub TafDelComuneComeFiducial88()
+        Dim Record As String = "H501 012007" & "PALO ENEL".PadRight(60) & "-10481.415".PadLeft(14) & "1769.169".PadLeft(14) & "1" & "58.19".PadLeft(10) & "1" & "12/10/2010"
+        Dim F = Avvia(Sub() File.WriteAllText(Pregeo("FIDUCIAL/DATI/H501.TAF"), Record.PadRight(250) & vbCrLf & Record.Replace("012007", "012108").PadRight(250) & vbCrLf))
+        Clic(F.ListBox8)
+        Assert.Equal("Seleziona un file TAF o scarica una Provincia.", Messaggi.Last())
+        F.ListBox8.SelectedIndex = 0
+        Clic(F.ListBox8)
+        Assert.Equal({"8|PF07/0120/H501|-10481.415|1769.169|", "8|PF07/0120/H501|-10481.415|1769.169|58.19|", "8|PF08/0121/H501|-10481.415|1769.169|", "8|PF08/0121/H501|-10481.415|1769.169|58.19|"},
+                     File.ReadAllLines(OKGeo("temp/Fiducial88.TXT")))
+        Assert.True(Avviato("NOTEPAD.EXE", "\temp\Fiducial88.TXT"))
+    End Sub
+End Class
