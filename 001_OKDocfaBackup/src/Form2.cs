@@ -194,7 +194,7 @@ namespace OK_DocfaBackup
                 string sDirectory;
                 sDirectory = OK_Geo.CartellaOK_Geo + @"\risorse\DocfaBackup\" + TextBox1.Text;
                 var Process1 = new Process();
-                Process.Start("xdg-open", sDirectory);
+                Process.Start("xdg-open", "\"" + sDirectory + "\"");
                 AggiornaCartelle();
             }
         }

@@ -6,7 +6,7 @@ Public Class Form1
         TEMPOSCADUTO.TempoScadutoNew()
         CaricaCartellaDefaultDocfa()
         Dim AppoggioData As String
-        AppoggioData = My.Computer.FileSystem.ReadAllText(CartellaDocfa & "\tariffe.dat")
+        AppoggioData = My.Computer.FileSystem.ReadAllText(CartellaDocfa & "\TARIFFE.DAT")
         AppoggioData = Mid(AppoggioData, 1, 4)
         ListBox2.Items.Clear()
         Dim ProsigleAttuale As String
@@ -54,7 +54,7 @@ salta:
         Next x
         Prosigle = Split(Pregeo.Prosigle, vbCrLf, , vbBinaryCompare)
         r = UBound(Prosigle)
-        For x = 0 To r
+        For x = 1 To r
             ListBox2.Items.Add(Prosigle(x))
         Next x
         CaricaProvinceEsistenti()
@@ -85,7 +85,7 @@ salta:
 
     Sub CaricaProvinceEsistenti()
         ListBox1.Items.Clear()
-        Dim percorso As String = OK_Geo.CartellaOK_Geo & "\Tempdocfa"
+        Dim percorso As String = OK_Geo.CartellaOK_Geo & "\TempDocfa"
         Dim directories As String() = Directory.GetDirectories(percorso)
 
         For Each cartella As String In directories
@@ -148,8 +148,8 @@ salta:
         NomeProvincia = Mid(ListBox2.Items(ListBox2.SelectedIndex), 1, 2)
         numero = ListBox2.SelectedIndex + 1
         Percorso = "https://wwwt.agenziaentrate.gov.it/servizi/ArchiviSW/ricerca.php?sw=docfa4004&prov=ark_" & LCase(NomeProvincia) & ".exe"
-        ChDir(CartellaOK_Geo & "\tempdocfa")
-        FileLocale = CartellaOK_Geo & "\tempdocfa\ark_" & LCase(NomeProvincia) & ".exe"
+        ChDir(CartellaOK_Geo & "\TempDocfa")
+        FileLocale = CartellaOK_Geo & "\TempDocfa\ark_" & LCase(NomeProvincia) & ".exe"
         OK_Geo.FileRemoto = Percorso
         OK_Geo.FileLocale = FileLocale
         OK_Geo.DownLoadDiretto()
@@ -160,7 +160,7 @@ salta:
         If Dir(FileLocale) = "" Then OK_Geo.DownLoadDiretto()
         If Dir(FileLocale) = "" Then OK_Geo.DownLoadDiretto()
         If Dir(FileLocale) <> "" Then
-            Percorso = OK_Geo.CartellaOK_Geo & "\tempdocfa\ark_" & LCase(NomeProvincia) & ".exe"
+            Percorso = OK_Geo.CartellaOK_Geo & "\TempDocfa\ark_" & LCase(NomeProvincia) & ".exe"
             Dim myProcess As Process = Process.Start(Percorso)
             myProcess.WaitForExit()
         Else
@@ -239,7 +239,7 @@ salta:
 
         Dim Percorso As String
         Percorso = CartellaDocfa & "\PGM\docfa40.exe"
-        ChDir(CartellaDocfa & "\pgm")
+        ChDir(CartellaDocfa & "\PGM")
         Shell(Percorso)
         Me.Dispose()
 
@@ -251,7 +251,7 @@ salta:
 
     Private Sub Label2_Click(sender As Object, e As EventArgs) Handles Label2.Click
 
-        Process.Start(OK_Geo.CartellaOK_Geo & "\TempDocfa\")
+        Process.Start("xdg-open", """" & OK_Geo.CartellaOK_Geo & "\TempDocfa""")
 
     End Sub
 
