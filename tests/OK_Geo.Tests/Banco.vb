@@ -13,6 +13,8 @@ Public Module Banco
     ' What the next file or folder dialogs choose, one entry each: a path, or for a multiple choice
     ' the paths each in quotes ("a" "b"); an empty queue cancels them.
     Public FileScelti As New Queue(Of String)
+    ' How the other modal windows of the program (its own dialogs) are closed.
+    Public RispostaFinestra As DialogResult = DialogResult.Cancel
     <ThreadStatic> Private Chiudi As Timer
     Private Servizio As Process
 
@@ -43,6 +45,7 @@ Public Module Banco
         Risposte.Clear()
         RispostaMessaggio = DialogResult.OK
         FileScelti.Clear()
+        RispostaFinestra = DialogResult.Cancel
         Directory.CreateDirectory(Path.Combine(Casa, "OK_GEO"))
         If ConPregeo Then
             My.Computer.FileSystem.CopyDirectory(Path.Combine(Radice(), "stubs", "pregeo"), Path.Combine(Casa, "Pregeo"))
@@ -105,7 +108,7 @@ Public Module Banco
                 Messaggi.Add(If(Campo Is Nothing, Finestra.Text, CStr(Campo.GetValue(Finestra))))
                 Finestra.DialogResult = RispostaMessaggio
                 Finestra.Close()
-            ElseIf Finestra.Modal AndAlso Finestra.Controls.OfType(Of TextBox).Any() AndAlso Tipo.Contains("VisualBasic") Then
+            ElseIf Finestra.Modal AndAlso Finestra.Controls.OfType(Of TextBox).Any() AndAlso (Tipo.Contains("VisualBasic") OrElse Tipo = "System.Windows.Forms.Form") Then
                 Finestra.Controls.OfType(Of TextBox).First().Text = If(Risposte.Count > 0, Risposte.Dequeue(), "")
                 Finestra.AcceptButton.PerformClick()
             ElseIf Finestra.Modal AndAlso FileScelti.Count > 0 AndAlso TypeOf Finestra.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(Finestra) Is CommonDialog Then
@@ -123,7 +126,7 @@ Public Module Banco
                 ' Any other modal window (a folder or file dialog of the library) is noted by its
                 ' title and cancelled.
                 Messaggi.Add(Finestra.Text)
-                Finestra.DialogResult = DialogResult.Cancel
+                Finestra.DialogResult = RispostaFinestra
                 Finestra.Close()
             End If
         Next
