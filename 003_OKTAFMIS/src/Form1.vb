@@ -875,7 +875,7 @@ Public Class Form1
 
     Private Sub ToolStripButton10_Click(sender As Object, e As EventArgs) Handles ToolStripButton10.Click
         Dim wsh
-        wsh = CreateObject("WScript.Shell")
+        wsh = New WScriptShell
         Dim shortcut
         ' Saving replaces any existing shortcut of the same name on the desktop.
         shortcut = wsh.CreateShortcut(My.Computer.FileSystem.SpecialDirectories.Desktop & "\TAF Misurate.lnk")

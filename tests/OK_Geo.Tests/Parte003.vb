@@ -150,4 +150,105 @@ Public Class Parte003
                      File.ReadAllLines(OKGeo("temp/Fiducial88.TXT")))
         Assert.True(Avviato("NOTEPAD.EXE", "\temp\Fiducial88.TXT"))
     End Sub
+
+    ''' <summary>Runs bin/OK_TAFMIS.exe in its own process (for the jobs that end with End), beside a
+    ''' stand-in OK_GeoMappa.EXE that notes its start; Azione (a shell command, xdotool) acts on its
+    ''' windows, once the windows of this process are hidden. Returns the exit code, -1 if it is still running after 30 s.</summary>
+    Private Function Esegui(Azione As String) As Integer
+        Dim Cartella As String = CartellaProgramma("OK_TAFMIS.exe", "OK_GeoMappa.EXE")
+        Application.OpenForms.Cast(Of Form).ToList().ForEach(Sub(Finestra) Finestra.Hide())
+        Attendi(200)
+        Using Programma As Process = Process.Start(New ProcessStartInfo("mono", "OK_TAFMIS.exe") With {.UseShellExecute = False, .WorkingDirectory = Cartella})
+            Process.Start(New ProcessStartInfo("sh", "-c """ & Azione & """") With {.UseShellExecute = False, .WorkingDirectory = Path.Combine(Radice(), "tests", "OK_Geo.Tests", "dati", "003")}).WaitForExit(30000)
+            If Programma.WaitForExit(30000) Then Return Programma.ExitCode
+            Programma.Kill()
+            Return -1
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub ChiusuraDellaFinestraTornaAGeomappa()
+        Prepara()
+        Assert.Equal(0, Esegui("W=$(xdotool search --sync --onlyvisible --name 'Gestione TAF - Misurate' | head -1); sleep 2; python3 ChiudiFinestra.py $W"))
+        Assert.StartsWith("OK_GeoMappa.EXE", ProgrammiAvviati())
+    End Sub
+
+    <Fact>
+    Public Sub PregeoNonRiconosciutoFinisce()
+        Casa = Prepara()
+        File.Delete(Pregeo("pregeo/exe/pregeo.config"))
+        Assert.Equal(0, Esegui("W=$(xdotool search --sync --onlyvisible --name '^OK_TAFMIS$' | head -1); sleep 1; xdotool windowfocus $W key Return"))
+        Assert.StartsWith("OK_GeoMappa.EXE", ProgrammiAvviati())
+    End Sub
+
+    <Fact>
+    Public Sub ApreIFileEIlSito()
+        Dim F = Avvia(Sub() File.WriteAllText(Pregeo("FIDUCIAL/DATI/RM.DDD"), ""))
+        F.ListBox9.SelectedIndex = 0
+        Assert.True(Avviato("NOTEPAD.EXE", "\FIDUCIAL\DATI\RM.DDD"))
+        Clic(F.ListBox2)
+        Assert.True(Avviato("NOTEPAD.EXE", "\pregeo\arch\RM_COMUNI.DAT"))
+        Clic(F.ListBox3)
+        Assert.True(Avviato("NOTEPAD.EXE", "\pregeo\exe\pregeo.config"))
+        Clic(F.Label10)
+        Assert.True(Avviato("NOTEPAD.EXE", "C:\pregeo\arch\RM240315.DIS"))
+        Clic(F.Label5)
+        Assert.True(Avviato("xdg-open", "\FIDUCIAL\DATI"))
+        F.Label1.Text = "Scarico Misurate di : ROMA (RM)"
+        Clic(F.Label1)
+        Assert.Equal(F.Label1.Text, File.ReadAllText(OKGeo("temp/InfoScaricoTAF_DIS.TXT")))
+        Assert.True(Avviato("NOTEPAD.EXE", "\temp\InfoScaricoTAF_DIS.TXT"))
+        Clic(F.Label6)
+        Assert.True(Avviato("xdg-open", "/OK_GeoMappa/OK_GeoMappa.htm"))
+        Clic(F.Label7)
+        Assert.Equal("La lista dei Comuni è solo per Informazione!", Messaggi.Last())
+        F.Label10.Text = ""
+        Clic(F.Label10)
+        Assert.Equal("Nessuna Misurata associata a Pregeo|", Messaggi.Last())
+    End Sub
+
+    <Fact>
+    Public Sub AltriModuliPregeoEChiudi()
+        Dim F = Avvia()
+        Clic(F.Label8)
+        Assert.Equal("Il modulo OK_Misurate.exe non è installato!", Messaggi.Last())
+        F.ToolStripButton2.PerformClick()
+        Assert.Equal("Il modulo OK_GeoETM.EXE non è installato!", Messaggi.Last())
+        Assert.True(F.IsDisposed)
+        F = New OK_TAFMIS.Form1
+        Mostra(F)
+        F.ToolStripButton5.PerformClick()
+        Assert.Equal("Il modulo OK_Misurate non è installato!", Messaggi.Last())
+        F = New OK_TAFMIS.Form1
+        Mostra(F)
+        F.ToolStripButton6.PerformClick()
+        Assert.StartsWith("pregeo.exe", ProgrammiAvviati())
+        Assert.Single(Directory.GetFiles(Pregeo("pregeo/arch/Backup")))
+        Assert.True(F.IsDisposed)
+        F = New OK_TAFMIS.Form1
+        Mostra(F)
+        F.ToolStripButton3.PerformClick()
+        Assert.True(F.IsDisposed)
+        ' Scarico Monografie starts OK_MONOGRAFIE.exe, whatever the case.
+        Assert.Equal("fatto" & vbLf, Clicca("OK_TAFMIS.exe", "Form1", "ToolStripButton4", Finti:={"OK_MONOGRAFIE.exe"}))
+        Assert.Contains("OK_MONOGRAFIE.exe", ProgrammiAvviati())
+    End Sub
+
+    <Fact>
+    Public Sub FotoCollegamentoSulDesktopEDownloadAgenzia()
+        Dim F = Avvia()
+        F.ToolStripButton8.PerformClick()
+        Assert.Single(Directory.GetFiles(OKGeo("temp"), "Foto_*.PNG"))
+        Directory.CreateDirectory(Path.Combine(Casa, "Desktop"))
+        F.ToolStripButton10.PerformClick()
+        Assert.Contains("Exec=mono """ & Application.ExecutablePath & """", File.ReadAllText(Path.Combine(Casa, "Desktop", "TAF Misurate.desktop")))
+        Dim G As New OK_TAFMIS.Form2
+        Mostra(G)
+        Assert.Equal("RM,ROMA", G.ComboBox1.Text)
+        G.Button2.PerformClick()
+        Assert.True(Avviato("xdg-open", "/servizi/TafDis/download.php?&tipofile=DIST&iduff=RM1"))
+        G.ComboBox1.SelectedItem = "MI,MILANO"
+        G.Button1.PerformClick()
+        Assert.True(Avviato("xdg-open", "/servizi/TafDis/download.php?&tipofile=TAF&iduff=MI1"))
+    End Sub
 End Class
