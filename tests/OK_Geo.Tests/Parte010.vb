@@ -64,12 +64,19 @@ Public Class Parte010
         End Using
     End Sub
 
+    ' The start: the output from the command line, the sheet list from risorse\MAPPE.TXT (the
+    ' clipboard cannot give it while the caller waits), the outline hidden in OK_GeoVisualizza's
+    ' settings: the second template, whose image frame is off.
     <Fact>
-    Public Sub SenzaContornoIlSecondoModello()
+    Public Sub AvvioDallaRigaDiComandoSenzaContorno()
         Dim Cartella = Fogli()
-        Planimetrie2DXF.Avvio.VisualizzaContorno = -1
-        Mostra(New Planimetrie2DXF.FusioneDXF)
-        Assert.Contains("AcDbRasterVariables" & vbCrLf & " 90" & vbCrLf & "        0" & vbCrLf & " 70" & vbCrLf & "     0" & vbCrLf, File.ReadAllText(Path.Combine(Cartella, "Fusione.DXF")))
+        Directory.CreateDirectory(Path.Combine(Path.GetDirectoryName(Cartella), "OK_GEO", "risorse"))
+        File.WriteAllText(Path.Combine(Path.GetDirectoryName(Cartella), "OK_GEO", "risorse", "MAPPE.TXT"), Planimetrie2DXF.Module1.MappeTXT)
+        File.WriteAllText(Path.Combine(Path.GetDirectoryName(Cartella), "OK_GEO", "risorse", "GeoVisualizza1.TXT"), "1_PUNTISINO" & vbCrLf & "-1_CONTORNOMAPPASINO" & vbCrLf)
+        Assert.Equal(0, EseguiProgramma("Planimetrie2DXF.exe", """" & Path.Combine(Cartella, "Uscita.DXF") & """"))
+        Dim Testo = File.ReadAllText(Path.Combine(Cartella, "Uscita.DXF"))
+        Assert.Contains("AcDbRasterVariables" & vbCrLf & " 90" & vbCrLf & "        0" & vbCrLf & " 70" & vbCrLf & "     0" & vbCrLf, Testo)
+        Assert.Equal(3, Testo.Split({"LWPOLYLINE"}, StringSplitOptions.None).Length - 1)
     End Sub
 
     ' Started with no output name (as the launcher starts it): a message, then the program ends.
