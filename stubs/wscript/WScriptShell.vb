@@ -15,6 +15,7 @@ Public Class WScriptShell
 
         Public Sub Save()
             Dim Nome As String = System.IO.Path.GetFileNameWithoutExtension(Percorso)
+            System.IO.Directory.CreateDirectory(System.IO.Path.GetDirectoryName(Percorso)) ' a Windows desktop always exists
             System.IO.File.WriteAllText(System.IO.Path.ChangeExtension(Percorso, "desktop"),
                 "[Desktop Entry]" & vbLf & "Type=Application" & vbLf & "Name=" & Nome & vbLf &
                 "Exec=mono """ & TargetPath & """" & vbLf & "Path=" & System.IO.Path.GetDirectoryName(TargetPath) & vbLf)

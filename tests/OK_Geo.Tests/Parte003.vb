@@ -239,9 +239,10 @@ Public Class Parte003
         Dim F = Avvia()
         F.ToolStripButton8.PerformClick()
         Assert.Single(Directory.GetFiles(OKGeo("temp"), "Foto_*.PNG"))
-        Directory.CreateDirectory(Path.Combine(Casa, "Desktop"))
         F.ToolStripButton10.PerformClick()
         Assert.Contains("Exec=mono """ & Application.ExecutablePath & """", File.ReadAllText(Path.Combine(Casa, "Desktop", "TAF Misurate.desktop")))
+        F.ToolStripButton9.PerformClick()
+        Assert.Equal("Download Agenzia", Messaggi.Last())
         Dim G As New OK_TAFMIS.Form2
         Mostra(G)
         Assert.Equal("RM,ROMA", G.ComboBox1.Text)
