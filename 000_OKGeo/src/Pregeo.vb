@@ -16,9 +16,20 @@ Public Module Pregeo
     Public MisurateAssociate As String
     Public PregeoINI As String
     Public SplitPregeoINI
+    ' A Pregeo modulistica PDF read as text, and what EsplodiPDFPubblicoPregeo takes out of it.
+    Public PDF_Modulistica, PDF_TempLibretto, PDF_Proposta, PDF_CodiceEstratto As String
 
     Public Class LibrettoSplit
         Public Shared PregeoSiglaProvDiComp As String
+        Public Shared Libretto As String
+        Public Shared Censuario As String
+        Public Shared Estratto As String
+        Public Shared Estratto7 As String
+        Public Shared Estratto8 As String
+        Public Shared EstrattoINQUADRAMENTO As String
+        Public Shared EstrattoProssimoPunto As Integer
+        Public Shared Riga7Split As String
+        Public Shared EstrattoNome As String
     End Class
 
     Public Sub CaricaRisorsePregeo()
@@ -100,5 +111,45 @@ Public Module Pregeo
     Public Sub LancioPregeo()
         SalvaArch2()
         Process.Start(DrivePregeoProg & "\pregeo\exe\pregeo.exe")
+    End Sub
+
+    ''' <summary>
+    ''' Takes the libretto and the proposta out of a Pregeo modulistica PDF read as text into
+    ''' PDF_Modulistica. Its lines are the strings that uncompressed content streams show
+    ''' ("(...) Tj"), other lines as they are; of these only the Pregeo records ("n|...") count. The
+    ''' libretto begins at the first "0|" header, the proposta (an EMP, with its part after
+    ''' "6|ESTRATTO DI MAPPA AGGIORNATO|") at the next one and runs to the end. Both come out as
+    ''' lines ending with vbCrLf, "" when missing; PDF_CodiceEstratto is field 2 of the proposta's
+    ''' header, the code of its extract.
+    ''' </summary>
+    Public Sub EsplodiPDFPubblicoPregeo()
+        Dim Righe As New List(Of String), Intestazioni As Integer = 0
+        PDF_TempLibretto = ""
+        PDF_Proposta = ""
+        PDF_CodiceEstratto = ""
+        For Each Riga As String In Split(Replace(PDF_Modulistica, vbCr, vbLf), vbLf)
+            Dim Mostrate = System.Text.RegularExpressions.Regex.Matches(Riga, "\(((?:\\.|[^\\)])*)\)\s*(?:Tj|')")
+            If Mostrate.Count = 0 Then Righe.Add(Riga)
+            For Each Mostrata As System.Text.RegularExpressions.Match In Mostrate
+                Righe.Add(System.Text.RegularExpressions.Regex.Replace(Mostrata.Groups(1).Value, "\\(.)", "$1"))
+            Next
+        Next
+        For Each Riga As String In Righe
+            If Not System.Text.RegularExpressions.Regex.IsMatch(Riga, "^[0-9]+\|") Then Continue For
+            If Riga.StartsWith("0|") Then Intestazioni += 1
+            If Intestazioni = 1 Then PDF_TempLibretto &= Riga & vbCrLf
+            If Intestazioni = 2 And PDF_Proposta = "" And UBound(Split(Riga, "|")) > 2 Then PDF_CodiceEstratto = Split(Riga, "|")(2)
+            If Intestazioni >= 2 Then PDF_Proposta &= Riga & vbCrLf
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Splits LibrettoSplit.Libretto: its census model (Censuario) is the records after the
+    ''' heading record "6|MODELLO CENSUARIO|", to the end, each ending with vbCrLf ("" without it).
+    ''' </summary>
+    Public Sub EsplodiLibretto()
+        Dim Parti = Split(LibrettoSplit.Libretto, "6|MODELLO CENSUARIO|")
+        LibrettoSplit.Censuario = ""
+        If UBound(Parti) > 0 Then LibrettoSplit.Censuario = Mid(Parti(1), InStr(Parti(1), vbCrLf) + 2)
     End Sub
 End Module

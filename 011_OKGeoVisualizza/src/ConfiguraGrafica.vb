@@ -88,7 +88,7 @@ Module ConfiguraGrafica
 
         EsplodiEstratto()
 
-        With LibrettoSplit
+        With New LibrettoSplit
             If TempNuoviContorni <> "" Then .Estratto7 = .Estratto7 & TempNuoviContorni
             If TempNuoviPunti <> "" Then .Estratto8 = .Estratto8 & TempNuoviPunti
             If TempNuovoInquadramento <> "" Then .EstrattoINQUADRAMENTO = TempNuovoInquadramento

@@ -18,7 +18,7 @@ Partial Public Class Form1
     ''' left button runs the step of the active Comando_Disegno. Every path that leaves through Exit
     ''' Sub skips the redraw at the end.
     ''' </summary>
-    Private Sub PictureBox1_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub PictureBox1_MouseDown(sender As Object, e As MouseEventArgs) Handles PictureBox1.MouseDown
         Dim i As Integer
         ' Screen to drawing coordinates. X grows to the right, and Y is negated because screen
         ' rows grow downward. Example: CentroX=1000, Scala=2, e.X=100 gives 1050; CentroY=500,
@@ -486,13 +486,13 @@ Fine:
                                 ' Each measurement is appended to DISTANZE.txt. Dir returns an
                                 ' empty string when the file does not exist yet, so the log starts
                                 ' empty.
-                                If Dir(CartellaOK_Geo & "\TEMP\DISTANZE.txt") <> "" Then
-                                    TempS = My.Computer.FileSystem.ReadAllText(CartellaOK_Geo & "\TEMP\DISTANZE.txt")
+                                If Dir(CartellaOK_Geo & "\temp\DISTANZE.txt") <> "" Then
+                                    TempS = My.Computer.FileSystem.ReadAllText(CartellaOK_Geo & "\temp\DISTANZE.txt")
                                 End If
                                 TempS += TMPS + vbCrLf
                                 ' With ASCII encoding, any character outside ASCII in a point name
                                 ' is written as "?".
-                                My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\TEMP\DISTANZE.txt", TempS, False, System.Text.Encoding.ASCII)
+                                My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\temp\DISTANZE.txt", TempS, False, System.Text.Encoding.ASCII)
                         End Select
 
 
@@ -601,11 +601,11 @@ Fine:
                         Tosto = Tosto + "                      Media = " + Replace(Format(somma, "########0.000"), ",", ".") + " " + Format(Contamedie, "####0") + vbCrLf
                         Clipboard.Clear()
                         Clipboard.SetText(Tosto)
-                        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\TEMP\INFO.TXT", Tosto, False, System.Text.Encoding.ASCII)
-                        TmpS = OK_Geo.CartellaOK_Geo & "\TEMP\INFO.TXT"
+                        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\temp\INFO.TXT", Tosto, False, System.Text.Encoding.ASCII)
+                        TmpS = OK_Geo.CartellaOK_Geo & "\temp\INFO.TXT"
                         Dim Percorso As String = System.Environment.GetFolderPath(Environment.SpecialFolder.System)
                         ' The result file is opened in Notepad from the Windows system folder.
-                        Process.Start(Percorso + "\NOTEPAD.EXE", TmpS)
+                        Process.Start("NOTEPAD.EXE", TmpS)
                 End Select
         End Select
         ' Redraws after every handled click, so tool results and step labels show at once.

@@ -33,7 +33,7 @@ Partial Public Class Form1
         Zoom_Tutto()
     End Sub
 
-    Private Sub PictureBox1_MouseWheel(sender As Object, e As MouseEventArgs)
+    Private Sub PictureBox1_MouseWheel(sender As Object, e As MouseEventArgs) Handles PictureBox1.MouseWheel
 
         ' The map point under the cursor is taken before the scale changes, so CentroX/CentroY can
         ' be shifted afterwards to keep that point under the cursor. CentroX is the world X at the
@@ -55,7 +55,7 @@ Partial Public Class Form1
         Ridisegna2()
     End Sub
 
-    Private Sub Form1_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub Form1_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
 
         Dim CentroXPrec As Double = CentroX + PictureBox1.Width / Scala / 2
         Dim CentroYPrec As Double = CentroY - PictureBox1.Height / Scala / 2
@@ -84,17 +84,17 @@ Partial Public Class Form1
                 Sposta_Basso()
 
             Case Keys.NumPad6
-
+                Sposta_Destra()
             Case Keys.NumPad4
-
+                Sposta_Sinistra()
             Case Keys.NumPad5
-
+                Zoom_Tutto()
             Case Keys.NumPad8
-
+                Sposta_Alto()
             Case Keys.NumPad2
-
+                Sposta_Basso()
             Case Keys.NumPad0
-
+                If RasterTot > 0 Then LimitiImmagine(0)
             Case Keys.E
                 ' Flipping the sign makes repeated presses of E alternate between two states.
                 EstrattoSiNo = EstrattoSiNo * -1
@@ -130,7 +130,7 @@ Partial Public Class Form1
         Salvaundo()
     End Sub
 
-    Private Sub AnnullaToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub AnnullaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AnnullaToolStripMenuItem.Click
 
         ' Index 0 means there is no earlier snapshot to go back to.
         If SorryIndice = 0 Then
@@ -153,7 +153,7 @@ Partial Public Class Form1
             Proposta = ""
             Libretto = ""
             LibrettoSplit.Estratto = Sorry(SorryIndice)
-            EMP = LibrettoSplit.Estratto
+            Module1.EMP = LibrettoSplit.Estratto
 
             ' The view centre is kept across the reload so that undo does not move the map.
             Dim CentroXPrec As Double = CentroX
@@ -172,11 +172,11 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub GraficaRasterToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub GraficaRasterToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GraficaRasterToolStripMenuItem.Click
         Clipboard.Clear()
         ' The image is placed on the clipboard before the external program is started.
         Clipboard.SetImage(Ridisegna.Image1)
-        Process.Start(Application.StartupPath & "\OK_SalvaIstantanea.exe")
+        ModuloDaAttivare = "OK_SalvaIstantanea.exe" : AttivaModulo()
     End Sub
 
     Private Sub CongelaScongelaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CongelaScongelaToolStripMenuItem.Click
@@ -190,7 +190,7 @@ Partial Public Class Form1
         Dim x As Integer
         Dim SplitRighe As Object
         x = 0
-        SplitRighe = Split(EMP, vbNewLine)
+        SplitRighe = Split(Module1.EMP, vbNewLine)
 
         ' The last element after Split is skipped. The text is expected to end with a newline, and
         ' a final line without one is left out.
@@ -232,16 +232,16 @@ Partial Public Class Form1
         Clipboard.SetText(INFO)
         ' ASCII encoding turns any non-ASCII character into '?' in the file. The clipboard copy
         ' keeps the original characters.
-        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\TEMP\INFO.TXT", INFO, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\temp\INFO.TXT", INFO, False, System.Text.Encoding.ASCII)
         Dim s, s2 As String
-        s = CartellaOK_Geo & "\TEMP\INFO.TXT"
+        s = CartellaOK_Geo & "\temp\INFO.TXT"
         s2 = System.Environment.GetFolderPath(Environment.SpecialFolder.System)
-        Process.Start(s2 & "\NOTEPAD.EXE", s)
+        Process.Start("NOTEPAD.EXE", s)
 
     End Sub
 
 
-    Private Sub InterrompiComandoToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub InterrompiComandoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles InterrompiComandoToolStripMenuItem.Click
         InterrompiComando()
     End Sub
 
@@ -249,14 +249,15 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ToolStripButton20_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton20_Click(sender As Object, e As EventArgs) Handles ToolStripButton32.Click
         Dim s As Object
         Dim l As Object
-        s = CreateObject("WScript.Shell")
-        l = s.CreateShortcut(My.Computer.FileSystem.SpecialDirectories.Desktop & "\Anteprima Grafica.lnk")
+        ' No Windows Script Host here: the shortcut is a desktop launcher file of this executable.
+        s = System.Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
+        System.IO.Directory.CreateDirectory(s)
+        l = s & "\Anteprima Grafica.desktop"
         ' The shortcut targets this executable.
-        l.TargetPath = Application.ExecutablePath
-        l.Save()
+        My.Computer.FileSystem.WriteAllText(l, "[Desktop Entry]" & vbLf & "Type=Application" & vbLf & "Name=Anteprima Grafica" & vbLf & "Exec=mono """ & Application.ExecutablePath & """" & vbLf, False, System.Text.Encoding.ASCII)
     End Sub
 
     Private Sub DisegnaPuntoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DisegnaPuntoToolStripMenuItem.Click
@@ -269,46 +270,46 @@ Partial Public Class Form1
         InterrompiComando()
     End Sub
 
-    Private Sub ToolStripButton35_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton35_Click(sender As Object, e As EventArgs) Handles ToolStripButton35.Click
         ComandoTAG = ToolStripButton35.Tag
         EseguiComandoTAG()
     End Sub
 
-    Private Sub ToolStripButton41_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton41_Click(sender As Object, e As EventArgs) Handles ToolStripButton41.Click
         ComandoTAG = ToolStripButton41.Tag
         EseguiComandoTAG()
     End Sub
 
-    Private Sub ToolStripButton42_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton42_Click(sender As Object, e As EventArgs) Handles ToolStripButton42.Click
         ComandoTAG = ToolStripButton42.Tag
         EseguiComandoTAG()
     End Sub
 
-    Private Sub ToolStripButton36_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton36_Click(sender As Object, e As EventArgs) Handles ToolStripButton36.Click
         ComandoTAG = ToolStripButton36.Tag
         EseguiComandoTAG()
     End Sub
 
-    Private Sub ToolStripButton37_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton37_Click(sender As Object, e As EventArgs) Handles ToolStripButton37.Click
         ComandoTAG = ToolStripButton37.Tag
         EseguiComandoTAG()
     End Sub
 
-    Private Sub ToolStripButton38_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton38_Click(sender As Object, e As EventArgs) Handles ToolStripButton38.Click
         ComandoTAG = ToolStripButton38.Tag
         EseguiComandoTAG()
     End Sub
-    Private Sub ToolStripButton39_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton39_Click(sender As Object, e As EventArgs) Handles ToolStripButton39.Click
         ComandoTAG = ToolStripButton39.Tag
         EseguiComandoTAG()
     End Sub
 
-    Private Sub ToolStripButton40_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton40_Click(sender As Object, e As EventArgs) Handles ToolStripButton40.Click
         ComandoTAG = ToolStripButton40.Tag
         EseguiComandoTAG()
     End Sub
 
-    Private Sub DistanzaToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub DistanzaToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles DistanzaToolStripMenuItem1.Click
         ComandoTAG = "INFODISTANZA"
         EseguiComandoTAG()
     End Sub
@@ -316,14 +317,14 @@ Partial Public Class Form1
     ''' <summary>
     ''' Opens DISTANZE.TXT as it is. Nothing is written to it here.
     ''' </summary>
-    Private Sub ElencoDistanzeToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ElencoDistanzeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ElencoDistanzeToolStripMenuItem.Click
         Dim s, s2 As String
-        s = CartellaOK_Geo & "\TEMP\DISTANZE.TXT"
+        s = CartellaOK_Geo & "\temp\DISTANZE.txt"
         s2 = System.Environment.GetFolderPath(Environment.SpecialFolder.System)
-        Process.Start(s2 & "\NOTEPAD.EXE", s)
+        Process.Start("NOTEPAD.EXE", s)
     End Sub
 
-    Private Sub AreeToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub AreeToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles AreeToolStripMenuItem1.Click
 
         Dim x As Integer
         Dim FOR_CONTROSIGLE As Object
@@ -351,20 +352,20 @@ Partial Public Class Form1
 
         Clipboard.Clear()
         Clipboard.SetText(RISULTATO)
-        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\TEMP\INFO.TXT", RISULTATO, False, System.Text.Encoding.ASCII)
-        RISULTATO = CartellaOK_Geo & "\TEMP\INFO.TXT"
+        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\temp\INFO.TXT", RISULTATO, False, System.Text.Encoding.ASCII)
+        RISULTATO = CartellaOK_Geo & "\temp\INFO.TXT"
         s2 = System.Environment.GetFolderPath(Environment.SpecialFolder.System)
-        Process.Start(s2 & "\NOTEPAD.EXE", RISULTATO)
+        Process.Start("NOTEPAD.EXE", RISULTATO)
     End Sub
 
-    Private Sub MisurateDaUnPFToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub MisurateDaUnPFToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MisurateDaUnPFToolStripMenuItem.Click
         ' Only sets the drawing mode and the prompt. Nothing else happens in this handler.
         Comando_Disegno = Info_MisurateDa1PF
         Label1.Text = "Info Misurate da 1 PF" & vbNewLine & "Indica il PF"
         Label1.Visible = True
     End Sub
 
-    Private Sub PuntoToolStripMenuItem2_Click(sender As Object, e As EventArgs)
+    Private Sub PuntoToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles PuntoToolStripMenuItem2.Click
         ComandoTAG = "INFOPUNTO"
         EseguiComandoTAG()
     End Sub
@@ -381,7 +382,7 @@ Partial Public Class Form1
         ' Decimal commas from the current culture become dots. Commas inside names and
         ' descriptions are replaced as well.
         PUNTI_Type = Replace(PUNTI_Type, ",", ".")
-        FileLocale = CartellaOK_Geo & "\TEMP\INFO_ElencoPunti.TXT"
+        FileLocale = CartellaOK_Geo & "\temp\INFO_ElencoPunti.TXT"
         My.Computer.FileSystem.WriteAllText(FileLocale, PUNTI_Type, False, System.Text.Encoding.ASCII)
         Process.Start("NOTEPAD.EXE", FileLocale)
     End Sub

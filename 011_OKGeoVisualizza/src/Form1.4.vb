@@ -303,22 +303,22 @@ Partial Public Class Form1
         End Select
     End Sub
 
-    Private Sub ToolStripButton22_Click_1(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton22_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton22.Click
         ComandoTAG = ToolStripButton22.Tag
         EseguiComandoTAG()
     End Sub
 
-    Private Sub ToolStripMenuItem22_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem22_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem22.Click
 
         Directory.CreateDirectory(CartellaOK_Geo & "\LavoriAperti")
         Dim FD As New OpenFileDialog
         FD.Title = "Indica il File da Caricare"
         FD.Filter = "PellaRix file (*.TGF)|*.TGF"
 
-        FD.InitialDirectory = CartellaOK_Geo & "\Lavori\"
+        FD.InitialDirectory = CartellaOK_Geo & "\lavori\"
         If FD.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             ' Upper-cased here, so every path built from NomeDelFile is upper case too.
-            NomeDelFile = UCase(FD.FileName)
+            NomeDelFile = FD.FileName
             CaricaLavoro()
         End If
     End Sub
@@ -363,32 +363,32 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ElencoPuntiToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ElencoPuntiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ElencoPuntiToolStripMenuItem.Click
         ComandoTAG = ElencoPuntiToolStripMenuItem.Tag
         EseguiComandoTAG()
     End Sub
 
-    Private Sub PuntoToolStripMenuItem3_Click(sender As Object, e As EventArgs)
+    Private Sub PuntoToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles PuntoToolStripMenuItem3.Click
         ComandoTAG = PuntoToolStripMenuItem3.Tag
         EseguiComandoTAG()
     End Sub
 
-    Private Sub PuntoMedioToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub PuntoMedioToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PuntoMedioToolStripMenuItem.Click
         ComandoTAG = PuntoMedioToolStripMenuItem.Tag
         EseguiComandoTAG()
     End Sub
 
-    Private Sub PuntoAllineatoToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub PuntoAllineatoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PuntoAllineatoToolStripMenuItem.Click
         ComandoTAG = PuntoAllineatoToolStripMenuItem.Tag
         EseguiComandoTAG()
     End Sub
 
-    Private Sub PuntoSquadroToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub PuntoSquadroToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PuntoSquadroToolStripMenuItem.Click
         ComandoTAG = PuntoSquadroToolStripMenuItem.Tag
         EseguiComandoTAG()
     End Sub
 
-    Private Sub PuntiViciniToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub PuntiViciniToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PuntiViciniToolStripMenuItem.Click
         PuntiViciniEstratto()
     End Sub
 
@@ -426,22 +426,22 @@ Partial Public Class Form1
             Next I2
         Next I1
         ' Overwrites the previous report each run; the TEMP folder must already exist.
-        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\TEMP\INFO.TXT", INFO, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\temp\INFO.TXT", INFO, False, System.Text.Encoding.ASCII)
 
         Dim NomeFileTesto, NomeEseguibile As String
 
-        NomeFileTesto = CartellaOK_Geo & "\TEMP\INFO.TXT"
+        NomeFileTesto = CartellaOK_Geo & "\temp\INFO.TXT"
         ' Notepad is started from the Windows system folder; the process is not waited on.
         NomeEseguibile = Environment.GetFolderPath(Environment.SpecialFolder.System)
 
-        Dim StartProgramProcessInfo As New ProcessStartInfo(NomeEseguibile & "\NOTEPAD.EXE", NomeFileTesto)
+        Dim StartProgramProcessInfo As New ProcessStartInfo("NOTEPAD.EXE", NomeFileTesto)
         Dim m_StartProgramProcess = New Process
         m_StartProgramProcess.StartInfo = StartProgramProcessInfo
         m_StartProgramProcess.Start()
 
     End Sub
 
-    Private Sub ParticelleAdiacentiToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ParticelleAdiacentiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ParticelleAdiacentiToolStripMenuItem.Click
         VerificaParticelleAdiacenti()
     End Sub
 

@@ -151,7 +151,7 @@ Module Module1
             openFileDialog1.Filter = "EMP files (*.EMP)|*.EMP|JPG Impianto (*.JPG)|*.JPG|TIF Impianto (*.TIF)|*.TIF|PNG Mappa Raster (*.PNG)|*.PNG|All files (*.*)|*.*"
             openFileDialog1.FilterIndex = TipoFileDaCercare
             If openFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-                TemporaneoPerDialog = UCase(openFileDialog1.FileName)
+                TemporaneoPerDialog = openFileDialog1.FileName
                 NomeEstratto = TemporaneoPerDialog
             End If
         End If
@@ -171,6 +171,7 @@ Module Module1
                 Kill(CartellaOK_Geo & "\temp\EX_JPG.PNG")
             End If
             FileCopy(TempNomeEstratto, TemporaneoPerDialog)
+            NomeEstratto = TemporaneoPerDialog
         End If
         If EstensioneFile = "TIF" Then
             Dim TempNomeEstratto As String = TemporaneoPerDialog
@@ -183,6 +184,7 @@ Module Module1
                 Kill(CartellaOK_Geo & "\temp\EX_TIF.PNG")
             End If
             FileCopy(TempNomeEstratto, TemporaneoPerDialog)
+            NomeEstratto = TemporaneoPerDialog
         End If
 
         ' Reached empty only when the dialog was cancelled and there was no preset name. The JPG
@@ -193,7 +195,7 @@ Module Module1
         If EstensioneFile = "PDF" Then
             Form1.Text = "OK_GeoVisualizza - " & NomeEstratto
             If My.Computer.FileSystem.FileExists(NomeEstratto) = True Then
-                Modulistica = My.Computer.FileSystem.ReadAllText(NomeEstratto)
+                PDF_Modulistica = My.Computer.FileSystem.ReadAllText(NomeEstratto)
             End If
             EsplodiPDFPubblico()
             CaricaEstrattoOriginale()
@@ -204,7 +206,7 @@ Module Module1
             ' extract; otherwise it stays -1.
             If My.Computer.FileSystem.FileExists(System.IO.Path.ChangeExtension(NomeEstratto, "PNG")) = True Then
                 MancaImmagine = 1
-                BitMap = New Bitmap(System.IO.Path.ChangeExtension(NomeEstratto, "PNG"))
+                BitMap = New Bitmap(System.IO.Path.GetFullPath(System.IO.Path.ChangeExtension(NomeEstratto, "PNG")))
             End If
             If System.IO.File.Exists(System.IO.Path.ChangeExtension(NomeEstratto, "EMP")) = True Then
                 EMP = My.Computer.FileSystem.ReadAllText(System.IO.Path.ChangeExtension(NomeEstratto, "EMP"))
@@ -945,11 +947,16 @@ Module Module1
         ' The arrays are rebuilt for each raster in turn, so after the loop they hold only the
         ' last raster's extract.
         For i = 0 To RasterTot - 1 Step 1
-            EMP = PNG(i).EMP
+            ' The proposal is read as such, as ApriEstratto does, not as more of the extract.
+            Dim Parti = Split(PNG(i).EMP, "6|ESTRATTO DI MAPPA AGGIORNATO|")
+            EMP = Parti(0)
+            Proposta = If(UBound(Parti) > 0, Parti(1), "") : SplitProposta = Split(Proposta, vbCrLf)
             CaricaEstrattoOriginale()
             Rigenerazione()
         Next
 
+        ' What follows is not the extract: the points and lines of PuntiELinee.DXC and the later ones.
+        PuntiEstratto = PuntoTot : LineeEstratto = LineaTot
         ' estraggo i punti dalla stringa DXC se DXC e' diverso da ""
         If DXC <> "" Then
             Dim SplitDXC = Split(DXC, vbCrLf)
@@ -1127,7 +1134,7 @@ Module Module1
                     System.IO.Directory.Delete("c:\docs", True)
 
                 Case ".PNG"
-                    Clipboard.SetImage(System.Drawing.Image.FromFile(Vector(i)))
+                    Clipboard.SetImage(System.Drawing.Image.FromFile(System.IO.Path.GetFullPath(Vector(i))))
                     If Dir(System.IO.Path.ChangeExtension(Vector(i), "EMP")) <> "" Then
                         FileCopy(System.IO.Path.ChangeExtension(Vector(i), "EMP"), CartellaLavoro & "\" & System.IO.Path.GetFileNameWithoutExtension(Vector(i)) & ".EMP")
                         FileCopy(System.IO.Path.ChangeExtension(Vector(i), "PNG"), CartellaLavoro & "\" & System.IO.Path.GetFileNameWithoutExtension(Vector(i)) & ".PNG")
@@ -1137,7 +1144,7 @@ Module Module1
                         PNG(RasterTot).PNGNome = Vector(i)
                         PNG(RasterTot).YPNG = DecoMappa.INORD
                         PNG(RasterTot).XPNG = DecoMappa.IEST
-                        PNG(RasterTot).PNGImmagine = System.Drawing.Image.FromFile(Vector(i))
+                        PNG(RasterTot).PNGImmagine = System.Drawing.Image.FromFile(System.IO.Path.GetFullPath(Vector(i)))
                         PNG(RasterTot).ScalaPNG = DecoMappa.ScalaMappa
                         ' Frame line: north, east and scale with three decimals, e.g. 5012345.6789
                         ' becomes 5012345.679. CaricaCartellaLavoro reads these back as fields 2,
@@ -1146,8 +1153,10 @@ Module Module1
                         ' Format follows the current culture, so a comma decimal separator is
                         ' turned into a point before the text is saved.
                         TempEMP = Replace(TempEMP, ",", ".")
-                        PNG(i).EMP = TempEMP
+                        PNG(RasterTot).EMP = TempEMP
                         My.Computer.FileSystem.WriteAllText(System.IO.Path.ChangeExtension(Vector(i), "EMP"), TempEMP, False, System.Text.Encoding.ASCII)
+                        FileCopy(System.IO.Path.ChangeExtension(Vector(i), "EMP"), CartellaLavoro & "\" & System.IO.Path.GetFileNameWithoutExtension(Vector(i)) & ".EMP")
+                        FileCopy(Vector(i), CartellaLavoro & "\" & System.IO.Path.GetFileNameWithoutExtension(Vector(i)) & ".PNG")
                         RasterTot = RasterTot + 1
                     End If
 
@@ -1155,7 +1164,7 @@ Module Module1
                     FileCopy(System.IO.Path.ChangeExtension(Vector(i), "TIF"), CartellaLavoro & "\" & System.IO.Path.GetFileNameWithoutExtension(Vector(i)) & ".TIF")
 
                     TempEMP = "0|AUTOALLESTITO|0|0|0|0|0|0|0|0|" & vbCrLf & "6|INQUADRAMENTO|0|0|1||0|0|0|" & vbCrLf
-                    PNG(i).EMP = TempEMP
+                    PNG(RasterTot).EMP = TempEMP
                     ' TIF sidecars use the EMF extension and JPG sidecars use EMG, so the folder
                     ' reload does not take them for map EMP files.
                     My.Computer.FileSystem.WriteAllText(CartellaLavoro & "\" & System.IO.Path.GetFileNameWithoutExtension(Vector(i)) & ".EMF", TempEMP, False, System.Text.Encoding.ASCII)
@@ -1165,7 +1174,7 @@ Module Module1
                 Case ".JPG"
                     FileCopy(System.IO.Path.ChangeExtension(Vector(i), "JPG"), CartellaLavoro & "\" & System.IO.Path.GetFileNameWithoutExtension(Vector(i)) & ".JPG")
                     TempEMP = "0|AUTOALLESTITO|0|0|0|0|0|0|0|0|" & vbCrLf & "6|INQUADRAMENTO|0|0|1||0|0|0|" & vbCrLf
-                    PNG(i).EMP = TempEMP
+                    PNG(RasterTot).EMP = TempEMP
                     My.Computer.FileSystem.WriteAllText(CartellaLavoro & "\" & System.IO.Path.GetFileNameWithoutExtension(Vector(i)) & ".EMG", TempEMP, False, System.Text.Encoding.ASCII)
 
                     RasterTot = RasterTot + 1
@@ -1282,7 +1291,7 @@ Module Module1
         openFileDialog1.RestoreDirectory = False
         Dim percorso As String
         If openFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-            percorso = UCase(openFileDialog1.FileName)
+            percorso = openFileDialog1.FileName
             If Dir(percorso) <> "" Then
                 FileCopy(percorso, System.IO.Path.ChangeExtension(percorso, "TGK"))
             End If
@@ -1338,9 +1347,9 @@ Module Module1
         Directory.CreateDirectory(CartellaOK_Geo & "\LavoriAperti")
         ' Created, then deleted with its contents, so that extraction below starts from an empty
         ' folder.
-        Directory.CreateDirectory(CartellaOK_Geo & "\ZipUnzip")
+        Directory.CreateDirectory(CartellaOK_Geo & "\ZIPUNZIP")
         If System.IO.Directory.Exists(CartellaOK_Geo & "\ZIPUNZIP") Then
-            Directory.Delete(CartellaOK_Geo & "\zipunzip", True)
+            Directory.Delete(CartellaOK_Geo & "\ZIPUNZIP", True)
         End If
         ' Gives each opened job its own folder name, so jobs opened earlier are not overwritten.
         NumeroUnivoco()

@@ -15,7 +15,7 @@ Module Module2
         Dim Nome As Object
         ' Only the last dot-separated piece is swapped, so dots in folder names survive, e.g.
         ' "C:\a.b\prop.pdf" becomes "C:\a.b\prop.DAT".
-        Nome = Split(NomeDelFile, ".")
+        Nome = Split(NomeEstratto, ".")
         Nome(UBound(Nome)) = "DAT"
         NomePDF = Join(Nome, ".")
         Libretto = PDF_TempLibretto + PDF_Proposta
@@ -45,19 +45,19 @@ Module Module2
             ' Only the first line of each .EMP is searched, and the first matching file in listing
             ' order wins.
             If InStr(TotaleAutoAllestito, PDF_CodiceEstratto) > 0 Then
-                NomeEstratto = UCase(MyFileName)
+                NomeEstratto = MyFileName
                 Exit For
             End If
         Next
 
         ' Proposta keeps the full text from before the split.
         Proposta = PDF_Proposta
-        EMP = PDF_Proposta
+        Module1.EMP = PDF_Proposta
         Dim Splitta As Object
         ' The text before the marker becomes EMP and the text after it becomes the new proposal.
         ' Without the marker, EMP is the whole proposal and PDF_Proposta stays as it was.
-        Splitta = Split(EMP, "6|ESTRATTO DI MAPPA AGGIORNATO|")
-        EMP = Splitta(0)
+        Splitta = Split(Module1.EMP, "6|ESTRATTO DI MAPPA AGGIORNATO|")
+        Module1.EMP = Splitta(0)
         If UBound(Splitta) > 0 Then
             PDF_Proposta = Splitta(1)
             SplitProposta = Split(PDF_Proposta, vbCrLf)
@@ -66,14 +66,14 @@ Module Module2
         ' With no matching extract, the current PictureBox5 image is saved as Dioptra.PNG and used
         ' as the extract. The PNG lookup below then finds that file.
         If NomeEstratto = "" Then
-            NomeMappa = CartellaOK_Geo + "\Dioptra.PNG"
+            NomeMappa = System.IO.Path.GetFullPath(CartellaOK_Geo + "\Dioptra.PNG")
             Form1.PictureBox5.Image.Save(NomeMappa)
             NomeEstratto = NomeMappa
         End If
         Dim Nome1 As Object
         Nome1 = Split(NomeEstratto, ".")
         Nome1(UBound(Nome1)) = "PNG"
-        NomeMappa = Join(Nome1, ".")
+        NomeMappa = System.IO.Path.GetFullPath(Join(Nome1, "."))
         ' This is -1 when the PNG had to be created from PictureBox5, and 1 when it already
         ' existed.
         MancaImmagine = -1

@@ -1,0 +1,171 @@
+''' <summary>
+''' The code-behind of Form1 that the other parts lack: the start (folders, settings, the file or the
+''' mosaic of the command line), the mouse, the size, the closing, the files dropped on the form and
+''' the menu items whose handlers no file holds.
+''' </summary>
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+    ' True from the Load on: before it the form is still being built and nothing can be drawn.
+    Private Avviato As Boolean
+
+    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        CreaCartellaOK_Geo()
+        CaricaRisorsePregeo()
+        AltezzaFont = 10
+        CaricaGeo()
+        CartellaDiPartenza = CartellaOK_Geo
+        Avviato = True
+        ApriLavoroVuoto()
+        Directory.CreateDirectory(CartellaLavoro)
+        Dim Argomento As String = Trim(Replace(Command(), """", ""))
+        If Argomento <> "" AndAlso System.IO.File.Exists(Argomento) Then
+            ApriFile(Argomento)
+        ElseIf Dir(CartellaOK_Geo & "\risorse\MAPPE.TXT") <> "" Then
+            CaricaMosaico(CartellaOK_Geo & "\risorse\MAPPE.TXT")
+        Else
+            TipoFileDaCercare = 1
+            ApriFile("")
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Opens a job (.TGF) or an extract, a map or a booklet (EMP, PNG, JPG, TIF, PDF, DAT, SMP, XMP:
+    ''' ApriEstratto finds the EMP and the PNG of the same name). An empty name asks for the file.
+    ''' </summary>
+    Public Sub ApriFile(Percorso As String)
+        If UCase(System.IO.Path.GetExtension(Percorso)) = ".TGF" Then
+            NomeDelFile = Percorso
+            ApriLavoroEsistente()
+            Zoom_Tutto()
+            Exit Sub
+        End If
+        RasterTot = 0 : PuntoTot = 0 : LineaTot = 0
+        Commando = Percorso
+        ApriEstratto()
+        If NomeEstratto = "" Then Exit Sub
+        If Libretto <> "" Then
+            ' A PDF: EsplodiPDFPubblico has written its booklet and ApriEstratto has read the extract.
+            Rigenerazione()
+            PuntiEstratto = PuntoTot : LineeEstratto = LineaTot
+        ElseIf MancaImmagine = 1 Then
+            ' A map without georeference is laid at 0,0 with 1 m per pixel.
+            If DecoMappa.ScalaMappa = 0 Then DecoMappa.ScalaMappa = 1
+            NomeDelFile = NomeEstratto
+            ImportaLista(System.IO.Path.ChangeExtension(NomeEstratto, "PNG") & vbCrLf)
+        Else
+            NomeDelFile = NomeEstratto
+            CaricaEstrattoOriginale()
+            Rigenerazione()
+            PuntiEstratto = PuntoTot : LineeEstratto = LineaTot
+        End If
+        Zoom_Tutto()
+    End Sub
+
+    ''' <summary>The mosaic: each "6|INQUADRAMENTO|N|E|scale|path.PNG|" line of the list is a map.</summary>
+    Public Sub CaricaMosaico(Elenco As String)
+        RasterTot = 0 : PuntoTot = 0 : LineaTot = 0
+        For Each Riga As String In Split(My.Computer.FileSystem.ReadAllText(Elenco), vbCrLf)
+            Dim r() As String = Split(Riga, "|")
+            If UBound(r) < 5 OrElse Dir(r(5)) = "" Then Continue For
+            Dim TempEMP As String = ""
+            If Dir(System.IO.Path.ChangeExtension(r(5), "EMP")) <> "" Then TempEMP = My.Computer.FileSystem.ReadAllText(System.IO.Path.ChangeExtension(r(5), "EMP"))
+            AggiungiRaster(r(5), Val(r(3)), Val(r(2)), Val(r(4)), TempEMP)
+            PNG(RasterTot - 1).PNGImmagine = Image.FromFile(r(5))
+            PNG(RasterTot - 1).Base = PNG(RasterTot - 1).PNGImmagine.Width
+            PNG(RasterTot - 1).Altezza = PNG(RasterTot - 1).PNGImmagine.Height
+        Next
+        NomeDelFile = Elenco
+        RigeneraTutto()
+        Zoom_Tutto()
+    End Sub
+
+    Private Sub PictureBox1_MouseMove(sender As Object, e As MouseEventArgs) Handles PictureBox1.MouseMove
+        ' Dynamic pan with the middle or the right button held: the point under the cursor follows it.
+        If e.Button = MouseButtons.Middle Or e.Button = MouseButtons.Right Then
+            CentroX = CentroX - (e.X / Scala - MouseDiffX)
+            CentroY = CentroY + (e.Y / Scala - MouseDiffY)
+            Ridisegna2()
+        End If
+        MouseDiffX = e.X / Scala
+        MouseDiffY = e.Y / Scala
+        ToolStripStatusLabel1.Text = "E = " & Replace(Format(CentroX + e.X / Scala, "0.000"), ",", ".")
+        ToolStripStatusLabel2.Text = "N = " & Replace(Format(CentroY - e.Y / Scala, "0.000"), ",", ".")
+        ToolStripStatusLabel3.Text = "Scala = " & Replace(Format(Scala, "0.0000"), ",", ".")
+    End Sub
+
+    Private Sub PictureBox1_MouseUp(sender As Object, e As MouseEventArgs) Handles PictureBox1.MouseUp
+        ToolStripStatusLabel4.Text = If(Comando_Disegno = 0, "", Replace(Label1.Text, vbCrLf, " - "))
+    End Sub
+
+    Private Sub Form1_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
+        If Avviato And WindowState <> FormWindowState.Minimized And PictureBox1.Width > 0 And PictureBox1.Height > 0 Then Ridisegna2()
+    End Sub
+
+    Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+        SalvaModificheEstratto()
+        SalvaGeo()
+    End Sub
+
+    Private Sub Form1_DragEnter(sender As Object, e As DragEventArgs) Handles MyBase.DragEnter
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then e.Effect = DragDropEffects.Copy
+    End Sub
+
+    Private Sub Form1_DragDrop(sender As Object, e As DragEventArgs) Handles MyBase.DragDrop
+        Dim Files() As String = e.Data.GetData(DataFormats.FileDrop)
+        If Files IsNot Nothing AndAlso Files.Length > 0 Then ApriFile(Files(0))
+    End Sub
+
+    ''' <summary>Centres the view on the point whose name the user gives.</summary>
+    Private Sub ToolStripButton14_Click(sender As Object, e As EventArgs) Handles ToolStripButton14.Click, CentraSuPuntoToolStripMenuItem.Click
+        Dim Nome As String = Trim(InputBox("Nome del Punto:", "Centra su Punto"))
+        If Nome = "" Then Exit Sub
+        For i As Integer = 0 To PuntoTot - 1
+            If UCase(Punto(i).Nome) = UCase(Nome) And Punto(i).Codice <> "KILL" Then
+                CentroX = Punto(i).X1 - PictureBox1.Width / Scala / 2
+                CentroY = Punto(i).Y1 + PictureBox1.Height / Scala / 2
+                Ridisegna2()
+                Exit Sub
+            End If
+        Next
+        MsgBox("Punto " & Nome & " non trovato!")
+    End Sub
+
+    Private Sub ToolStripButton19_Click(sender As Object, e As EventArgs) Handles ToolStripButton19.Click, ToolStripMenuItem18.Click
+        If RasterTot > 0 Then LimitiImmagine(Math.Max(RasterSelezionato, 0))
+    End Sub
+
+    Private Sub ToolStripMenuItem24_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem24.Click
+        ComandoTAG = "INFO_AREA"
+        EseguiComandoTAG()
+    End Sub
+
+    Private Sub ToolStripMenuItem25_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem25.Click
+        InfoAree()
+    End Sub
+
+    Private Sub VerificaStrutturaEstrattoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles VerificaStrutturaEstrattoToolStripMenuItem.Click
+        VerificaStrutturaEstratto()
+    End Sub
+
+    ''' <summary>Rigenera: rebuilds the drawing from the extract as edited, keeping the survey points.</summary>
+    Private Sub ToolStripButton15_Click(sender As Object, e As EventArgs) Handles ToolStripButton15.Click
+        SalvaPuntiELinee()
+        PuntoTot = 0 : LineaTot = 0
+        Rigenerazione()
+        Dim Raster As Integer = RasterTot
+        RasterTot = 0
+        RigeneraTutto()
+        RasterTot = Raster
+        Ridisegna2()
+    End Sub
+
+    Private Sub SchermoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SchermoToolStripMenuItem.Click
+        ScattaUnaFoto()
+    End Sub
+
+    Private Sub ToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem3.Click
+        TornaAGeomappa()
+        Close()
+    End Sub
+End Class

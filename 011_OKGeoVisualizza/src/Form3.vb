@@ -1,0 +1,33 @@
+''' <summary>
+''' The name of the contour just closed (StringaPubblica; a "+" in it marks a building): OK places
+''' the name and writes the ring (CalcolaPosizioneNomeParticella), then redraws.
+''' </summary>
+Public Class Form3
+    Inherits System.Windows.Forms.Form
+    Friend WithEvents TextBox1 As New TextBox With {.Location = New Point(10, 30), .Width = 200}
+    Friend WithEvents Button1 As New Button With {.Text = "OK", .Location = New Point(10, 60)}
+    Friend WithEvents Button2 As New Button With {.Text = "Annulla", .Location = New Point(95, 60)}
+
+    Public Sub New()
+        Text = "Nome Particella/Fabbricato"
+        ClientSize = New Size(225, 95)
+        FormBorderStyle = FormBorderStyle.FixedDialog
+        Controls.Add(New Label With {.Text = "Nome (+ = Fabbricato)", .Location = New Point(10, 8), .AutoSize = True})
+        Controls.AddRange({TextBox1, Button1, Button2})
+        AcceptButton = Button1
+        CancelButton = Button2
+    End Sub
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        StringaPubblica = Trim(TextBox1.Text)
+        If StringaPubblica = "" Then Exit Sub
+        CalcolaPosizioneNomeParticella()
+        Close()
+        Ridisegna2()
+    End Sub
+
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        NumeroAnteprimaContorno = 0
+        Close()
+    End Sub
+End Class
