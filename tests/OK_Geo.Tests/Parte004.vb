@@ -59,6 +59,46 @@ Public Class Parte004
         End Try
     End Sub
 
+    ' Started from the Desktop folder: a message, then the program ends.
+    <Fact>
+    Public Sub AvvioDalDesktopRifiutato()
+        Prepara()
+        Dim Desktop = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
+        Directory.CreateDirectory(Desktop)
+        File.Copy(Path.Combine(Radice(), "bin", "Elab2DXF.exe"), Path.Combine(Desktop, "Elab2DXF.exe"), True)
+        Using Programma As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Desktop, "Elab2DXF.exe") & """") With {.UseShellExecute = False})
+            Dim Finestra As String = ""
+            For Attesa As Integer = 1 To 100
+                Using Ricerca As Process = Process.Start(New ProcessStartInfo("xdotool", "search --name ^Elab2DXF$") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                    Finestra = Ricerca.StandardOutput.ReadToEnd().Trim()
+                End Using
+                If Finestra <> "" Then Exit For
+                Threading.Thread.Sleep(200)
+            Next
+            Assert.NotEqual("", Finestra)
+            Threading.Thread.Sleep(500)
+            Process.Start("xdotool", "key --window " & Finestra.Split()(0) & " Return").WaitForExit()
+            Assert.True(Programma.WaitForExit(20000))
+        End Using
+        Assert.False(Directory.Exists(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "OK_GEO", "risorse")))
+    End Sub
+
+    ' "OUTDXF<libretto>" on the command line: the DXF of the libretto is written at the start.
+    <Fact>
+    Public Sub AvvioConOUTDXF()
+        Prepara()
+        Dim Dat = Path.ChangeExtension(Lavoro(), "DAT")
+        File.Delete(Path.ChangeExtension(Dat, "DXF"))
+        Using Programma As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Radice(), "bin", "Elab2DXF.exe") & """ OUTDXF" & Dat) With {.UseShellExecute = False})
+            For Attesa As Integer = 1 To 100
+                If File.Exists(Path.ChangeExtension(Dat, "DXF")) Then Exit For
+                Threading.Thread.Sleep(200)
+            Next
+            Programma.Kill()
+        End Using
+        Assert.Contains("LIBRETTO", File.ReadAllText(Path.ChangeExtension(Dat, "DXF")))
+    End Sub
+
     <Fact>
     Public Sub XYZConLibrettoInAll2All()
         Dim F = Elab()
