@@ -561,7 +561,7 @@ Public Class Form1
                     NomeFileTaf = DrivePregeoProg & "\FIDUCIAL\DATI\" & Comune & ".TAF"
                     Dim objWriter As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(NomeFileTaf, False, System.Text.Encoding.ASCII)
                     For B = 0 To Codice
-                        objWriter.WriteLine(ListaTaf(B))
+                        objWriter.Write(ListaTaf(B) & vbCrLf)
                     Next B
                     objWriter.Close()
                     ListaTaf.Clear()
@@ -576,7 +576,7 @@ Public Class Form1
             If ListaTaf.Count > 0 And Len(Piccolo) > 5 Then
                 Dim objWriterUltimo As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(DrivePregeoProg & "\FIDUCIAL\DATI\" & Comune & ".TAF", False, System.Text.Encoding.ASCII)
                 For B = 0 To ListaTaf.Count - 1
-                    objWriterUltimo.WriteLine(ListaTaf(B))
+                    objWriterUltimo.Write(ListaTaf(B) & vbCrLf)
                 Next B
                 objWriterUltimo.Close()
                 ListBox8.Items.Add(Comune)

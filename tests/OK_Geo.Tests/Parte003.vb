@@ -81,7 +81,7 @@ Public Class Parte003
         Assert.Equal("Distanze=" & F.Label10.Text, F.ListBox3.Items(0))
         ' Dividi per Comune: a TAF per comune and the readable misurate.
         Assert.Equal({"H501", "M297"}, F.ListBox8.Items.Cast(Of String))
-        Assert.Equal(36, File.ReadAllLines(Pregeo("FIDUCIAL/DATI/H501.TAF")).Length)
+        Assert.Equal(36 * 252, New FileInfo(Pregeo("FIDUCIAL/DATI/H501.TAF")).Length)
         Assert.Equal(250, File.ReadAllLines(Pregeo("FIDUCIAL/DATI/M297.TAF"))(17).Length)
         Assert.Equal({"RM.DDD"}, F.ListBox9.Items.Cast(Of String))
         Assert.Contains(" Media = ", File.ReadAllText(Pregeo("FIDUCIAL/DATI/RM.DDD")))
