@@ -30,6 +30,11 @@ Public Module Banco
     ''' fresh temporary folder), the Pregeo stand-in copied to HOME/Pregeo and named in
     ''' OK_GeoPregeo.TXT, the stand-in programs of stubs/bin on PATH, their log emptied.</summary>
     Public Function Prepara(Optional ConPregeo As Boolean = True) As String
+        ' Windows left open by an earlier test go first (Dispose raises no Closing), so that none
+        ' of them writes into the new data folder.
+        For Each Aperta As Form In Application.OpenForms.Cast(Of Form).ToList()
+            Aperta.Dispose()
+        Next
         Dim Casa As String = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
         Assert.True(Casa.StartsWith(Path.GetTempPath().TrimEnd("/"c)), "HOME must be a temporary folder: " & Casa)
         For Each Cartella As String In {"OK_GEO", "Pregeo"}
