@@ -56,7 +56,7 @@ Public Class EsploraVisure
             FileRemoto = ListBox2.Items(ListBox2.SelectedIndex)
             ' Archive entries are bare file names while imported entries are full paths, so a name
             ' with no backslash is resolved inside ARCHIVI\XML.
-            If InStr(FileRemoto, "\") = 0 Then FileRemoto = CartellaOK_Geo & "\ARCHIVI\XML\" & FileRemoto
+            If InStr(FileRemoto, "\") = 0 And InStr(FileRemoto, "/") = 0 Then FileRemoto = CartellaOK_Geo & "\ARCHIVI\XML\" & FileRemoto
             LetturaXML(FileRemoto)
 
             ListBox1.Items.Add("📄 Titolo Visura: " & .TitoloDiVisura)
@@ -102,7 +102,7 @@ Public Class EsploraVisure
             For r = 0 To ListBox1.Items.Count - 1
                 ' Each line is expected to hold a colon; only the text up to a second colon is
                 ' kept as the value.
-                b = Split(ListBox1.Items(r), ":")
+                b = Split(ListBox1.Items(r), ":", 2)
                 a = a & Trim(b(0)) & vbTab & Trim(b(1)) & vbCrLf
             Next
             TextBox2.Text = a
@@ -159,7 +159,7 @@ Public Class EsploraVisure
         FileRemoto = ListBox2.Items(ListBox2.SelectedIndex)
 
         ' A bare name came from the archive folder, so there is nothing to copy.
-        If InStr(FileRemoto, "\") = 0 Then
+        If InStr(FileRemoto, "\") = 0 And InStr(FileRemoto, "/") = 0 Then
             MsgBox("Visura già in Archivio!")
             Exit Sub
         End If
@@ -167,7 +167,7 @@ Public Class EsploraVisure
         With Mappale
             ' E.g. title "T", province "MI", comune "F205", foglio "12", particella "345", data
             ' "D" give "T_MI_F205_12_345_D.XML".
-            G = .TitoloVisura & "_" & .SiglaProvincia & "_" & .CodiceComune & "_" & .Foglio & "_" & .NomeParticella & "_" & .Data & ".XML"
+            G = .TitoloDiVisura & "_" & .SiglaProvincia & "_" & .CodiceComune & "_" & .Foglio & "_" & .NomeParticella & "_" & .VisuraData & ".XML"
         End With
         Directory.CreateDirectory(CartellaOK_Geo & "\ARCHIVI\XML")
         'Copia la visura in archivio
@@ -198,7 +198,7 @@ Public Class EsploraVisure
         Dim l As Integer
         For l = 0 To ListBox1.Items.Count - 1
             a = ListBox1.Items(l)
-            b = Split(a, ":")
+            b = Split(a, ":", 2)
             ' Values are joined by tabs, trailing tab included, so a paste into a spreadsheet
             ' fills a single row.
             T = T & Trim(b(1)) & vbTab
@@ -211,7 +211,7 @@ Public Class EsploraVisure
         Dim OFD As New OpenFileDialog, K As Integer, XML As String, R
         Dim PR As Process
 
-        Directory.CreateDirectory("C:\P7M")
+        Directory.CreateDirectory(CartellaOK_Geo & "\P7M")
         Directory.CreateDirectory(CartellaOK_Geo & "\ARCHIVI\CXF")
 
         With OFD
@@ -226,20 +226,20 @@ Public Class EsploraVisure
                 For K = 0 To UBound(R)
                     FileRemoto = R(K)
                     'Copia tutti i file in C:\P7M
-                    If InStr(UCase(FileRemoto), "C:\P7M\") = 0 Then
-                        FileCopy(FileRemoto, "C:\P7M\" & Path.GetFileName(FileRemoto))
+                    If InStr(UCase(FileRemoto), UCase(CartellaOK_Geo & "\P7M\")) = 0 Then
+                        FileCopy(FileRemoto, CartellaOK_Geo & "\P7M\" & Path.GetFileName(FileRemoto))
                     Else
                         MsgBox("Impossibile copiare i file su se stessi!")
                     End If
                 Next
                 If Dir(Application.StartupPath & "\P7m_XML.exe") <> "" Then
-                    FileCopy(Application.StartupPath & "\P7m_XML.exe", "c:\p7m\P7m_XML.exe")
+                    FileCopy(Application.StartupPath & "\P7m_XML.exe", CartellaOK_Geo & "\P7M\P7m_XML.exe")
                     ' The helper is copied beside the p7m files and the form waits for it to exit,
                     ' so the XML files it leaves in C:\P7M exist before the folder is scanned.
-                    PR = Process.Start("c:\p7m\P7m_XML.exe")
+                    PR = Process.Start(CartellaOK_Geo & "\P7M\P7m_XML.exe")
                     PR.WaitForExit()
                     ' Legge il percorso file di tutti i file XML
-                    For Each percorsofile In My.Computer.FileSystem.GetFiles("c:\p7m\")
+                    For Each percorsofile In My.Computer.FileSystem.GetFiles(CartellaOK_Geo & "\P7M\")
                         If IO.Path.GetExtension(UCase(percorsofile)) = ".XML" Then
                             XML = XML & percorsofile & vbCrLf
                         End If
@@ -247,7 +247,7 @@ Public Class EsploraVisure
                 Else
                     MsgBox("Il file " & vbCrLf & Application.StartupPath & "\P7m_XML.exe" & vbCrLf & "NON è stato trovato!")
                 End If
-                ChDir("C:\")
+                ChDir(CartellaOK_Geo)
                 ListBox2.Items.Clear()
                 R = Split(XML, vbCrLf)
                 ' Every path was followed by vbCrLf, so the empty last piece is skipped; with no

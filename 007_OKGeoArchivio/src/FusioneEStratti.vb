@@ -8,7 +8,7 @@ Public Class FusioneEStratti
             Dim vettore As Object
             Dim stringa As String
             stringa = UCase(FileF)
-            vettore = Split(stringa, "\")
+            vettore = Split(stringa, IO.Path.DirectorySeparatorChar)
             ' The last path segment is the folder name, shown in capitals.
             ListBox1.Items.Add(vettore(UBound(vettore)))
         Next
@@ -21,7 +21,7 @@ Public Class FusioneEStratti
         ListBox2.Items.Clear()
         For Each FileF As String In My.Computer.FileSystem.GetFiles(CartellaOK_Geo & "\ARCHIVI\FUSIONI\" & ListBox1.Items(ListBox1.SelectedIndex) & "\")
             stringa = UCase(FileF)
-            vettore = Split(stringa, "\")
+            vettore = Split(stringa, IO.Path.DirectorySeparatorChar)
             ListBox2.Items.Add(vettore(UBound(vettore)))
         Next
         TextBox1.Visible = False
@@ -43,9 +43,9 @@ Public Class FusioneEStratti
         ListBox3.Visible = False
         ' The segment after the first dot of the upper-cased name picks the preview, so PNG shows
         ' an image, EMP, TXT and DAT show lines, and DXF opens externally.
-        Select Case vettore(1)
+        Select Case vettore(UBound(vettore))
             Case "PNG"
-                PictureBox1.Image = Image.FromFile(stringa)
+                PictureBox1.Image = Image.FromFile(Replace(stringa, "\", "/"))
                 PictureBox1.Visible = True
                 ' PictureBox1 is laid out beyond the client width, so it is moved over the text
                 ' area to be seen.
@@ -72,7 +72,7 @@ Public Class FusioneEStratti
                     ListBox3.Items.Add(vettore(cnt))
                 Next cnt
             Case "DXF"
-                Process.Start(stringa)
+                Process.Start("xdg-open", """" & stringa & """")
         End Select
     End Sub
 
@@ -86,7 +86,7 @@ Public Class FusioneEStratti
 
     Private Sub ListBox3_Click(sender As Object, e As EventArgs) Handles ListBox3.Click
         Dim apri As Process
-        apri = Process.Start("NOTEPAD.EXE", TextBox1.Text)
+        apri = Process.Start("NOTEPAD.EXE", """" & TextBox1.Text & """")
     End Sub
 
     Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
@@ -98,7 +98,7 @@ Public Class FusioneEStratti
         ' X.PNG becomes X.EMP.
         vettore(UBound(vettore)) = "EMP"
         stringa = Join(vettore, ".")
-        Process.Start(Application.StartupPath & "\ok_geovisualizza.exe", stringa)
+        Process.Start(Application.StartupPath & "\OK_GeoVisualizza.exe", """" & stringa & """")
     End Sub
 
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
@@ -106,7 +106,7 @@ Public Class FusioneEStratti
             MsgBox("Seleziona una cartella!")
             Exit Sub
         End If
-        Process.Start(CartellaOK_Geo & "\ARCHIVI\FUSIONI\" & ListBox1.Items(ListBox1.SelectedIndex) & "\")
+        Process.Start("xdg-open", """" & CartellaOK_Geo & "\ARCHIVI\FUSIONI\" & ListBox1.Items(ListBox1.SelectedIndex) & """")
     End Sub
 
     Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
@@ -119,7 +119,7 @@ Public Class FusioneEStratti
         ' files do nothing.
         If nomeF = "MAPPE.TXT" Then
             FileCopy(CartellaOK_Geo & "\ARCHIVI\FUSIONI\" & ListBox1.Items(ListBox1.SelectedIndex) & "\" & nomeF, CartellaOK_Geo & "\risorse\MAPPE.TXT")
-            Process.Start(Application.StartupPath & "\ok_geovisualizza.exe")
+            Process.Start(Application.StartupPath & "\OK_GeoVisualizza.exe")
         End If
     End Sub
 

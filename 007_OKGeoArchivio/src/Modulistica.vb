@@ -43,7 +43,7 @@ Public Class Modulistica
             ' A name without a dot splits into one piece, the whole name, so only a file named
             ' exactly PDF passes.
             If B(UBound(B)) = "PDF" Then
-                B = Split(A, "\")
+                B = Split(A, IO.Path.DirectorySeparatorChar)
                 ' Only the bare name is stored; every handler rebuilds the full path by prefixing
                 ' the folder.
                 Me.ListBox1.Items.Add(B(UBound(B)))
@@ -64,7 +64,7 @@ Public Class Modulistica
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         Dim dir As String = DrivePregeoProg & "\fiducial\modulistica"
         Dim prc As Process
-        prc = System.Diagnostics.Process.Start(dir)
+        prc = System.Diagnostics.Process.Start("xdg-open", """" & dir & """")
 
     End Sub
 
@@ -95,7 +95,7 @@ Public Class Modulistica
         If ListBox1.SelectedIndex < 0 Then Exit Sub
 
         Dim PdfFile As String = DrivePregeoProg & "\fiducial\modulistica\" & ListBox1.Items(ListBox1.SelectedIndex)
-        Process.Start(PdfFile)
+        Process.Start("xdg-open", """" & PdfFile & """")
 
     End Sub
 
@@ -111,7 +111,7 @@ Public Class Modulistica
         End If
         ' With ASCII encoding, characters outside ASCII are written as '?'.
         My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\temp\Libretto.TXT", PDF_TempLibretto + PDF_Proposta, False, System.Text.Encoding.ASCII)
-        Dim myProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start("NOTEPAD.EXE", CartellaOK_Geo & "\temp\libretto.TXT")
+        Dim myProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start("NOTEPAD.EXE", """" & CartellaOK_Geo & "\temp\Libretto.TXT""")
         Exit Sub
 
     End Sub
@@ -148,7 +148,7 @@ Public Class Modulistica
         OpenFileDialog1.RestoreDirectory = False
         If OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             Me.Refresh()
-            A = UCase(OpenFileDialog1.FileName)
+            A = OpenFileDialog1.FileName
 
 
             PDF_Modulistica = My.Computer.FileSystem.ReadAllText(A)
@@ -159,7 +159,7 @@ Public Class Modulistica
             End If
 
             Dim B
-            B = Split(A, "\")
+            B = Split(UCase(A), IO.Path.DirectorySeparatorChar)
             FileCopy(A, DrivePregeoProg & "\fiducial\modulistica\" & B(UBound(B)))
 
         End If
@@ -191,7 +191,7 @@ Public Class Modulistica
             FileName = CType(e.Data.GetData(DataFormats.FileDrop), Array).GetValue(0).ToString
 
             Dim A As String
-            A = UCase(Replace(FileName, """", ""))
+            A = Replace(FileName, """", "")
 
 
             Dim B
@@ -199,7 +199,7 @@ Public Class Modulistica
 
             Dim i As Long
 
-            If B(UBound(B)) = "PDF" Then
+            If UCase(B(UBound(B))) = "PDF" Then
                 PDF_Modulistica = My.Computer.FileSystem.ReadAllText(A)
                 EsplodiPDFPubblicoPregeo()
                 If PDF_TempLibretto = "" Then
@@ -213,7 +213,7 @@ Public Class Modulistica
                     Exit Sub
                 End If
 
-                B = Split(A, "\")
+                B = Split(UCase(A), IO.Path.DirectorySeparatorChar)
                 FileCopy(A, DrivePregeoProg & "\fiducial\modulistica\" & B(UBound(B)))
                 AggiornaElencoFile()
                 A = B(UBound(B))
@@ -261,7 +261,7 @@ Public Class Modulistica
         Contenuto = PDF_TempLibretto + PDF_Proposta
         My.Computer.FileSystem.WriteAllText(FileName, Contenuto, False, System.Text.Encoding.ASCII)
 
-        Dim myProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start(Application.StartupPath & "\ok_geovisualizza.exe", FileName)
+        Dim myProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start(Application.StartupPath & "\OK_GeoVisualizza.exe", """" & FileName & """")
 
         Exit Sub
 
@@ -275,7 +275,7 @@ Public Class Modulistica
 
 
         ' The PDF path itself is passed; no DAT file is written here.
-        Dim myProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start(Application.StartupPath & "\" & "ok_geomappa.exe", FileName)
+        Dim myProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start(Application.StartupPath & "\" & "OK_GeoMappa.exe", """" & FileName & """")
 
 
     End Sub

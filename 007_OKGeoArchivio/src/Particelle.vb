@@ -1,6 +1,6 @@
 Imports System.IO
 Public Class Particelle
-    Public CartellaParticelle As String = CartellaOK_Geo & "\archivi\Particelle\"
+    Public CartellaParticelle As String = CartellaOK_Geo & "\ARCHIVI\Particelle\"
     Private Sub Particelle_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ' This does nothing when the folder exists. It ensures that GetFiles in SoloParticelle
@@ -81,9 +81,9 @@ Public Class Particelle
         ListBox1.Items.Clear()
         ListBox2.Items.Clear()
         For Each foundFile As String In My.Computer.FileSystem.GetFiles(CartellaParticelle)
-            If InStr(UCase(foundFile), ".TXT") > 0 And InStr(foundFile, "\PARTICELLE-") > 0 Then
+            If InStr(UCase(foundFile), ".TXT") > 0 And InStr(foundFile, IO.Path.DirectorySeparatorChar & "PARTICELLE-") > 0 Then
                 Dim S, T
-                S = Split(foundFile, "\")
+                S = Split(foundFile, IO.Path.DirectorySeparatorChar)
                 ' Files of 10 bytes or less are not listed. Only the name is stored, and the full
                 ' path is rebuilt from CartellaParticelle when a file is read.
                 If FileLen(foundFile) > 10 Then ListBox1.Items.Add(S(UBound(S)))
@@ -121,7 +121,7 @@ Public Class Particelle
 
         Dim proc As Process
 
-        proc = Process.Start(CartellaParticelle)
+        proc = Process.Start("xdg-open", """" & CartellaParticelle.TrimEnd("\"c) & """")
     End Sub
 
     Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs)
@@ -170,7 +170,7 @@ Public Class Particelle
         Clipboard.SetText(ArchivioDitte)
         My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\temp\particelle.TXT", ArchivioDitte, False, System.Text.Encoding.ASCII)
         Dim proc As Process
-        proc = Process.Start("NOTEPAD.EXE", CartellaOK_Geo & "\temp\particelle.TXT")
+        proc = Process.Start("NOTEPAD.EXE", """" & CartellaOK_Geo & "\temp\particelle.TXT""")
         ' The form stays blocked until Notepad is closed.
         proc.WaitForExit()
 
@@ -231,7 +231,7 @@ Public Class Particelle
     End Sub
 
     Private Sub ToolStripButton7_Click(sender As Object, e As EventArgs) Handles ToolStripButton7.Click
-        IO.Directory.CreateDirectory("C:\P7M")
+        IO.Directory.CreateDirectory(CartellaOK_Geo & "\P7M")
         IO.Directory.CreateDirectory(CartellaOK_Geo & "\ARCHIVI\CXF")
         Dim openFileDialog1 As New OpenFileDialog()
         Dim x
@@ -255,22 +255,22 @@ Public Class Particelle
             For w = 0 To UBound(ListaTy)
                 FileRemoto = ListaTy(w)
                 ' A file already inside C:\P7M would be copied onto itself, so it is skipped.
-                If InStr(UCase(FileRemoto), "C:\P7M\") > 0 Then
+                If InStr(UCase(FileRemoto), UCase(CartellaOK_Geo & "\P7M\")) > 0 Then
                     MsgBox("Impossibile copiare i file su se stessi!")
                 Else
-                    FileCopy(FileRemoto, "C:\P7M\" & Path.GetFileName(FileRemoto))
+                    FileCopy(FileRemoto, CartellaOK_Geo & "\P7M\" & Path.GetFileName(FileRemoto))
                 End If
             Next w
 
             If Dir(Application.StartupPath & "\P7m_XML.exe") <> "" Then
-                FileCopy(Application.StartupPath & "\P7m_XML.exe", "c:\p7m\P7m_XML.exe")
+                FileCopy(Application.StartupPath & "\P7m_XML.exe", CartellaOK_Geo & "\P7M\P7m_XML.exe")
 
                 Dim processx As Process
-                processx = Process.Start("c:\p7m\P7m_XML.exe")
+                processx = Process.Start(CartellaOK_Geo & "\P7M\P7m_XML.exe")
                 processx.WaitForExit()
                 ' Every .XML file in C:\P7M is imported, including files left there by earlier
                 ' runs, not only those from this selection.
-                For Each foundFile As String In My.Computer.FileSystem.GetFiles("c:\p7m\")
+                For Each foundFile As String In My.Computer.FileSystem.GetFiles(CartellaOK_Geo & "\P7M\")
 
                     If IO.Path.GetExtension(UCase(foundFile)) = ".XML" Then
                         DatoXML &= foundFile & vbCrLf
@@ -280,7 +280,7 @@ Public Class Particelle
                 MsgBox("Il file " & vbCrLf & Application.StartupPath & "\P7m_XML.exe" & vbCrLf & "NON è stato trovato!")
             End If
 
-            ChDir("C:\")
+            ChDir(CartellaOK_Geo)
 
         End If
 
@@ -303,7 +303,7 @@ Public Class Particelle
     End Sub
 
     Private Sub Particelle_HelpButtonClicked(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.HelpButtonClicked
-        System.Diagnostics.Process.Start("https://www.geoguida.example/guida/16_OK_GeoArchivio_Particelle.pdf")
+        System.Diagnostics.Process.Start("xdg-open", "https://www.geoguida.example/guida/16_OK_GeoArchivio_Particelle.pdf")
     End Sub
 
     Private Sub Particelle_DragLeave(sender As Object, e As EventArgs) Handles Me.DragLeave

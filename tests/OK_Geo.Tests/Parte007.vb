@@ -1,0 +1,143 @@
+Public Class Parte007
+    ''' <summary>Shows OK_GeoArchivio's start window (which sets up OK_GEO and Pregeo); returns OK_GEO.</summary>
+    Private Shared Function Avvia() As String
+        Prepara()
+        Mostra(New OK_GeoArchivio.Avvio)
+        Return OK_GeoArchivio.OK_Geo.CartellaOK_Geo
+    End Function
+
+    Private Shared Function Dati(Nome As String) As String
+        Return Path.Combine(Radice(), "tests", "OK_Geo.Tests", "dati", "007", Nome)
+    End Function
+
+    Private Shared Sub Clic(Controllo As Object, Optional Evento As String = "OnClick", Optional Argomento As EventArgs = Nothing)
+        Controllo.GetType().GetMethod(Evento, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Controllo, {If(Argomento, EventArgs.Empty)})
+    End Sub
+
+    ''' <summary>Runs the Shared Sub Lavoro of this class in its own process, from a folder that holds
+    ''' OK_GeoArchivio, its stand-ins and, as OK_GeoVisualizza.exe and OK_GeoMappa.exe, the stand-in
+    ''' that notes its start (the programs started from Application.StartupPath).</summary>
+    Private Sub NelFiglio(Lavoro As String)
+        Dim Cartella = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "figlio007")
+        Directory.CreateDirectory(Cartella)
+        For Each Programma In {"bin/OK_GeoArchivio.exe", "bin/P7m_XML.exe", "tests/Figlio/bin/Figlio.exe", "stubs/bin/programma"}
+            File.Copy(Path.Combine(Radice(), Programma), Path.Combine(Cartella, Path.GetFileName(Programma)), True)
+        Next
+        For Each Finto In {"OK_GeoVisualizza.exe", "OK_GeoMappa.exe"}
+            File.Copy(Path.Combine(Cartella, "programma"), Path.Combine(Cartella, Finto), True)
+            Process.Start("chmod", "+x " & Path.Combine(Cartella, Finto)).WaitForExit()
+        Next
+        Dim Avvio As New ProcessStartInfo("mono", Path.Combine(Cartella, "Figlio.exe") & " " & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "OK_Geo.Tests.dll") & " Prove.Parte007 " & Lavoro) With {.UseShellExecute = False, .RedirectStandardError = True}
+        Using Figlio As Process = Process.Start(Avvio)
+            Dim Errori As String = Figlio.StandardError.ReadToEnd()
+            Figlio.WaitForExit()
+            Assert.True(Figlio.ExitCode = 0, Errori)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AvvioApreLeQuattroFinestre()
+        Avvia()
+        Dim A = Application.OpenForms.OfType(Of OK_GeoArchivio.Avvio).Last()
+        For Each Pulsante In {A.Button1, A.Button2, A.Button3, A.Button4}
+            Pulsante.PerformClick()
+        Next
+        Attendi(300)
+        For Each Nome In {"EsploraVisure", "FusioneEStratti", "Modulistica", "Particelle"}
+            Assert.NotNull(Application.OpenForms(Nome))
+            Application.OpenForms(Nome).Close()
+        Next
+        Attendi(300)
+        Assert.True(A.Visible)
+        A.Close()
+    End Sub
+
+    <Fact>
+    Public Sub VisuraImportataNelleTreVisteArchiviataECopiata()
+        Dim Cartella = Avvia()
+        Dim F As New OK_GeoArchivio.EsploraVisure
+        Mostra(F)
+        FileScelti.Enqueue(Dati("VISURA.XML"))
+        F.ToolStripButton3.PerformClick()
+        F.ListBox2.SelectedIndex = 0
+        Assert.Contains("Ora:  10:25:30", F.ListBox1.Items.Cast(Of String))
+        Assert.Contains("BIANCHI ANNA: BNCNNA82B41F205Y, Proprieta per 1/2", F.ListBox1.Items.Cast(Of String))
+        Assert.Contains("Ora" & vbTab & "10:25:30" & vbCrLf, F.TextBox2.Text)
+        F.RadioButton3.Checked = True
+        Assert.True(F.TextBox2.Visible And Not F.ListBox1.Visible)
+        F.ToolStripButton1.PerformClick()
+        Assert.True(File.Exists(Cartella & "/ARCHIVI/XML/Visura per immobile_MI_F205_12_345_2026-12-15.XML"))
+        F.ToolStripButton6.PerformClick()
+        Assert.StartsWith("Visura per immobile" & vbTab & "2026-12-15" & vbTab & "10:25:30" & vbTab, Clipboard.GetText())
+        F.ToolStripButton2.PerformClick()
+        Assert.Equal({"Visura per immobile_MI_F205_12_345_2026-12-15.XML"}, F.ListBox2.Items.Cast(Of String))
+        F.ListBox2.SelectedIndex = 0
+        Assert.Contains("Particella:    345", F.ListBox1.Items.Cast(Of String))
+        F.ToolStripButton1.PerformClick()
+        Assert.Contains("Visura già in Archivio!", Messaggi)
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub VisureDaP7m()
+        NelFiglio("LavoroVisureDaP7m")
+    End Sub
+
+    Public Shared Sub LavoroVisureDaP7m()
+        Dim Cartella = Avvia()
+        Dim F As New OK_GeoArchivio.EsploraVisure
+        Mostra(F)
+        FileScelti.Enqueue(Dati("VISURA346.xml.p7m"))
+        F.ToolStripButton5.PerformClick()
+        Assert.Equal({"Visura storica_MI_F205_12_346_2026-12-15.XML"}, F.ListBox2.Items.Cast(Of String))
+        Dim P As New OK_GeoArchivio.Particelle
+        Mostra(P)
+        File.Delete(Cartella & "/ARCHIVI/Particelle/PARTICELLE-12-F205.txt")
+        FileScelti.Enqueue(Dati("VISURA346.xml.p7m"))
+        P.ToolStripButton7.PerformClick()
+        Assert.Equal({"PARTICELLE-12-F205.txt"}, P.ListBox1.Items.Cast(Of String))
+        Assert.StartsWith("MILANO|12|346|SEMINATIVO|2|1020|VERDI LUCA, VRDLCU70C10F205Z, Proprieta per 1/2|" & vbCrLf & "MILANO|12|346|", File.ReadAllText(Cartella & "/ARCHIVI/Particelle/PARTICELLE-12-F205.txt"))
+    End Sub
+
+    <Fact>
+    Public Sub FusioniAnteprimeEProgrammi()
+        NelFiglio("LavoroFusioni")
+    End Sub
+
+    Public Shared Sub LavoroFusioni()
+        Dim Cartella = Avvia()
+        Dim Fusione = Cartella & "/ARCHIVI/FUSIONI/F1/"
+        Directory.CreateDirectory(Fusione)
+        Using Immagine As New Drawing.Bitmap(20, 20), Uscita = File.Create(Fusione & "MAPPA.1.PNG")
+            Immagine.Save(Uscita, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        File.WriteAllText(Fusione & "MAPPA.1.EMP", "0|01022026|AB123/2026|00120|F205|" & vbCrLf & "6|PARTICELLA|345|" & vbCrLf)
+        File.WriteAllText(Fusione & "MAPPE.TXT", "6|INQUADRAMENTO|1|2|2000|MAPPA.1.PNG|" & vbCrLf)
+        File.WriteAllText(Fusione & "DISEGNO.DXF", "0" & vbCrLf & "EOF" & vbCrLf)
+        Dim F As New OK_GeoArchivio.FusioneEStratti
+        Mostra(F)
+        Assert.Equal({"F1"}, F.ListBox1.Items.Cast(Of String))
+        F.ListBox1.SelectedIndex = 0
+        F.ToolStripButton1.PerformClick()
+        F.ListBox2.SelectedItem = "MAPPA.1.PNG"
+        Assert.True(F.PictureBox1.Visible And F.PictureBox1.Image IsNot Nothing)
+        Clic(F.PictureBox1)
+        F.ListBox2.SelectedItem = "MAPPA.1.EMP"
+        Assert.Equal({"0|01022026|AB123/2026|00120|F205|", "6|PARTICELLA|345|"}, F.ListBox3.Items.Cast(Of String))
+        Clic(F.ListBox3)
+        F.ListBox2.SelectedItem = "DISEGNO.DXF"
+        F.ListBox2.SelectedItem = "MAPPE.TXT"
+        F.ToolStripButton2.PerformClick()
+        Assert.Equal(File.ReadAllText(Fusione & "MAPPE.TXT"), File.ReadAllText(Cartella & "/risorse/MAPPE.TXT"))
+        F.ToolStripButton4.PerformClick()
+        Assert.Single(Directory.GetFiles(Cartella & "/temp", "Foto_*.PNG"))
+        Dim Avviati = ProgrammiAvviati()
+        Assert.Contains("xdg-open " & Cartella & "\ARCHIVI\FUSIONI\F1" & vbLf, Avviati)
+        Assert.Contains("OK_GeoVisualizza.exe " & Cartella & "\ARCHIVI\FUSIONI\F1\MAPPA.1.EMP" & vbLf, Avviati)
+        Assert.Contains("NOTEPAD.EXE " & Cartella & "\ARCHIVI\FUSIONI\F1\MAPPA.1.EMP", Avviati)
+        Assert.Contains("xdg-open " & Cartella & "\ARCHIVI\FUSIONI\F1\DISEGNO.DXF", Avviati)
+        Assert.Contains("OK_GeoVisualizza.exe " & vbLf, Avviati)
+        F.ToolStripButton3.PerformClick()
+        Assert.True(F.IsDisposed)
+    End Sub
+End Class
