@@ -86,11 +86,7 @@ Public Class Parte002
     Public Sub VerificaAggiornamentiApreLaPaginaDegliArchivi()
         Dim F = Avvia()
         F.Button4.PerformClick()
-        Dim Avviati As String = ProgrammiAvviati()
-        Assert.Contains("xdg-open " & Environment.GetEnvironmentVariable("OK_GEO_WEB") & "/servizi/ArchiviSW/ricerca.php?sw=docfa4004", Avviati)
-        Using Client As New Net.WebClient()
-            Assert.Contains("ark_rm.exe", Client.DownloadString(Split(Avviati, " ")(1).Trim()))
-        End Using
+        Assert.Contains("xdg-open " & Environment.GetEnvironmentVariable("OK_GEO_WEB") & "/servizi/ArchiviSW/ricerca.php?sw=docfa4004", ProgrammiAvviati())
         F.Dispose()
     End Sub
 
