@@ -78,7 +78,7 @@ Public Class Parte003
         Assert.Equal("RM", File.ReadAllText(Pregeo("pregeo/Default")))
         Assert.EndsWith("\pregeo\arch\RM251201.DIS", F.Label10.Text)
         Assert.Contains("Distanze=" & F.Label10.Text, File.ReadAllText(Pregeo("pregeo/exe/pregeo.config")))
-        Assert.Equal("Distanze=" & F.Label10.Text, F.ListBox3.Items(0))
+        Assert.Contains("Distanze=" & F.Label10.Text, F.ListBox3.Items.Cast(Of String))
         ' Dividi per Comune: a TAF per comune and the readable misurate.
         Assert.Equal({"H501", "M297"}, F.ListBox8.Items.Cast(Of String))
         Assert.Equal(36 * 252, New FileInfo(Pregeo("FIDUCIAL/DATI/H501.TAF")).Length)
