@@ -1,7 +1,7 @@
 ''' <summary>
 ''' What Form9 uses and no file held: the resources folder of OK_Geo and the archiving of a WEGIS
 ''' extract into the Archivio Storico Estratti di Mappa (ASEDM), by the rules of Archivia
-''' (ToolStripButton11).
+''' (ToolStripButton11), and the 1-bit copy of an image.
 ''' </summary>
 Public Module Estratti
 
@@ -35,4 +35,28 @@ Public Module Estratti
         FileCopy(FileEMP, Cartella & "\" & Codice3 & ".EMP")
         FileCopy(FilePNG, Cartella & "\" & Codice3 & ".PNG")
     End Sub
+
+    ''' <summary>
+    ''' A 1-bit copy of Immagine, as Clone(..., Format1bppIndexed) makes it, which Mono's libgdiplus
+    ''' leaves at 32 bit: a pixel is white (palette entry 1) when its brightness is at least half.
+    ''' </summary>
+    Public Function Clone1bpp(Immagine As Bitmap) As Bitmap
+        Dim Area As New Rectangle(0, 0, Immagine.Width, Immagine.Height)
+        Dim Sorgente = Immagine.LockBits(Area, Imaging.ImageLockMode.ReadOnly, Imaging.PixelFormat.Format32bppArgb)
+        Dim Pixel(Sorgente.Stride * Immagine.Height - 1) As Byte
+        System.Runtime.InteropServices.Marshal.Copy(Sorgente.Scan0, Pixel, 0, Pixel.Length)
+        Immagine.UnlockBits(Sorgente)
+        Dim Nuova As New Bitmap(Immagine.Width, Immagine.Height, Imaging.PixelFormat.Format1bppIndexed)
+        Dim Dati = Nuova.LockBits(Area, Imaging.ImageLockMode.WriteOnly, Imaging.PixelFormat.Format1bppIndexed)
+        Dim Bit(Dati.Stride * Immagine.Height - 1) As Byte
+        For Y As Integer = 0 To Immagine.Height - 1
+            For X As Integer = 0 To Immagine.Width - 1
+                Dim P As Integer = Y * Sorgente.Stride + X * 4
+                If Color.FromArgb(Pixel(P + 2), Pixel(P + 1), Pixel(P)).GetBrightness() >= 0.5 Then Bit(Y * Dati.Stride + X \ 8) = Bit(Y * Dati.Stride + X \ 8) Or CByte(&H80 >> (X Mod 8))
+            Next
+        Next
+        System.Runtime.InteropServices.Marshal.Copy(Bit, 0, Dati.Scan0, Bit.Length)
+        Nuova.UnlockBits(Dati)
+        Return Nuova
+    End Function
 End Module

@@ -227,7 +227,7 @@ Partial Public Class Form9
         Ss = Label1.Text & "\" & Buff(0) & ".EMP"
         Dim Percorso As String = Environment.GetFolderPath(Environment.SpecialFolder.System)
 
-        Dim objProc As Process = System.Diagnostics.Process.Start("notepad", Ss)
+        Dim objProc As Process = System.Diagnostics.Process.Start("notepad", """" & Ss & """")
         ' The dialog is blocked until Notepad closes.
         objProc.WaitForExit()
     End Sub

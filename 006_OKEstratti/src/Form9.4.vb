@@ -187,7 +187,7 @@ Partial Public Class Form9
                 Exit Sub
             End If
             'Estratto PDF
-            Process.Start("xdg-open", Label1.Text & "\" & ListBox1.Items(ListBox1.SelectedIndex))
+            Process.Start("xdg-open", """" & Label1.Text & "\" & ListBox1.Items(ListBox1.SelectedIndex) & """")
 
         Else
 
@@ -309,13 +309,13 @@ Partial Public Class Form9
             Case "PNG"
 
                 p.StartInfo.Verb = "Print"
-                p.StartInfo.FileName = "xdg-open" : p.StartInfo.Arguments = TESTO
+                p.StartInfo.FileName = "xdg-open" : p.StartInfo.Arguments = """" & TESTO & """"
                 p.Start()
 
             Case Else
 
 
-                Process.Start("notepad.exe", TESTO)
+                Process.Start("notepad.exe", """" & TESTO & """")
         End Select
 
 
@@ -339,7 +339,7 @@ Partial Public Class Form9
         ' The converter always gets the EMP path, even when the PNG is selected.
         FileLocale = Label1.Text & "\" & System.IO.Path.ChangeExtension(FileLocale, "EMP")
 
-        Dim NomeAppLanciata As Process = Process.Start(Application.StartupPath & "\Estratti2DXF.exe", FileLocale)
+        Dim NomeAppLanciata As Process = Process.Start(Application.StartupPath & "\Estratti2DXF.exe", """" & FileLocale & """")
         ' The form waits for the converter to exit, blocking the UI meanwhile.
         NomeAppLanciata.WaitForExit()
 

@@ -17,7 +17,7 @@ Partial Public Class Form9
             ' Only the text before the first dot is kept, so a name with more dots loses the rest.
             NomeFile = Label1.Text + "\" & SplitFile(0) & ".EMP"
             Dim CartellaSistema As String = Environment.GetFolderPath(Environment.SpecialFolder.System)
-            Dim exp As Process = Process.Start("notepad", NomeFile)
+            Dim exp As Process = Process.Start("notepad", """" & NomeFile & """")
             ' Blocks this form until Notepad is closed.
             exp.WaitForExit()
 

@@ -372,7 +372,7 @@ Partial Public Class Form9
         Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
         End If
         AggiornaListon()
-        ListBox1.SelectedIndex = i
+        ListBox1.SelectedIndex = Math.Min(i, ListBox1.Items.Count - 1)
     End Sub
 
     Private Sub ToolStripButton33_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton33.Click

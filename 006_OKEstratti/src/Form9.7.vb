@@ -92,9 +92,9 @@ Partial Public Class Form9
             Me.Text = indice.ToString
             fila = Label1.Text & "\" & ListBox1.Items(indice)
             Clipboard.SetImage(Image.FromFile(Replace(fila, "\", "/")))
-            Dim OriginalImage As Bitmap = New Bitmap(Clipboard.GetImage())
+            Dim OriginalImage As Bitmap = New Bitmap(Replace(fila, "\", "/"))
             Dim CloneRectangle As New Rectangle(0, 0, OriginalImage.Width, OriginalImage.Height)
-            Dim ClonedDuplicate As Bitmap = OriginalImage.Clone(CloneRectangle, Imaging.PixelFormat.Format1bppIndexed)
+            Dim ClonedDuplicate As Bitmap = Clone1bpp(OriginalImage)
             OriginalImage.Dispose()
             ' The copy is saved under the same name, which is how ToolStripButton28 copies it back
             ' over the original.

@@ -508,6 +508,7 @@ Partial Class Form9
         'ListBox3
         '
         Me.ListBox3.FormattingEnabled = True
+        Me.ListBox3.Sorted = True
         Me.ListBox3.Location = New System.Drawing.Point(12, 129)
         Me.ListBox3.Name = "ListBox3"
         Me.ListBox3.Size = New System.Drawing.Size(120, 95)
