@@ -169,7 +169,7 @@ Public Class Parte003
     <Fact>
     Public Sub ChiusuraDellaFinestraTornaAGeomappa()
         Prepara()
-        Assert.Equal(0, Esegui("W=$(xdotool search --sync --onlyvisible --name 'Gestione TAF - Misurate' | head -1); sleep 2; python3 ChiudiFinestra.py $W"))
+        Assert.Equal(0, Esegui("W=$(timeout 25 xdotool search --sync --onlyvisible --name 'Gestione TAF - Misurate' | head -1); sleep 2; python3 ChiudiFinestra.py $W"))
         Assert.StartsWith("OK_GeoMappa.EXE", ProgrammiAvviati())
     End Sub
 
@@ -177,7 +177,7 @@ Public Class Parte003
     Public Sub PregeoNonRiconosciutoFinisce()
         Casa = Prepara()
         File.Delete(Pregeo("pregeo/exe/pregeo.config"))
-        Assert.Equal(0, Esegui("W=$(xdotool search --sync --onlyvisible --name '^OK_TAFMIS$' | head -1); sleep 1; xdotool windowfocus $W key Return"))
+        Assert.Equal(0, Esegui("W=$(timeout 25 xdotool search --sync --onlyvisible --name '^OK_TAFMIS$' | head -1); sleep 1; xdotool windowfocus $W key Return"))
         Assert.StartsWith("OK_GeoMappa.EXE", ProgrammiAvviati())
     End Sub
 
