@@ -64,10 +64,10 @@ Public Class Form2
         End If
         Dim CoCo As String = TextBox2.Text
         Dim Foglio As String = Trim(TextBox1.Text)
-        FileRemoto = "https://www1.agenziaentrate.gov.it/servizi/Monografie/risultato.php?provincia=VIBOVALENTIA&co=" & CoCo & "&foglio=" & Foglio
+        FileRemoto = "https://www1.agenziaentrate.gov.it/servizi/Monografie/risultato.php?provincia=" & Replace(Mid(ListBox3.Text, 4), " ", "") & "&co=" & CoCo & "&foglio=" & Foglio
         Clipboard.Clear()
         Clipboard.SetText(FileRemoto)
-        Dim FileLocale As String = CartellaOK_Geo & "\Temp\Info.txt"
+        Dim FileLocale As String = CartellaOK_Geo & "\temp\info.txt"
         OK_Geo.FileLocale = FileLocale
         OK_Geo.FileRemoto = FileRemoto
         DownLoadDiretto()
@@ -236,7 +236,7 @@ Public Class Form2
         If Not File.Exists(PathFile) Then Exit Sub
         Dim proc As System.Diagnostics.Process
         ' The file is passed to explorer.exe so it opens with the default PDF program.
-        proc = System.Diagnostics.Process.Start("explorer.exe", PathFile)
+        proc = System.Diagnostics.Process.Start("explorer.exe", """" & PathFile & """")
 
     End Sub
 
@@ -263,12 +263,12 @@ Public Class Form2
 
         If Not File.Exists(FileLocale) Then Exit Sub
         Dim proc As System.Diagnostics.Process
-        proc = System.Diagnostics.Process.Start("explorer.exe", FileLocale)
+        proc = System.Diagnostics.Process.Start("explorer.exe", """" & FileLocale & """")
     End Sub
 
     Private Sub Label7_Click(sender As System.Object, e As System.EventArgs) Handles Label7.Click
         Dim proc As System.Diagnostics.Process
-        proc = System.Diagnostics.Process.Start(DrivePregeoProg & "\fiducial\monografie")
+        proc = System.Diagnostics.Process.Start("xdg-open", """" & DrivePregeoProg & "\fiducial\monografie""")
     End Sub
 
     Private Sub ListBox4_Click(sender As System.Object, e As System.EventArgs) Handles ListBox4.Click
@@ -354,7 +354,7 @@ Public Class Form2
 
     Private Sub ToolStripButton4_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton4.Click
         Dim FileRemoto As String = "http://www1.agenziaentrate.gov.it/servizi/Monografie/ricerca.php"
-        System.Diagnostics.Process.Start(FileRemoto)
+        System.Diagnostics.Process.Start("xdg-open", FileRemoto)
 
     End Sub
 
@@ -404,8 +404,7 @@ Public Class Form2
         ' The clipboard is emptied first, so that after Alt+PrintScreen it holds only the new
         ' capture of the active window.
         Clipboard.Clear()
-        SendKeys.Send("%{PRTSC}")
-        System.Diagnostics.Process.Start(Application.StartupPath & "\OK_SalvaIstantanea")
+        ScattaUnaFoto()
     End Sub
 
     Private Sub ToolStripButton10_Click(sender As System.Object, e As System.EventArgs)
@@ -413,10 +412,7 @@ Public Class Form2
     End Sub
 
     Private Sub ToolStripButton11_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton11.Click
-        Dim WshShell = CreateObject("WScript.Shell")
-        Dim ShortCut = WshShell.CreateShortcut(My.Computer.FileSystem.SpecialDirectories.Desktop & "\Gestione Monografie.lnk")
-        ShortCut.TargetPath = Application.ExecutablePath
-        ShortCut.Save()
+        Collegamentodesk()
 
     End Sub
 
