@@ -140,4 +140,112 @@ Public Class Parte007
         F.ToolStripButton3.PerformClick()
         Assert.True(F.IsDisposed)
     End Sub
+    Private Shared Function Modulistica() As OK_GeoArchivio.Modulistica
+        Avvia()
+        File.Copy(Dati("MODULISTICA.PDF"), OK_GeoArchivio.Pregeo.DrivePregeoProg & "/fiducial/modulistica/MODULISTICA.PDF")
+        Dim F As New OK_GeoArchivio.Modulistica
+        Mostra(F)
+        Assert.Equal({"MODULISTICA.PDF"}, F.ListBox1.Items.Cast(Of String))
+        F.ListBox1.SelectedIndex = 0
+        Return F
+    End Function
+
+    <Fact>
+    Public Sub ModulisticaLibrettoPropostaCensuario()
+        Dim F = Modulistica()
+        Dim Cartella = OK_GeoArchivio.OK_Geo.CartellaOK_Geo
+        Assert.Equal("0|15122026|ROSSI GEOM. MARIO|RSSMRA80A01F205X|MI|F205|12|", F.ListBox2.Items(0))
+        Assert.Equal(13, F.ListBox2.Items.Count)
+        Assert.Equal("0|01022026|AB123/2026|00120|F205|x|PUB|", F.ListBox2.Items(8))
+        Assert.Equal("AB123/2026", OK_GeoArchivio.Pregeo.PDF_CodiceEstratto)
+        F.ToolStripButton2.PerformClick()
+        Assert.Equal("6" & vbTab & "F205" & vbTab & "12" & vbTab & "345" & vbTab & "SEMINATIVO" & vbTab & "2" & vbTab & "1020" & vbTab & vbCrLf & "6" & vbTab & "F205" & vbTab & "12" & vbTab & "346" & vbTab & "ENTE URBANO" & vbTab & vbTab & "500" & vbTab & vbCrLf, Clipboard.GetText())
+        F.ToolStripButton6.PerformClick()
+        Assert.Equal(String.Join(vbCrLf, F.ListBox2.Items.Cast(Of String)) & vbCrLf, File.ReadAllText(Cartella & "/temp/Libretto.TXT"))
+        F.ToolStripButton5.PerformClick()
+        F.ToolStripButton1.PerformClick()
+        F.ToolStripButton7.PerformClick()
+        Assert.Equal(8, File.ReadAllLines(Cartella & "/provviso.TXT").Length)
+        Assert.Contains("Il modulo OK_GeoLibretti.EXE non è installato!", Messaggi)
+        Assert.True(F.IsDisposed)
+        Dim Avviati = ProgrammiAvviati()
+        Assert.Contains("NOTEPAD.EXE " & Cartella & "\temp\Libretto.TXT", Avviati)
+        Assert.Contains("xdg-open " & OK_GeoArchivio.Pregeo.DrivePregeoProg & "\fiducial\modulistica\MODULISTICA.PDF", Avviati)
+        Assert.Contains("xdg-open " & OK_GeoArchivio.Pregeo.DrivePregeoProg & "\fiducial\modulistica" & vbLf, Avviati)
+    End Sub
+
+    <Fact>
+    Public Sub ModulisticaImportaPerDialogoEPerTrascinamento()
+        Dim F = Modulistica()
+        Dim Cartella = OK_GeoArchivio.OK_Geo.CartellaOK_Geo
+        File.Copy(Dati("MODULISTICA.PDF"), Cartella & "/temp/prova.pdf")
+        File.Copy(Dati("VISURA.XML"), Cartella & "/temp/vuoto.pdf")
+        FileScelti.Enqueue(Cartella & "/temp/prova.pdf")
+        F.ToolStripButton8.PerformClick()
+        FileScelti.Enqueue(Cartella & "/temp/vuoto.pdf")
+        F.ToolStripButton8.PerformClick()
+        Assert.Equal({"Il documento non contiene Libretto delle Misure!"}, Messaggi)
+        Assert.Equal({"MODULISTICA.PDF", "PROVA.PDF"}, F.ListBox1.Items.Cast(Of String).OrderBy(Function(N) N))
+        File.Copy(Dati("MODULISTICA.PDF"), Cartella & "/temp/trascinata.pdf")
+        Clic(F, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, {Cartella & "/temp/trascinata.pdf"}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+        Assert.Equal("TRASCINATA.PDF", F.ListBox1.SelectedItem)
+        Assert.Equal(13, F.ListBox2.Items.Count)
+        Assert.Contains("File copiato!", Messaggi)
+        F.ToolStripButton3.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub ModulisticaAnteprimaEPropostaDXF()
+        NelFiglio("LavoroModulisticaAnteprima")
+    End Sub
+
+    Public Shared Sub LavoroModulisticaAnteprima()
+        Dim F = Modulistica()
+        Dim PDF = OK_GeoArchivio.Pregeo.DrivePregeoProg & "\fiducial\modulistica\MODULISTICA"
+        F.ToolStripButton9.PerformClick()
+        Assert.Equal(String.Join(vbCrLf, F.ListBox2.Items.Cast(Of String)) & vbCrLf, File.ReadAllText(PDF & ".DAT"))
+        F.ToolStripButton10.PerformClick()
+        Dim Avviati = ProgrammiAvviati()
+        Assert.Contains("OK_GeoVisualizza.exe " & PDF & ".DAT" & vbLf, Avviati)
+        Assert.Contains("OK_GeoMappa.exe " & PDF & ".PDF" & vbLf, Avviati)
+    End Sub
+
+    <Fact>
+    Public Sub ParticelleDaVisureXMLCopieEVisure()
+        Dim Cartella = Avvia()
+        Dim P As New OK_GeoArchivio.Particelle
+        Mostra(P)
+        FileScelti.Enqueue(Dati("VISURA.XML"))
+        P.ToolStripButton2.PerformClick()
+        Assert.Equal({"PARTICELLE-12-F205.txt"}, P.ListBox1.Items.Cast(Of String))
+        P.ListBox1.SelectedIndex = 0
+        Assert.Equal("Particelle : 2", P.Label2.Text)
+        P.ListBox2.SelectedIndex = 1
+        Assert.Equal("MILANO|12|345|SEMINATIVO|2|1020|BIANCHI ANNA, BNCNNA82B41F205Y, Proprieta per 1/2|", P.TextBox1.Text)
+        P.ToolStripButton5.PerformClick()
+        Assert.Contains("SEMINATIVO" & vbTab & "2" & vbTab & "1020" & vbTab & "ROSSI MARIO" & vbTab & " RSSMRA80A01F205X" & vbTab & " Proprieta per" & vbTab & "1/2" & vbTab & vbCrLf, Clipboard.GetText())
+        P.ToolStripButton6.PerformClick()
+        Assert.Equal(2, File.ReadAllLines(Cartella & "/temp/particelle.TXT").Length)
+        P.ToolStripButton1.PerformClick()
+        Clic(P, "OnHelpButtonClicked", New ComponentModel.CancelEventArgs)
+        Dim Avviati = ProgrammiAvviati()
+        Assert.Contains("NOTEPAD.EXE " & Cartella & "\temp\particelle.TXT", Avviati)
+        Assert.Contains("xdg-open " & Cartella & "\ARCHIVI\Particelle" & vbLf, Avviati)
+        Assert.Contains("16_OK_GeoArchivio_Particelle.pdf", Avviati)
+        P.ToolStripButton9.PerformClick()
+        Assert.Contains("EsploraVisure", Messaggi)
+        Assert.True(P.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub ParticelleDaEstrattiEMP()
+        Dim Cartella = Avvia()
+        Directory.CreateDirectory(Cartella & "/estratti")
+        File.WriteAllText(Cartella & "/estratti/A.EMP", "0|01022026|AB123/2026|00120|F205|" & vbCrLf & "6|PARTICELLA|345|1|2|" & vbCrLf & "6|PARTICELLA|346|3|4|" & vbCrLf)
+        File.WriteAllText(Cartella & "/estratti/B.EMP", "0|AUTOALLESTITO|0|0|0|0|0|0|0|0|" & vbCrLf & "6|PARTICELLA|999|1|2|" & vbCrLf)
+        FileScelti.Enqueue(Cartella & "/estratti")
+        Application.OpenForms.OfType(Of OK_GeoArchivio.Avvio).Last().Button5.PerformClick()
+        Assert.Equal("6|PARTICELLA|345|1|2|" & vbCrLf & "6|PARTICELLA|346|3|4|" & vbCrLf, File.ReadAllText(Cartella & "/ARCHIVI/Particelle/PARTICELLE-00120-F205.txt"))
+        Assert.Equal({"PARTICELLE-00120-F205.txt"}, Application.OpenForms.OfType(Of OK_GeoArchivio.Particelle).Last().ListBox1.Items.Cast(Of String))
+    End Sub
 End Class
