@@ -455,10 +455,10 @@ Public Class Scansioni
         data = ""
 
         If PictureBox1.Image IsNot Nothing Then
-            PictureBox1.Image.Dispose()
+            PictureBox1.Image.Dispose() : PictureBox1.Image = Nothing
         End If
         If PictureBox2.Image IsNot Nothing Then
-            PictureBox2.Image.Dispose()
+            PictureBox2.Image.Dispose() : PictureBox2.Image = Nothing
         End If
         If DecoMappa.ImmagineComune IsNot Nothing Then
             DecoMappa.ImmagineComune.Dispose()
@@ -471,10 +471,10 @@ Public Class Scansioni
         End If
 
         If PictureBox3.Image IsNot Nothing Then
-            PictureBox3.Image.Dispose()
+            PictureBox3.Image.Dispose() : PictureBox3.Image = Nothing
         End If
         If PictureBox4.Image IsNot Nothing Then
-            PictureBox4.Image.Dispose()
+            PictureBox4.Image.Dispose() : PictureBox4.Image = Nothing
         End If
 
         ' c:\docs is emptied so images left from the previous PDF are neither counted nor copied

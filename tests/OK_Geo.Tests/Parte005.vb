@@ -1,0 +1,199 @@
+Public Class Parte005
+    ' VAX.PDF: an extract with 2 x 2 grid marks 10 cm apart and the cartouche "COMUNE DI ROMA
+    ' FOGLIO 12A / DATA 05/03/1998 SCALA 1:2000". H501_001200.CXF: parcels 125, 126 and 127 (with
+    ' an island), a text, a fiducial point and a line.
+    Private ReadOnly Dati As String = Path.Combine(Radice(), "tests", "OK_Geo.Tests", "dati", "005")
+
+    ''' <summary>The data folders, the Pregeo resources and PDFtoIMG beside the program (the test
+    ''' host), as the start of Estratti2DXF sets them; the PDFs copied into ASEDM\PDF.</summary>
+    Private Function Avvia(ParamArray Pdf() As String) As Estratti2DXF.Scansioni
+        Prepara()
+        Estratti2DXF.OK_Geo.CreaCartellaOK_Geo()
+        Estratti2DXF.Pregeo.CaricaRisorsePregeo()
+        File.Copy(Path.Combine(Radice(), "bin", "PDFtoIMG.exe"), Path.Combine(Application.StartupPath, "PDFtoIMG.exe"), True)
+        For Each Nome In Pdf
+            File.Copy(Path.Combine(Dati, "VAX.PDF"), Path.Combine(Estratti2DXF.OK_Geo.CartellaOK_Geo, "ASEDM", "PDF", Nome))
+        Next
+        Estratti2DXF.DecoMappa.VerificaCarattere = 0
+        Dim F As New Estratti2DXF.Scansioni
+        Mostra(F)
+        Return F
+    End Function
+
+    Private Function Asedm(ParamArray Parti() As String) As String
+        Return Path.Combine({Estratti2DXF.OK_Geo.CartellaOK_Geo, "ASEDM"}.Concat(Parti).ToArray())
+    End Function
+
+    <Fact>
+    Public Sub AvvioLeggeIlPrimoPDF()
+        Dim F = Avvia("VAX.PDF")
+        Assert.Equal(1, F.ListBox1.Items.Count)
+        Assert.Equal(4, F.ListBox3.Items.Count)
+        ' Grid marks, scale and corner; the cartouche read by OCR, with the attachment letter.
+        Assert.Equal("2", F.Label10.Text)
+        Assert.Equal("2", F.Label11.Text)
+        Assert.Equal("VAX 2", F.Label9.Text)
+        Assert.Equal({"ROMA", "12", "A", "05", "03", "1998", "VAX"}, {F.TextBox2.Text, F.TextBox3.Text, F.TextBox8.Text, F.TextBox4.Text, F.TextBox5.Text, F.TextBox6.Text, F.TextBox7.Text})
+        Assert.Equal("RM_H5010_0012A_19980305_VAX.PDF", F.TextBox1.Text)
+        Assert.NotNull(F.PictureBox3.Image)
+        Assert.NotNull(F.PictureBox4.Image)
+        Assert.True(File.Exists(Asedm("PDF", "VAX.PNG")))
+        Dim Righe = Split(F.Label12.Text, vbCrLf)
+        Assert.Equal("0|AUTOALLESTITO|0|0|0|0|0|0|0|0|", Righe(0))
+        Dim Campi = Split(Righe(1), "|")
+        Assert.Equal("INQUADRAMENTO", Campi(1))
+        ' 10 cm of paper at 200 dpi (787 px) are 200 m at 1:2000.
+        Assert.InRange(Val(Campi(4)), 0.25, 0.26)
+        Assert.InRange(Val(Campi(2)), 380, 410)
+        Assert.InRange(Val(Campi(3)), -90, -70)
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ArchiviaEstrattoNellaCartellaDellaProvincia()
+        Dim F = Avvia("VAX.PDF")
+        Dim Emp = F.Label12.Text
+        F.Button1.PerformClick()
+        Assert.Equal(0, F.ListBox1.Items.Count)
+        For Each Estensione In {".PNG", ".PDF"}
+            Assert.True(File.Exists(Asedm("RM", "RM_H5010_0012A_19980305_VAX" & Estensione)), Estensione)
+        Next
+        Assert.Equal(Emp, File.ReadAllText(Asedm("RM", "RM_H5010_0012A_19980305_VAX.EMP")))
+        Assert.Empty(Directory.GetFiles(Asedm("PDF")))
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ArchiviaMosaicatoEToglieIlPDFDallElenco()
+        Dim F = Avvia("VAX.PDF")
+        F.TextBox7.Text = "MOSAICATO"
+        F.Button1.PerformClick()
+        Assert.True(File.Exists(Asedm("0 Solo Mosaicati", "RM_H5010_0012A_19980305_MOSAICATO1.PNG")))
+        Assert.Empty(Directory.GetFiles(Asedm("PDF")))
+        Assert.Equal(0, F.ListBox1.Items.Count)
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ComuneTrovatoONonTrovatoENomeComposto()
+        Dim F = Avvia()
+        F.TextBox3.Text = "7" : F.TextBox4.Text = "5" : F.TextBox5.Text = "MARZO" : F.TextBox6.Text = "98" : F.TextBox7.Text = "VAX"
+        F.TextBox2.Text = "MILANO"
+        Assert.Equal(1, Estratti2DXF.Module3.ContinuaSiNo)
+        Assert.Equal("MI_F2050_00070_19980305_VAX.PDF", F.TextBox1.Text)
+        F.TextBox2.Text = "VIBO"
+        Assert.StartsWith("VV_F537", F.TextBox1.Text)
+        F.TextBox2.Text = "NESSUNO"
+        Assert.Equal(-1, Estratti2DXF.Module3.ContinuaSiNo)
+        Assert.Contains("Comune non trovato!", Messaggi)
+        Assert.Equal(Drawing.Color.Yellow, F.TextBox2.BackColor)
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ModificaElencoComuniLiConservaTutti()
+        Dim F = Avvia()
+        F.ToolStripLabel1.PerformClick()
+        Assert.Contains("notepad.exe", ProgrammiAvviati())
+        Dim Elenco = File.ReadAllLines(Path.Combine(Estratti2DXF.OK_Geo.CartellaOK_Geo, "risorse", "cfg", "Comuni.TXT"))
+        Assert.Equal(5, Elenco.Length)
+        Assert.Equal(4, F.ListBox3.Items.Count)
+        F.Close()
+        ' Started again, the list comes from the file with its first comune.
+        Dim G As New Estratti2DXF.Scansioni
+        Mostra(G)
+        Assert.Equal(4, G.ListBox3.Items.Count)
+        Assert.Equal(Elenco(1), G.ListBox3.Items(0))
+        G.Close()
+    End Sub
+
+    <Fact>
+    Public Sub VerificaCarattereChiedeConfermaDelleParole()
+        Dim F = Avvia("VAX.PDF")
+        F.ToolStripButton11.PerformClick()
+        Assert.Equal(1, Estratti2DXF.DecoMappa.VerificaCarattere)
+        For Each Risposta In {"MILANO", "7", "01/02/1990"}
+            Risposte.Enqueue(Risposta)
+        Next
+        F.ListBox1.SelectedIndex = 0
+        F.GetType().GetMethod("ListBox1_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {F.ListBox1, EventArgs.Empty})
+        Assert.Equal("MI_F2050_00070_19900201_VAX.PDF", F.TextBox1.Text)
+        F.ToolStripButton12.PerformClick()
+        Assert.Equal(0, Estratti2DXF.DecoMappa.VerificaCarattere)
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PreponiDataAiPDF()
+        Dim F = Avvia("VAX.PDF")
+        Dim Data = Format(File.GetLastWriteTime(Asedm("PDF", "VAX.PDF")), "yyyyMMdd")
+        F.ToolStripButton1.PerformClick()
+        Assert.Equal({Data & "_VAX.PDF", Data & "_VAX.PNG"}, Directory.GetFiles(Asedm("PDF")).Select(Function(N) Path.GetFileName(N)).OrderBy(Function(N) N).ToArray())
+        Assert.EndsWith(Data & "_VAX.PDF", CStr(F.ListBox1.Items(0)))
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ApreIlPNGInOKGeoVisualizzaScattaUnaFotoEChiude()
+        Dim F = Avvia("VAX.PDF")
+        Dim Finto = Path.Combine(Application.StartupPath, "OK_GeoVisualizza.exe")
+        If File.Exists(Finto) Then File.Move(Finto, Finto & ".via")
+        File.WriteAllText(Finto, "#!/bin/sh" & vbLf & "echo OK_GeoVisualizza ""$*"" >> ""$OK_GEO_LOG""" & vbLf)
+        Process.Start("chmod", "+x """ & Finto & """").WaitForExit()
+        Try
+            F.GetType().GetMethod("PictureBox1_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {F.PictureBox1, EventArgs.Empty})
+        Finally
+            File.Delete(Finto)
+            If File.Exists(Finto & ".via") Then File.Move(Finto & ".via", Finto)
+        End Try
+        Assert.Contains("OK_GeoVisualizza " & Path.ChangeExtension(Estratti2DXF.DecoMappa.NomeFilePNG, "PNG"), ProgrammiAvviati())
+        F.ToolStripButton8.PerformClick()
+        Assert.Single(Directory.GetFiles(Path.Combine(Estratti2DXF.OK_Geo.CartellaOK_Geo, "temp"), "Foto_*.PNG"))
+        F.ToolStripButton3.PerformClick()
+        Assert.True(F.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub DaCXFaEstrattoWegisEDXF()
+        Dim Casa = Prepara()
+        Estratti2DXF.OK_Geo.CreaCartellaOK_Geo()
+        Dim Cxf = Path.Combine(Casa, "OK_GEO", "H501_001200.CXF")
+        File.Copy(Path.Combine(Dati, "H501_001200.CXF"), Cxf)
+        File.WriteAllText(Path.Combine(Estratti2DXF.OK_Geo.CartellaOK_Geo, "risorse", "cfg", "LinkCXF.TXT"), Cxf, Text.Encoding.UTF8)
+        Assert.Equal(0, EseguiProgramma("Estratti2DXF.exe", "CXF2WEGIS"))
+        Dim Emp = File.ReadAllLines(Path.ChangeExtension(Cxf, "EMP"))
+        Assert.Equal("0|AUTOALLESTITO|0|0|0|0|0|0|0|0|", Emp(0))
+        Assert.Contains("8|1|5000.000|1000.000|", Emp)
+        Assert.Contains("8|PF1|5070.00|1100.00|", Emp)
+        ' Shared vertices are one point; rings are closed; the island is a ring of its own.
+        Assert.Equal(14, Emp.Where(Function(R) R.StartsWith("8|") And Not R.StartsWith("8|PF")).Count())
+        Assert.Equal({"7|5|1|2|3|4|1|NC|125|125|2000|", "7|5|2|5|6|3|2|NC|126|126|1600|", "7|5|7|8|9|10|7|NC|127|127|4800|", "7|5|11|12|13|14|11|NC|127|127|400|"}, Emp.Where(Function(R) R.StartsWith("7|")).ToArray())
+        Assert.Equal("6|INQUADRAMENTO|5080.000|990.000|0.254|0|0|0|", Emp.Last())
+        Using Foto As New Drawing.Bitmap(Path.ChangeExtension(Cxf, "PNG"))
+            Assert.Equal(Math.Round(210 / 0.254), Foto.Width, 0)
+            ' The west side of parcel 125 (east 1000) at north 5020.
+            Assert.Equal(Drawing.Color.Black.ToArgb(), Foto.GetPixel(CInt(10 / 0.254), CInt(60 / 0.254)).ToArgb())
+        End Using
+        Dim Dxf = File.ReadAllText(Path.ChangeExtension(Cxf, "DXF"))
+        Assert.Equal(5, Dxf.Split({"LWPOLYLINE"}, StringSplitOptions.None).Length)
+        Assert.Contains("H501_001200.PNG", Dxf)
+    End Sub
+
+    <Fact>
+    Public Sub DaEstrattoEMPaDXF()
+        Dim Casa = Prepara()
+        Dim Cartella = Path.Combine(Casa, "OK_GEO", "estratti")
+        Directory.CreateDirectory(Cartella)
+        Using Foto As New Drawing.Bitmap(100, 80)
+            Foto.Save(Path.Combine(Cartella, "E1.PNG"), Drawing.Imaging.ImageFormat.Png)
+        End Using
+        File.WriteAllText(Path.Combine(Cartella, "E1.EMP"), "0|AUTOALLESTITO|0|0|0|0|0|0|0|0|" & vbCrLf & "8|1|4960|1010|" & vbCrLf & "8|2|4960|1050|" & vbCrLf & "8|3|4990|1050|" & vbCrLf &
+            "7|4|1|2|3|1|NC|12|12|600|" & vbCrLf & "6|INQUADRAMENTO|5000|1000|0.5|0|0|0|" & vbCrLf)
+        ' As OK_ESTRATTI passes it: the folder and "\" the name.
+        Assert.Equal(0, EseguiProgramma("Estratti2DXF.exe", """" & Cartella & "\E1.EMP"""))
+        Dim Dxf = File.ReadAllText(Path.Combine(Cartella, "E1.DXF"))
+        Assert.Contains("LWPOLYLINE", Dxf)
+        Assert.Contains(" 10" & vbCrLf & "1000" & vbCrLf & " 20" & vbCrLf & "4960.000000" & vbCrLf, Dxf)
+        Assert.Contains(" 13" & vbCrLf & "100" & vbCrLf & " 23" & vbCrLf & "80" & vbCrLf, Dxf)
+    End Sub
+End Class
