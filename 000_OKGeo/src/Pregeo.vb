@@ -90,11 +90,9 @@ Public Module Pregeo
     Public Sub SalvaProvinciaCompetenza()
         My.Computer.FileSystem.WriteAllText(DrivePregeoProg & "\pregeo\Default", Replace(LibrettoSplit.PregeoSiglaProvDiComp, vbCrLf, ""), False, System.Text.Encoding.ASCII)
         If Dir(FilePregeoINI()) = "" Then Exit Sub
-        Dim Righe As New List(Of String)
-        For Each Riga As String In Split(Leggi(FilePregeoINI()), vbCrLf)
-            If Not UCase(Riga).StartsWith("DISTANZE=") Then Righe.Add(Riga)
-        Next
-        Righe.Insert(0, "Distanze=" & MisurateAssociate)
+        Dim Righe As New List(Of String)(Split(Leggi(FilePregeoINI()), vbCrLf))
+        Dim Riga As Integer = Righe.FindIndex(Function(R) UCase(R).StartsWith("DISTANZE="))
+        If Riga < 0 Then Righe.Add("Distanze=" & MisurateAssociate) Else Righe(Riga) = "Distanze=" & MisurateAssociate
         PregeoINI = Join(Righe.ToArray, vbCrLf)
         My.Computer.FileSystem.WriteAllText(FilePregeoINI(), PregeoINI, False, System.Text.Encoding.ASCII)
     End Sub

@@ -7,7 +7,7 @@ A request is answered by the service module (any other *.py beside this file) wh
 its path (without host) to a function(query) -> (status, content type, bytes); the answers are
 built from files under stubs/. Any other path is served from files/ as it is, or 404.
 """
-import glob, http.server, importlib.util, os, sys, urllib.parse
+import glob, http.server, importlib.util, os, sys, threading, time, urllib.parse
 
 HERE = os.path.dirname(os.path.abspath(__file__))
 ROUTES = {}
@@ -44,5 +44,14 @@ class Handler(http.server.BaseHTTPRequestHandler):
         pass
 
 
+def end_with_parent():
+    """Ends the server when the program that started it (a test run) is gone."""
+    parent = os.getppid()
+    while os.getppid() == parent:
+        time.sleep(1)
+    os._exit(0)
+
+
 if __name__ == "__main__":
+    threading.Thread(target=end_with_parent, daemon=True).start()
     http.server.ThreadingHTTPServer(("127.0.0.1", int(sys.argv[1])), Handler).serve_forever()
