@@ -119,6 +119,10 @@ Public Class Parte006
         Assert.Equal({"MI_ALTRO.PNG", "SOLO.PNG"}, F.ListBox1.Items.Cast(Of String).ToArray())
         F.ToolStripButton4.PerformClick()
         Assert.Equal({"SOLO.PNG"}, F.ListBox1.Items.Cast(Of String).ToArray())
+        ' The province shown under the list keeps that province's extracts.
+        Clic(F.Label1)
+        Clic(Seleziona(F, "RM_PROVA.PNG").Label4)
+        Assert.Equal({"RM_PROVA.PNG", "SOLO.PNG"}, F.ListBox1.Items.Cast(Of String).ToArray())
     End Sub
 
     <Fact>
@@ -158,6 +162,11 @@ Public Class Parte006
         Assert.Equal(PregeoEstratti() & "\MI_X.EMP", File.ReadAllText(OK_Geo.CartellaOK_Geo & "/temp/ESTRATTOASSOCIATO.txt"))
         Assert.True(File.Exists(Path.Combine(Estratti(), "MI_X.PNG")))
         Assert.Equal("MI", File.ReadAllText(Pregeo.DrivePregeoProg & "/pregeo/Default"))
+        ' Started again, it selects the extract, now in the Pregeo folder, and associates it there.
+        Dim G = Apri2()
+        Assert.Equal("MI_X.PNG", G.ListBox1.SelectedItem)
+        G.ToolStripButton7.PerformClick()
+        Assert.True(G.IsDisposed)
     End Sub
 
     <Fact>
@@ -194,15 +203,17 @@ Public Class Parte006
     End Sub
 
     <Fact>
-    Public Sub StampaNotepadGuida()
+    Public Sub StampaNotepadGuidaPregeo()
         Dim F = Seleziona(Apri(), "RM_PROVA.PNG")
         F.ToolStripButton15.PerformClick()
         F.ToolStripButton3.PerformClick()
         Clic(F.Label8)
+        F.ToolStripButton27.PerformClick()
         Dim Avviati As String = ProgrammiAvviati()
         Assert.Contains("xdg-open " & PregeoEstratti() & "\RM_PROVA.PNG", Avviati)
         Assert.Contains("notepad " & PregeoEstratti() & "\RM_PROVA.EMP", Avviati)
         Assert.Contains("xdg-open http://www.geolibretti.example/OK_GeoLibretti/ASEDM.htm", Avviati)
+        Assert.Contains("pregeo.exe", Avviati)
     End Sub
 
     <Fact>
