@@ -412,7 +412,10 @@ Public Class Form2
     End Sub
 
     Private Sub ToolStripButton11_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton11.Click
-        Collegamentodesk()
+        Dim WshShell = New WScriptShell
+        Dim ShortCut = WshShell.CreateShortcut(My.Computer.FileSystem.SpecialDirectories.Desktop & "\Gestione Monografie.lnk")
+        ShortCut.TargetPath = Application.ExecutablePath
+        ShortCut.Save()
 
     End Sub
 

@@ -138,7 +138,7 @@ Public Class Parte009
         Assert.Equal({"Il modulo OK_TafMis non è installato!", "Il modulo OK_GeoETM non è installato!", "Il modulo OK_Misurate non è installato!"}, Messaggi)
         Call New OK_MONOGRAFIE.Form2().ToolStripButton11.PerformClick()
         Dim Desk = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
-        Assert.Contains("Exec=mono ", File.ReadAllText(Directory.GetFiles(Desk, "*.desktop").Single()))
+        Assert.Contains("Exec=mono ", File.ReadAllText(Path.Combine(Desk, "Gestione Monografie.desktop")))
     End Sub
 
     <Fact>
