@@ -306,7 +306,6 @@ Public Class Parte006
         Assert.Equal("Informazioni", Messaggi.Last())
         F.ToolStripButton13.PerformClick()
         Assert.NotEmpty(Directory.GetFiles(OK_Geo.CartellaOK_Geo & "/temp", "Foto_*.PNG"))
-        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "/Desktop")
         F.ToolStripButton21.PerformClick()
         Assert.Contains("Exec=mono", File.ReadAllText(My.Computer.FileSystem.SpecialDirectories.Desktop & "/Gestione Estratti.desktop"))
     End Sub
