@@ -235,10 +235,10 @@ Public Class Scansioni
         ' released here before the PNG and PDF are copied and deleted.
         ImmagineTot.Dispose()
         If PictureBox1.Image IsNot Nothing Then
-            PictureBox1.Image.Dispose()
+            PictureBox1.Image.Dispose() : PictureBox1.Image = Nothing
         End If
         If PictureBox2.Image IsNot Nothing Then
-            PictureBox2.Image.Dispose()
+            PictureBox2.Image.Dispose() : PictureBox2.Image = Nothing
         End If
         If DecoMappa.ImmagineComune IsNot Nothing Then
             DecoMappa.ImmagineComune.Dispose()
@@ -251,10 +251,10 @@ Public Class Scansioni
         End If
 
         If PictureBox3.Image IsNot Nothing Then
-            PictureBox3.Image.Dispose()
+            PictureBox3.Image.Dispose() : PictureBox3.Image = Nothing
         End If
         If PictureBox4.Image IsNot Nothing Then
-            PictureBox4.Image.Dispose()
+            PictureBox4.Image.Dispose() : PictureBox4.Image = Nothing
         End If
 
         Dim NomeFilePiano As String

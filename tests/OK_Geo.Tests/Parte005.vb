@@ -51,9 +51,14 @@ Public Class Parte005
 
     <Fact>
     Public Sub ArchiviaEstrattoNellaCartellaDellaProvincia()
-        Dim F = Avvia("VAX.PDF")
+        Dim F = Avvia("VAX.PDF", "VAX2.PDF")
         Dim Emp = F.Label12.Text
         F.Button1.PerformClick()
+        Assert.Equal(1, F.ListBox1.Items.Count)
+        Assert.Empty(Messaggi)
+        ' The second is the same extract: the user is told, and it takes its place.
+        F.Button1.PerformClick()
+        Assert.Equal({"Esistente!"}, Messaggi)
         Assert.Equal(0, F.ListBox1.Items.Count)
         For Each Estensione In {".PNG", ".PDF"}
             Assert.True(File.Exists(Asedm("RM", "RM_H5010_0012A_19980305_VAX" & Estensione)), Estensione)
