@@ -35,9 +35,11 @@ Module Calcolo
             Comando_Disegno = 0 : Exit Sub
         End If
         Configura.Nome = Configura.NuovoNomePunto
-        Configura.X = (PrimoPuntoX + SecondoPuntoX) / 2
-        Configura.Y = (PrimoPuntoY + SecondoPuntoY) / 2
-        Configura.Z = (PrimoPuntoZ + SecondoPuntoZ) / 2
+        ' The third pick is projected onto the line through the first two.
+        Dim t As Double = ((TerzoPuntoX - PrimoPuntoX) * (SecondoPuntoX - PrimoPuntoX) + (TerzoPuntoY - PrimoPuntoY) * (SecondoPuntoY - PrimoPuntoY)) / ((SecondoPuntoX - PrimoPuntoX) ^ 2 + (SecondoPuntoY - PrimoPuntoY) ^ 2)
+        Configura.X = PrimoPuntoX + (SecondoPuntoX - PrimoPuntoX) * t
+        Configura.Y = PrimoPuntoY + (SecondoPuntoY - PrimoPuntoY) * t
+        Configura.Z = PrimoPuntoZ + (SecondoPuntoZ - PrimoPuntoZ) * t
         Configura.Des = Configura.NuovaDescrizione
         Configura.Codice = "RILIEVO_**"
         AggiungiPunto(Configura.Nome, Configura.X, Configura.Y, Configura.Z, Configura.Des, Configura.Codice, RasterSelezionato.ToString)
@@ -117,7 +119,7 @@ Module Calcolo
         Configura.X1 = PrimoPuntoX + (SecondoPuntoX - PrimoPuntoX) / Configura.D * Configura.Distanza1 : Configura.Y1 = PrimoPuntoY + (SecondoPuntoY - PrimoPuntoY) / Configura.D * Configura.Distanza1 : Configura.Z1 = PrimoPuntoZ + (SecondoPuntoZ - PrimoPuntoZ) / Configura.D * Configura.Distanza1
         ' Azimuth is measured clockwise from +Y, so a positive offset lands to the right when
         ' looking from the first point to the second.
-        Configura.X = Configura.X1 + A * Math.Sin(Configura.AZ + Math.PI / 2) : Configura.Y = Configura.Y1 + A * Math.Cos(Configura.AZ + Math.PI / 2)
+        Configura.X = Configura.X1 + A * Math.Sin(Configura.AZ + Math.PI / 2) : Configura.Y = Configura.Y1 + A * Math.Cos(Configura.AZ + Math.PI / 2) : Configura.Z = Configura.Z1
         NomePunto.ShowDialog()
         If ContinuaSiNo = -1 Then
             Comando_Disegno = 0 : Exit Sub

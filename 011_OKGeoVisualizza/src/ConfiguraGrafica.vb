@@ -101,9 +101,10 @@ Module ConfiguraGrafica
                 .EstrattoINQUADRAMENTO = Join(PComponiEstrattoINQ, "|")
             End If
         End With
+        ComponiEstratto()
 
         Dim Elemento As String
-        Elemento = Form1.Text
+        Elemento = System.IO.Path.ChangeExtension(NomeEstratto, "EMP")
         ' An extract opened from a raster (title containing EX_JPG or EX_TIF) is saved under a new
         ' name. Its PNG is copied beside it with the same base name.
         If InStr(Elemento, "EX_JPG") > 0 Or InStr(Elemento, "EX_TIF") > 0 Then
@@ -117,12 +118,12 @@ Module ConfiguraGrafica
                 Elemento = Salvataggio.FileName
                 My.Computer.FileSystem.WriteAllText(Elemento, LibrettoSplit.Estratto, False, System.Text.Encoding.ASCII)
                 Dim FileRaster As String
-                FileRaster = Form1.Text
+                FileRaster = System.IO.Path.ChangeExtension(NomeEstratto, "PNG")
                 ' Only an upper-case .EMP in the title is replaced. The target name is upper-cased
                 ' first, so its replace always matches.
                 FileRaster = Replace(FileRaster, ".EMP", ".PNG", , , CompareMethod.Binary)
 
-                Elemento = Replace(UCase(Elemento), ".EMP", ".PNG")
+                Elemento = Replace(Elemento, ".EMP", ".PNG", , , CompareMethod.Text)
                 FileCopy(FileRaster, Elemento)
                 TempNuoviPunti = ""
                 TempNuoviContorni = ""

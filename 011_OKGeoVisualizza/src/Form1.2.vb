@@ -118,8 +118,8 @@ Partial Public Class Form1
                         ' A click left of or above the raster leaves without editing or redrawing.
                         If SecondoPuntoX < 0 Then Exit Sub
                         If SecondoPuntoY < 0 Then Exit Sub
-                        If SecondoPuntoX > PNG(RasterSelezionato).PNGImmagine.Width Then Exit Sub
-                        If SecondoPuntoY > PNG(RasterSelezionato).PNGImmagine.Height Then Exit Sub
+                        If SecondoPuntoX >= PNG(RasterSelezionato).PNGImmagine.Width Then Exit Sub
+                        If SecondoPuntoY >= PNG(RasterSelezionato).PNGImmagine.Height Then Exit Sub
                         ' Color.Transparent has alpha zero, so the pixel is cleared rather than
                         ' painted.
                         PNG(RasterSelezionato).PNGImmagine.SetPixel(SecondoPuntoX, SecondoPuntoY, Color.Transparent)
@@ -241,7 +241,7 @@ Partial Public Class Form1
                                 ' when the text ends with CRLF.
                                 Dim Vet = Split(LibrettoSplit.Estratto8, vbCrLf)
                                 For i = 0 To UBound(Vet) - 1
-                                    If InStr(Vet(i), PrimoPuntoNome) > 0 Then
+                                    If InStr(Vet(i), "|" + PrimoPuntoNome + "|") > 0 Then
                                         ' The record is rewritten with the target's north (Y)
                                         ' before east (X), three decimals and a dot separator.
                                         Vet(i) = "8|" + PrimoPuntoNome + "|" + Replace(Format(SecondoPuntoY, "#########0.000") + "|" + Format(SecondoPuntoX, "#########0.000") + "|", ",", ".")
@@ -358,7 +358,7 @@ Fine:
                                 ' Estratto7 lines without "%" are kept as they are. The extract
                                 ' rings are then rebuilt from Riga7Split and appended.
                                 For i = 0 To UBound(Vet) - 1
-                                    If InStr(Vet(i), "%") = 0 Then TempEstratto += Vet(i) + vbCrLf
+                                    ' Riga7Split holds every ring (see EsplodiSette), so none is kept from here.
                                 Next
                                 LibrettoSplit.Estratto7 = TempEstratto
                                 TempEstratto = ""
@@ -606,6 +606,25 @@ Fine:
                         Dim Percorso As String = System.Environment.GetFolderPath(Environment.SpecialFolder.System)
                         ' The result file is opened in Notepad from the Windows system folder.
                         Process.Start("NOTEPAD.EXE", TmpS)
+                    Case Cornice
+                        SelezionaRaster()
+                    Case Info_Punto1
+                        GeoreferenziaRaster()
+                    Case Cornice2, Scala_Grafica2, Sposta_Raster2p
+                        TrovaPunto()
+                        Select Case PrimoPunto
+                            Case 0
+                                PrimoPuntoX = PuntoMouseX
+                                PrimoPuntoY = PuntoMouseY
+                                Label1.Text = Split(Label1.Text, vbCrLf)(0) + vbCrLf + "Secondo Punto"
+                                PrimoPunto = 1
+                            Case 1
+                                SecondoPuntoX = PuntoMouseX
+                                SecondoPuntoY = PuntoMouseY
+                                PrimoPunto = 0
+                                GeoreferenziaRaster()
+                                Label1.Text = Split(Label1.Text, vbCrLf)(0) + vbCrLf + "Primo Punto"
+                        End Select
                 End Select
         End Select
         ' Redraws after every handled click, so tool results and step labels show at once.

@@ -206,6 +206,12 @@ Partial Public Class Form1
                 Comando_Disegno = Info_Punto
                 Label1.Text = "Info Punto" & vbCrLf & "Indica il Punto"
                 Label1.Visible = True
+            Case "PUNTOPIEDE"
+                Configura.PuntiSiNo = 1
+                Ridisegna2()
+                Comando_Disegno = Punto_Piede
+                Label1.Text = "Punto Piede" & vbCrLf & "Primo Punto"
+                Label1.Visible = True
             Case "INFOPUNTO1"
                 Configura.PuntiSiNo = 1
                 Ridisegna2()

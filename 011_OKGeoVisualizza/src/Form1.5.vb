@@ -168,4 +168,100 @@ Partial Public Class Form1
         TornaAGeomappa()
         Close()
     End Sub
+
+    ''' <summary>The commands of Modifica Mappa, of the Punto and Disegno menus: each sets its Tag.</summary>
+    Private Sub Comando_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem19.Click, ToolStripMenuItem20.Click, ToolStripMenuItem23.Click,
+            SelezionaCorniceToolStripMenuItem.Click, LiberoToolStripMenuItem.Click, MedioToolStripMenuItem.Click, SquadroToolStripMenuItem.Click,
+            PuntoAllineatoToolStripMenuItem1.Click, PuntoDistanzaToolStripMenuItem.Click, ToolStripMenuItem2.Click, SingoloToolStripMenuItem.Click,
+            SpostaToolStripMenuItem.Click, PiedeToolStripMenuItem.Click
+        Dim Comandi As New Dictionary(Of Object, String) From {{ToolStripMenuItem23, "ELIMINA_PUNTO_ESTRATTO"}, {SelezionaCorniceToolStripMenuItem, "CORNICE"},
+            {LiberoToolStripMenuItem, "DISEGNAPUNTOTOP"}, {MedioToolStripMenuItem, "PUNTOMEDIO"}, {SquadroToolStripMenuItem, "PUNTOSQUADRO"},
+            {PuntoAllineatoToolStripMenuItem1, "PUNTOALLINEATO"}, {PuntoDistanzaToolStripMenuItem, "PUNTODISTANZA"}, {ToolStripMenuItem2, "PUNTORINOMINA"},
+            {SingoloToolStripMenuItem, "PUNTOELIMINA"}, {SpostaToolStripMenuItem, "PUNTOSPOSTA"}, {PiedeToolStripMenuItem, "PUNTOPIEDE"}}
+        ComandoTAG = If(Comandi.ContainsKey(sender), Comandi(sender), CType(sender, ToolStripItem).Tag)
+        EseguiComandoTAG()
+    End Sub
+
+    ''' <summary>Elimina dal ... al ...: the points named from one number to another are deleted (KILL).</summary>
+    Private Sub DalAlToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DalAlToolStripMenuItem.Click
+        Dim Dal As String = InputBox("Elimina dal Punto:", "Elimina Punti")
+        Dim Al As String = InputBox("al Punto:", "Elimina Punti")
+        If Val(Dal) <= 0 Or Val(Al) < Val(Dal) Then Exit Sub
+        For i As Integer = PuntiEstratto To PuntoTot - 1
+            If IsNumeric(Punto(i).Nome) AndAlso Val(Punto(i).Nome) >= Val(Dal) And Val(Punto(i).Nome) <= Val(Al) Then Punto(i).Codice = "KILL"
+        Next
+        Ridisegna2()
+    End Sub
+
+    ''' <summary>Ripristina: the change that Annulla took back comes again.</summary>
+    Private Sub ToolStripMenuItem21_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem21.Click
+        If SorryIndice + 1 > SorryCount - 1 Then Exit Sub
+        SorryIndice += 2
+        AnnullaToolStripMenuItem_Click(sender, e)
+    End Sub
+
+    Private Sub SalvaModificheToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SalvaModificheToolStripMenuItem.Click
+        SalvaModifiche()
+        AzzeraVariabili2()
+        ToolStripButton15.PerformClick()
+    End Sub
+
+    ''' <summary>Seleziona Cornice: the raster under the click becomes the selected one.</summary>
+    Private Sub SelezionaRaster()
+        Dim Scelto As Integer = -1
+        For i As Integer = RasterTot - 1 To 0 Step -1
+            If IncrocioXX >= PNG(i).XPNG And IncrocioXX <= PNG(i).XPNG + PNG(i).Base * PNG(i).ScalaPNG And IncrocioYY <= PNG(i).YPNG And IncrocioYY >= PNG(i).YPNG - PNG(i).Altezza * PNG(i).ScalaPNG Then
+                Scelto = i
+                Exit For
+            End If
+        Next
+        InterrompiComando()
+        RasterSelezionato = Scelto
+        If Scelto < 0 Then MsgBox("Nessun Raster!")
+    End Sub
+
+    ''' <summary>
+    ''' The georeferencing of the selected raster: Cornice2 (its frame corners in pixels), Scala
+    ''' Grafica (two points and their real distance), Sposta Raster (from the first point to the
+    ''' second), Incrocio Parametratura (the clicked grid cross gets the coordinates typed in). The
+    ''' raster's INQUADRAMENTO line follows.
+    ''' </summary>
+    Private Sub GeoreferenziaRaster()
+        Dim i As Integer = RasterSelezionato
+        If i < 0 Then
+            MsgBox("Seleziona un Raster!")
+            Exit Sub
+        End If
+        Select Case Comando_Disegno
+            Case Cornice2
+                PNG(i).CorniceW = (PrimoPuntoX - PNG(i).XPNG) / PNG(i).ScalaPNG : PNG(i).CorniceN = (PNG(i).YPNG - PrimoPuntoY) / PNG(i).ScalaPNG
+                PNG(i).CorniceE = (SecondoPuntoX - PNG(i).XPNG) / PNG(i).ScalaPNG : PNG(i).CorniceS = (PNG(i).YPNG - SecondoPuntoY) / PNG(i).ScalaPNG
+            Case Scala_Grafica2
+                DistanzaMisurata = Math.Sqrt((SecondoPuntoX - PrimoPuntoX) ^ 2 + (SecondoPuntoY - PrimoPuntoY) ^ 2)
+                DistanzaReale = Val(InputBox("Distanza sulla Mappa = " & Replace(Format(DistanzaMisurata, "0.000"), ",", ".") & vbCrLf & "Distanza Reale:", "Scala Grafica"))
+                If DistanzaReale <= 0 Or DistanzaMisurata = 0 Then Exit Sub
+                Dim k As Double = DistanzaReale / DistanzaMisurata
+                PNG(i).ScalaPNG = PNG(i).ScalaPNG * k
+                PNG(i).XPNG = PrimoPuntoX - (PrimoPuntoX - PNG(i).XPNG) * k
+                PNG(i).YPNG = PrimoPuntoY - (PrimoPuntoY - PNG(i).YPNG) * k
+            Case Sposta_Raster2p
+                PNG(i).XPNG += SecondoPuntoX - PrimoPuntoX
+                PNG(i).YPNG += SecondoPuntoY - PrimoPuntoY
+            Case Info_Punto1
+                Dim Nord As String = InputBox("Nord dell'Incrocio:", "Incrocio Parametratura")
+                Dim Est As String = InputBox("Est dell'Incrocio:", "Incrocio Parametratura")
+                If Nord = "" Or Est = "" Then Exit Sub
+                PNG(i).XPNG += Val(Est) - IncrocioXX
+                PNG(i).YPNG += Val(Nord) - IncrocioYY
+        End Select
+        Dim Righe() As String = Split(PNG(i).EMP, vbCrLf)
+        For r As Integer = 0 To UBound(Righe)
+            If Righe(r).StartsWith("6|INQUADRAMENTO|") Then
+                Dim Campi() As String = Split(Righe(r), "|")
+                Campi(2) = Replace(PNG(i).YPNG.ToString, ",", ".") : Campi(3) = Replace(PNG(i).XPNG.ToString, ",", ".") : Campi(4) = Replace(PNG(i).ScalaPNG.ToString, ",", ".")
+                Righe(r) = Join(Campi, "|")
+            End If
+        Next
+        PNG(i).EMP = Join(Righe, vbCrLf)
+    End Sub
 End Class

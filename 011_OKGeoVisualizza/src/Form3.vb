@@ -18,16 +18,30 @@ Public Class Form3
         CancelButton = Button2
     End Sub
 
+    Private Sub Form3_VisibleChanged(sender As Object, e As EventArgs) Handles MyBase.VisibleChanged
+        If Not Visible Then Exit Sub
+        TextBox1.Text = StringaPubblica
+    End Sub
+
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        StringaPubblica = Trim(TextBox1.Text)
-        If StringaPubblica = "" Then Exit Sub
-        CalcolaPosizioneNomeParticella()
+        If Trim(TextBox1.Text) = "" Then Exit Sub
+        DialogResult = DialogResult.OK
         Close()
-        Ridisegna2()
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        NumeroAnteprimaContorno = 0
+        DialogResult = DialogResult.Cancel
         Close()
+    End Sub
+
+    ''' <summary>OK (or a closing with OK): the contour takes the name; otherwise it is dropped.</summary>
+    Private Sub Form3_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+        If DialogResult = DialogResult.OK And Trim(TextBox1.Text) <> "" Then
+            StringaPubblica = Trim(TextBox1.Text)
+            CalcolaPosizioneNomeParticella()
+        Else
+            NumeroAnteprimaContorno = 0
+        End If
+        Ridisegna2()
     End Sub
 End Class

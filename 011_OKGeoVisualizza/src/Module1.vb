@@ -1522,7 +1522,6 @@ Module Module1
         Next
         PNG(0).PNGImmagine = bitmap1
 
-        bitmap1.Dispose()
     End Sub
 
 End Module

@@ -128,7 +128,7 @@ Module Module2
             PNG(IdRaster).PNGImmagine.Save(PNG(IdRaster).PNGNome)
         Next
         ' mappe.txt is rewritten with only the rasters currently loaded.
-        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo + "\risorse\mappe.txt", TotaleMappe, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo + "\risorse\MAPPE.TXT", TotaleMappe, False, System.Text.Encoding.ASCII)
     End Sub
 
     Public Sub TuttoRasterDXF()

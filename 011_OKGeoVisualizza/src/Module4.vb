@@ -61,6 +61,7 @@ Module Module4
     ''' 1 for a hatching "L" line), e.g. "NC|12|12|450|_|1|2|3|1|". No CRLF at the end.
     ''' </summary>
     Public Sub EsplodiSette()
+        EsplodiEstratto()
         Dim Anelli As New List(Of String)
         Dim Coda As String = "", Vertici As String = ""
         For Each Riga As String In Split(LibrettoSplit.Estratto7, vbCrLf)

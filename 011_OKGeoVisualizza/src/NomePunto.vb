@@ -23,7 +23,8 @@ Public Class NomePunto
         CancelButton = Button2
     End Sub
 
-    Private Sub NomePunto_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub NomePunto_VisibleChanged(sender As Object, e As EventArgs) Handles MyBase.VisibleChanged
+        If Not Visible Then Exit Sub
         ContinuaSiNo = -1
         TextBox1.Text = Configura.NuovoNomePunto
         TextBox2.Text = Configura.NuovaDescrizione
@@ -31,15 +32,20 @@ Public Class NomePunto
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        Configura.NuovoNomePunto = Trim(TextBox1.Text)
-        Configura.NuovaDescrizione = TextBox2.Text
-        If Val(TextBox3.Text) <> 0 Then Configura.Incrementa = Val(TextBox3.Text)
-        ContinuaSiNo = 1
+        DialogResult = DialogResult.OK
         Close()
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        ContinuaSiNo = -1
+        DialogResult = DialogResult.Cancel
         Close()
+    End Sub
+
+    Private Sub NomePunto_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+        If DialogResult <> DialogResult.OK Or Trim(TextBox1.Text) = "" Then Exit Sub
+        Configura.NuovoNomePunto = Trim(TextBox1.Text)
+        Configura.NuovaDescrizione = TextBox2.Text
+        If Val(TextBox3.Text) <> 0 Then Configura.Incrementa = Val(TextBox3.Text)
+        ContinuaSiNo = 1
     End Sub
 End Class

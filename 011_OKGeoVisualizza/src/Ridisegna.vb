@@ -85,8 +85,8 @@ Module Ridisegna
                         ImmagineX = Convert.ToSingle((PNG(Contatore).Base * PNG(Contatore).ScalaPNG) * Scala)
                         ImmagineY = Convert.ToSingle((PNG(Contatore).Altezza * PNG(Contatore).ScalaPNG) * Scala)
                         ' Changes the stored raster bitmaps in place on every redraw, not a copy.
-                        PNG(Contatore).PNGImmagine.MakeTransparent()
-                        If Not PNG(Contatore).PNGImmagineSC Is Nothing Then PNG(Contatore).PNGImmagineSC.MakeTransparent()
+                        PNG(Contatore).PNGImmagine.MakeTransparent(Color.White)
+                        If Not PNG(Contatore).PNGImmagineSC Is Nothing Then PNG(Contatore).PNGImmagineSC.MakeTransparent(Color.White)
 
                         ' AA
                         If AntiAliasing = -1 Then

@@ -35,7 +35,7 @@ Public Class Parte011
 
     ''' <summary>A press of the mouse on the drawing at the world point X (east), Y (north).</summary>
     Private Sub Clic(F As Form1, X As Double, Y As Double, Optional Tasto As MouseButtons = MouseButtons.Left)
-        G.Scala = 20
+        G.Scala = 20 : G.CentroX = X - 10 : G.CentroY = Y + 10
         Dim Evento As New MouseEventArgs(Tasto, 1, CInt((X - G.CentroX) * G.Scala), CInt(-(Y - G.CentroY) * G.Scala), 0)
         GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.PictureBox1, {Evento})
     End Sub
@@ -248,5 +248,205 @@ Public Class Parte011
         F.ToolStripMenuItem3.PerformClick()
         Assert.True(F.IsDisposed)
         Assert.Equal("OK_GeoMappa.EXE", OK_Geo.ModuloDaAttivare)
+    End Sub
+
+    Private Function Punti() As IEnumerable(Of ArchivioEntita.A_Punto)
+        Return ArchivioEntita.Punto.Take(ArchivioEntita.PuntoTot)
+    End Function
+
+    <Fact>
+    Public Sub InserisciPuntoAnnullaRipristinaESalvaEMP()
+        Dim F = Visualizza()
+        F.DisegnaPuntoToolStripMenuItem.PerformClick()
+        Clic(F, 1500150, 5000150)
+        Clic(F, 1500160, 5000150)
+        Dim Salvato = File.ReadAllText(Dato("t.EMP"))
+        Assert.Contains("|5000150.000|1500150.000|" & vbCrLf, Salvato)
+        Assert.Contains("|5000150.000|1500160.000|" & vbCrLf, Salvato)
+        Assert.EndsWith("6|INQUADRAMENTO|5000300|1500000|1|0|0|0|" & vbCrLf, Salvato)
+        F.AnnullaToolStripMenuItem.PerformClick()
+        Assert.DoesNotContain("|1500160.000|", Pregeo.LibrettoSplit.Estratto)
+        F.ToolStripMenuItem21.PerformClick()
+        Assert.Contains("|1500160.000|", Pregeo.LibrettoSplit.Estratto)
+        F.AnnullaToolStripMenuItem.PerformClick()
+        F.SalvaModificheToolStripMenuItem.PerformClick()
+        Assert.DoesNotContain("|1500160.000|", File.ReadAllText(Dato("t.EMP")))
+        Assert.Contains(Punti(), Function(P) P.X1 = 1500150 And P.Codice = "ESTRATTO_%%")
+    End Sub
+
+    <Fact>
+    Public Sub VettorizzaParticellaDaUnNome()
+        Dim F = Visualizza()
+        F.DisegnaContornoToolStripMenuItem.PerformClick()
+        Clic(F, 1500100, 5000100)
+        Clic(F, 1500200, 5000100)
+        Clic(F, 1500150, 5000050)
+        Clic(F, 1500100, 5000100)
+        Dim Nome = Global.OK_GeoVisualizza.My.MyProject.Forms.Form3
+        Nome.TextBox1.Text = "99"
+        Nome.Button1.PerformClick()
+        F.SalvaModificheToolStripMenuItem.PerformClick()
+        Assert.Matches("7\|4\|1\|2\|[0-9]+%\|1\|NC\|99\|99\|2500\|", File.ReadAllText(Dato("t.EMP")))
+    End Sub
+
+    <Fact>
+    Public Sub PuntoSuContornoSpostaEdEliminaPuntoEstratto()
+        Dim F = Visualizza()
+        File.WriteAllText(Dato("p.EMP"), "6|ESTRATTO DI MAPPA|" & vbCrLf & "8|1%|0|0|" & vbCrLf & "8|2%|0|10|" & vbCrLf & "8|3%|10|10|" & vbCrLf & "8|4%|10|0|" & vbCrLf &
+                          "8|11%|20|20|" & vbCrLf & "7|5|1%|2%|3%|4%|1%|NC|5|5|100|" & vbCrLf & "6|INQUADRAMENTO|30|0|1|0|0|0|" & vbCrLf)
+        F.ApriFile(Dato("p.EMP"))
+        F.ToolStripMenuItem19.PerformClick()
+        Clic(F, 0, 0)
+        Clic(F, 10, 0)
+        Clic(F, 5, 0)
+        Assert.Contains("8|12%|0.000|5.000|", Pregeo.LibrettoSplit.Estratto)
+        Assert.Contains("7|6|1%|12%|2%|3%|4%|1%|NC|5|5|100|", Pregeo.LibrettoSplit.Estratto)
+        F.ToolStripButton15.PerformClick()
+        F.InterrompiComandoToolStripMenuItem.PerformClick()
+        F.ToolStripMenuItem20.PerformClick()
+        Clic(F, 0, 0)
+        Clic(F, -1, -2)
+        Assert.Contains("8|1%|-2.000|-1.000|", Pregeo.LibrettoSplit.Estratto)
+        Assert.Contains("8|11%|20|20|", Pregeo.LibrettoSplit.Estratto)
+        F.ToolStripButton15.PerformClick()
+        F.InterrompiComandoToolStripMenuItem.PerformClick()
+        RispostaMessaggio = DialogResult.Yes
+        F.ToolStripMenuItem23.PerformClick()
+        Clic(F, 0, 10)
+        Assert.DoesNotContain("|4%|", Pregeo.LibrettoSplit.Estratto)
+        Assert.Contains("7|5|1%|12%|2%|3%|1%|NC|5|5|100|", Pregeo.LibrettoSplit.Estratto)
+    End Sub
+
+    <Fact>
+    Public Sub CostruzioniDiPuntiDalMenuPunto()
+        Dim F = Visualizza()
+        RispostaFinestra = DialogResult.OK
+        Configura.NuovoNomePunto = "100" : Configura.Incrementa = 1 : Configura.Z = 99
+        F.LiberoToolStripMenuItem.PerformClick()
+        Clic(F, 1500130, 5000170)
+        Assert.Equal("100", Punti().Last().Nome)
+        F.MedioToolStripMenuItem.PerformClick()
+        Clic(F, 1500100, 5000100)
+        Clic(F, 1500200, 5000200)
+        Assert.Equal("101", Punti().Last().Nome)
+        F.PiedeToolStripMenuItem.PerformClick()
+        Clic(F, 1500100, 5000100)
+        Clic(F, 1500200, 5000100)
+        Clic(F, 1500250, 5000150)
+        Assert.Equal({1500250.0, 5000100.0}, {Punti().Last().X1, Punti().Last().Y1})
+        Risposte.Enqueue("50") : Risposte.Enqueue("10")
+        F.SquadroToolStripMenuItem.PerformClick()
+        Clic(F, 1500100, 5000100)
+        Clic(F, 1500200, 5000100)
+        Assert.Equal({1500150.0, 5000090.0, 0.0}, {Math.Round(Punti().Last().X1, 6), Math.Round(Punti().Last().Y1, 6), Punti().Last().Z1})
+        Risposte.Enqueue("30")
+        F.PuntoAllineatoToolStripMenuItem1.PerformClick()
+        Clic(F, 1500100, 5000100)
+        Clic(F, 1500100, 5000200)
+        Assert.Equal({"104", "1500100", "5000130"}, {Punti().Last().Nome, CStr(Math.Round(Punti().Last().X1, 6)), CStr(Math.Round(Punti().Last().Y1, 6))})
+        Assert.Equal("105", Configura.NuovoNomePunto)
+    End Sub
+
+    <Fact>
+    Public Sub DistanzaRinominaSpostaEdEliminaPunti()
+        Dim F = Visualizza()
+        RispostaFinestra = DialogResult.OK
+        For Each P In {"100", "101", "102"}
+            ArchivioEntita.AggiungiPunto(P, 1500140 + Val(P) - 100, 5000140, 0, "", "RILIEVO_**", "-1")
+        Next
+        Risposte.Enqueue("20")
+        F.PuntoDistanzaToolStripMenuItem.PerformClick()
+        Clic(F, 1500100, 5000100)
+        Clic(F, 1500140, 5000140)
+        Assert.Equal(1500100 + 20 / Math.Sqrt(2), Punti().First(Function(P) P.Nome = "100").X1, 6)
+        F.InterrompiComandoToolStripMenuItem.PerformClick()
+        Configura.NuovoNomePunto = "200"
+        F.ToolStripMenuItem2.PerformClick()
+        Clic(F, 1500141, 5000140)
+        Assert.Contains(Punti(), Function(P) P.Nome = "200" And P.X1 = 1500141)
+        F.SpostaToolStripMenuItem.PerformClick()
+        Clic(F, 1500142, 5000140)
+        Clic(F, 1500160, 5000160)
+        Assert.Contains(Punti(), Function(P) P.Nome = "102" And P.X1 = 1500160)
+        F.SingoloToolStripMenuItem.PerformClick()
+        Clic(F, 1500141, 5000140)
+        Assert.Equal("KILL", Punti().First(Function(P) P.Nome = "200").Codice)
+        Risposte.Enqueue("100") : Risposte.Enqueue("102")
+        F.DalAlToolStripMenuItem.PerformClick()
+        Assert.Equal("KILL", Punti().First(Function(P) P.Nome = "102").Codice)
+        Assert.Equal("RILIEVO_**", Punti().First(Function(P) P.Nome = "1").Codice)
+    End Sub
+
+    <Fact>
+    Public Sub GeoreferenziazioneDelRaster()
+        Dim F = Visualizza()
+        F.SelezionaCorniceToolStripMenuItem.PerformClick()
+        Clic(F, 1500010, 5000290)
+        Assert.Equal(0, G.RasterSelezionato)
+        F.ComandoTAG = "SPOSTARASTER2P" : F.EseguiComandoTAG()
+        Clic(F, 1500100, 5000100)
+        Clic(F, 1500110, 5000105)
+        Assert.Equal({1500010.0, 5000305.0}, {G.PNG(0).XPNG, G.PNG(0).YPNG})
+        Risposte.Enqueue("200")
+        F.ComandoTAG = "SCALA_GRAFICA2" : F.EseguiComandoTAG()
+        Clic(F, 1500010, 5000305)
+        Clic(F, 1500110, 5000305)
+        Assert.Equal(2, G.PNG(0).ScalaPNG, 6)
+        Risposte.Enqueue("5000400") : Risposte.Enqueue("1500000")
+        F.ComandoTAG = "INFOPUNTO1" : F.EseguiComandoTAG()
+        Clic(F, 1500010, 5000305)
+        Assert.Equal({1500000.0, 5000400.0}, {G.PNG(0).XPNG, G.PNG(0).YPNG})
+        Assert.EndsWith("6|INQUADRAMENTO|5000400|1500000|2|0|0|0|" & vbCrLf, G.PNG(0).EMP)
+        F.ComandoTAG = "CORNICE2" : F.EseguiComandoTAG()
+        Clic(F, 1500020, 5000380)
+        Clic(F, 1500578, 5000000)
+        Assert.Equal({10, 10, 289, 200}, {G.PNG(0).CorniceW, G.PNG(0).CorniceN, G.PNG(0).CorniceE, G.PNG(0).CorniceS})
+        Module2.SalvaRaster()
+        Assert.Equal("6|INQUADRAMENTO|5000400|1500000|2|" & G.PNG(0).PNGNome & "|" & vbCrLf, File.ReadAllText(Path.Combine(Casa, "OK_GEO", "risorse", "MAPPE.TXT")))
+    End Sub
+
+    <Fact>
+    Public Sub StrumentiDeiPixel()
+        Dim F = Visualizza()
+        G.RasterSelezionato = 0
+        F.ComandoTAG = "COLORAPIXEL" : F.EseguiComandoTAG()
+        Clic(F, 1500050.5, 5000249.5)
+        Assert.Equal(Drawing.Color.Black.ToArgb(), G.PNG(0).PNGImmagine.GetPixel(50, 50).ToArgb())
+        G.RasterSelezionato = 0
+        F.ComandoTAG = "ELIMINAPIXEL" : F.EseguiComandoTAG()
+        Clic(F, 1500060.5, 5000249.5)
+        Clic(F, 1500300.2, 5000249.5)
+        Assert.Equal(0, G.PNG(0).PNGImmagine.GetPixel(60, 50).A)
+        G.RasterSelezionato = 0
+        F.ComandoTAG = "MOSTRACOLOREPIXEL" : F.EseguiComandoTAG()
+        Clic(F, 1500050.5, 5000249.5)
+        Assert.Equal({"Color [A=255, R=0, G=0, B=0]"}, Messaggi)
+        G.RasterSelezionato = 0
+        F.ComandoTAG = "SELEZIONAPIXEL" : F.EseguiComandoTAG()
+        Clic(F, 1500010, 5000290)
+        Clic(F, 1500020, 5000280)
+        Assert.Equal(1, ArchivioEntita.SelezionaPixelSiNo)
+        Module1.ColoraMappa()
+        Assert.Equal(Drawing.Color.Red.ToArgb(), G.PNG(0).PNGImmagine.GetPixel(50, 50).ToArgb())
+        F.ToolStripButton3.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub ConfiguraSalvaERileggeIParametri()
+        Dim F = Visualizza(False)
+        F.CongelaScongelaToolStripMenuItem.PerformClick()
+        Dim Finestra = Global.OK_GeoVisualizza.My.MyProject.Forms.Form10
+        Finestra.Caselle(0).Checked = False
+        Finestra.Testi(5).Text = "14"
+        Finestra.Testi(1).Text = "300"
+        Finestra.Button1.PerformClick()
+        Dim Parametri = File.ReadAllText(Path.Combine(Casa, "OK_GEO", "risorse", "GeoVisualizza1.TXT"))
+        Assert.StartsWith("-1_PUNTISINO" & vbCrLf, Parametri)
+        Assert.Contains(vbCrLf & "300_NOMENUOVOPUNTO" & vbCrLf, Parametri)
+        Assert.Contains(vbCrLf & "14_HFONT" & vbCrLf, Parametri)
+        ConfiguraGrafica.AltezzaFont = 10 : Configura.PuntiSiNo = 1 : Configura.NuovoNomePunto = "1"
+        Module4.CaricaGeo()
+        Assert.Equal({14, -1}, {ConfiguraGrafica.AltezzaFont, Configura.PuntiSiNo})
+        Assert.Equal("300", Configura.NuovoNomePunto)
     End Sub
 End Class
