@@ -668,8 +668,8 @@ Public Class Scansioni
     End Sub
 
     Private Sub ListBox3_Click(sender As Object, e As EventArgs) Handles ListBox3.Click
-        ' Characters from 9 on skip "SS_CCCC_". Setting TextBox2 then reruns the lookup.
-        TextBox2.Text = Trim(Mid(ListBox3.Items(ListBox3.SelectedIndex), 9))
+        ' The name field, after "SS_CCCC_", without spaces as the lookup compares it. Setting TextBox2 then reruns the lookup.
+        TextBox2.Text = Replace(Split(ListBox3.Items(ListBox3.SelectedIndex), "_")(2), " ", "")
     End Sub
 
     Private Sub ToolStripButton10_Click(sender As Object, e As EventArgs)

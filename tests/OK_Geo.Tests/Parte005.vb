@@ -86,8 +86,13 @@ Public Class Parte005
         F.TextBox2.Text = "MILANO"
         Assert.Equal(1, Estratti2DXF.Module3.ContinuaSiNo)
         Assert.Equal("MI_F2050_00070_19980305_VAX.PDF", F.TextBox1.Text)
-        F.TextBox2.Text = "VIBO"
+        F.TextBox2.Text = "FIUMI"
+        Assert.StartsWith("RM_M297", F.TextBox1.Text)
+        ' A click on a comune of the list (padded, as built from Pregeo's Comunt.DAT) chooses it.
+        F.ListBox3.SelectedIndex = 3
+        F.GetType().GetMethod("ListBox3_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {F.ListBox3, EventArgs.Empty})
         Assert.StartsWith("VV_F537", F.TextBox1.Text)
+        Assert.Empty(Messaggi)
         F.TextBox2.Text = "NESSUNO"
         Assert.Equal(-1, Estratti2DXF.Module3.ContinuaSiNo)
         Assert.Contains("Comune non trovato!", Messaggi)
