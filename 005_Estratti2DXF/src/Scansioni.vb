@@ -619,8 +619,8 @@ Public Class Scansioni
         End If
 
         allegato1 = Trim(allegato1)
-        ' The letter found above reaches TextBox8. MosaicatoSiNo above 2 overrides both types, and "MOSAICATO" sends
-        ' Button1_Click down the mosaic archive path.
+        ' The letter found above reaches TextBox8. MosaicatoSiNo above 2 overrides both types, and
+        ' "MOSAICATO" sends Button1_Click down the mosaic archive path.
         If DecoMappa.NuparX > 10 Or DecoMappa.NuparY > 10 Then
 
             TextBox7.Text = "INTERO"
@@ -668,7 +668,8 @@ Public Class Scansioni
     End Sub
 
     Private Sub ListBox3_Click(sender As Object, e As EventArgs) Handles ListBox3.Click
-        ' The name field, after "SS_CCCC_", without spaces as the lookup compares it. Setting TextBox2 then reruns the lookup.
+        ' The name field after "SS_CCCC_", without spaces as the lookup compares it. Setting TextBox2
+        ' then reruns the lookup.
         TextBox2.Text = Replace(Split(ListBox3.Items(ListBox3.SelectedIndex), "_")(2), " ", "")
     End Sub
 
