@@ -1,6 +1,6 @@
 Public Class Parte005
     ' VAX.PDF: an extract with 2 x 2 grid marks 10 cm apart and the cartouche "COMUNE DI ROMA
-    ' FOGLIO 12A / DATA 05/03/1998 SCALA 1:2000". H501_001200.CXF: parcels 125, 126 and 127 (with
+    ' FOGLIO 12A / DATA 05/03/1998 SCALA 1:2000"; MOSAICO.PDF: the same, twice (two pages). H501_001200.CXF: parcels 125, 126 and 127 (with
     ' an island), a text, a fiducial point and a line.
     Private ReadOnly Dati As String = Path.Combine(Radice(), "tests", "OK_Geo.Tests", "dati", "005")
 
@@ -12,7 +12,7 @@ Public Class Parte005
         Estratti2DXF.Pregeo.CaricaRisorsePregeo()
         File.Copy(Path.Combine(Radice(), "bin", "PDFtoIMG.exe"), Path.Combine(Application.StartupPath, "PDFtoIMG.exe"), True)
         For Each Nome In Pdf
-            File.Copy(Path.Combine(Dati, "VAX.PDF"), Path.Combine(Estratti2DXF.OK_Geo.CartellaOK_Geo, "ASEDM", "PDF", Nome))
+            File.Copy(Path.Combine(Dati, If(File.Exists(Path.Combine(Dati, Nome)), Nome, "VAX.PDF")), Path.Combine(Estratti2DXF.OK_Geo.CartellaOK_Geo, "ASEDM", "PDF", Nome))
         Next
         Estratti2DXF.DecoMappa.VerificaCarattere = 0
         Dim F As New Estratti2DXF.Scansioni
@@ -70,10 +70,14 @@ Public Class Parte005
 
     <Fact>
     Public Sub ArchiviaMosaicatoEToglieIlPDFDallElenco()
-        Dim F = Avvia("VAX.PDF")
-        F.TextBox7.Text = "MOSAICATO"
+        ' Two pages: the PDF and two pictures.
+        Dim F = Avvia("MOSAICO.PDF")
+        Assert.Equal("VAX 3", F.Label9.Text)
+        Assert.Equal("MOSAICATO", F.TextBox7.Text)
         F.Button1.PerformClick()
-        Assert.True(File.Exists(Asedm("0 Solo Mosaicati", "RM_H5010_0012A_19980305_MOSAICATO1.PNG")))
+        For Each Numero In {1, 2}
+            Assert.True(File.Exists(Asedm("0 Solo Mosaicati", "RM_H5010_0012A_19980305_MOSAICATO" & Numero & ".PNG")))
+        Next
         Assert.Empty(Directory.GetFiles(Asedm("PDF")))
         Assert.Equal(0, F.ListBox1.Items.Count)
         F.Close()
