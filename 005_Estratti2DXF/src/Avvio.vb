@@ -144,16 +144,16 @@ Public Module Avvio
             For v As Integer = 1 To Anello.Count - 1
                 Dim p1 As Double() = Punti(Anello(v - 1) - 1), p2 As Double() = Punti(Anello(v) - 1)
                 Area += p1(0) * p2(1) - p2(0) * p1(1)
-                G.DrawLine(Pens.Black, Pixel(p1)(0), Pixel(p1)(1), Pixel(p2)(0), Pixel(p2)(1))
+                G.DrawLine(Pens.Black, Pixel(p1(0), p1(1)), Pixel(p2(0), p2(1)))
             Next
             Testo.Append("7|" & Anello.Count & "|" & String.Join("|", Anello) & "|NC|" & Codici(k) & "|" & Codici(k) & "|" & Format(Math.Abs(Area / 2), "0") & "|" & vbCrLf)
         Next
         For Each Linea As Double() In Linee
-            G.DrawLine(Pens.Black, Pixel({Linea(0), Linea(1)})(0), Pixel({Linea(0), Linea(1)})(1), Pixel({Linea(2), Linea(3)})(0), Pixel({Linea(2), Linea(3)})(1))
+            G.DrawLine(Pens.Black, Pixel(Linea(0), Linea(1)), Pixel(Linea(2), Linea(3)))
         Next
         Dim Carattere As New Font("Arial", 10)
         For Each Scritta As Object() In Testi
-            G.DrawString(Scritta(0), Carattere, Brushes.Black, Pixel({CDbl(Scritta(1)), CDbl(Scritta(2))})(0), Pixel({CDbl(Scritta(1)), CDbl(Scritta(2))})(1))
+            G.DrawString(Scritta(0), Carattere, Brushes.Black, Pixel(Scritta(1), Scritta(2)))
         Next
         G.Dispose()
         Testo.Append("6|INQUADRAMENTO|" & Cifra(INORD) & "|" & Cifra(IEST) & "|" & Cifra(ScalaMappa) & "|0|0|0|" & vbCrLf)
@@ -163,9 +163,9 @@ Public Module Avvio
         EMP2DXF(IO.Path.ChangeExtension(NomeCXF, "EMP"))
     End Sub
 
-    ' A coordinate of the picture (pixels) for an east, north pair.
-    Private Function Pixel(Punto As Double()) As Single()
-        Return {(Punto(0) - IEST) / ScalaMappa, (INORD - Punto(1)) / ScalaMappa}
+    ' The point of the picture (pixels) for an east, north pair.
+    Private Function Pixel(Est As Double, Nord As Double) As PointF
+        Return New PointF((Est - IEST) / ScalaMappa, (INORD - Nord) / ScalaMappa)
     End Function
 
     Private Function Cifra(Valore As Double) As String
