@@ -69,7 +69,7 @@ Public Module Avvio
         ScalaMappa = ScalaFoglio * 0.0254 / 200
         Dim Punti As New List(Of Double()), NomiPunti As New Dictionary(Of String, Integer)
         Dim Anelli As New List(Of List(Of Integer)), Codici As New List(Of String)
-        Dim Linee As New List(Of Double()), Testi As New List(Of Object()), Fiduciali As New List(Of String)
+        Dim Linee As New List(Of Double()), Testi As New List(Of Object()), Fiduciali As New List(Of String), PuntiFiduciali As New List(Of Double())
         Dim i As Integer = 0
         Do While i <= UBound(Righe)
             Select Case Righe(i)
@@ -110,26 +110,26 @@ Public Module Avvio
                     i += 6
                 Case "FIDUCIALE"
                     Fiduciali.Add("8|PF" & Righe(i + 1) & "|" & Righe(i + 4) & "|" & Righe(i + 3) & "|")
-                    Punti.Add({Val(Righe(i + 3)), Val(Righe(i + 4))})
+                    PuntiFiduciali.Add({Val(Righe(i + 3)), Val(Righe(i + 4))})
                     i += 7
                 Case Else
                     i += 1
             End Select
         Loop
-        If Punti.Count = 0 Then
+        Dim Tutti As List(Of Double()) = Punti.Concat(PuntiFiduciali).ToList()
+        If Tutti.Count = 0 Then
             MsgBox("Il file " & NomeCXF & " non contiene un foglio di mappa CXF")
             Exit Sub
         End If
         ' The picture's top left corner, 10 m beyond the drawing.
-        IEST = Punti.Min(Function(p) p(0)) - 10
-        INORD = Punti.Max(Function(p) p(1)) + 10
-        Dim Larghezza As Integer = (Punti.Max(Function(p) p(0)) + 10 - IEST) / ScalaMappa
-        Dim Altezza As Integer = (INORD - Punti.Min(Function(p) p(1)) + 10) / ScalaMappa
-        Dim Numero8 As Integer = NomiPunti.Count
+        IEST = Tutti.Min(Function(p) p(0)) - 10
+        INORD = Tutti.Max(Function(p) p(1)) + 10
+        Dim Larghezza As Integer = (Tutti.Max(Function(p) p(0)) + 10 - IEST) / ScalaMappa
+        Dim Altezza As Integer = (INORD - Tutti.Min(Function(p) p(1)) + 10) / ScalaMappa
 
         Dim Testo As New System.Text.StringBuilder
         Testo.Append("0|AUTOALLESTITO|0|0|0|0|0|0|0|0|" & vbCrLf & "6|ESTRATTO DI MAPPA|" & vbCrLf)
-        For k As Integer = 0 To Numero8 - 1
+        For k As Integer = 0 To Punti.Count - 1
             Testo.Append("8|" & (k + 1) & "|" & Cifra(Punti(k)(1)) & "|" & Cifra(Punti(k)(0)) & "|" & vbCrLf)
         Next
         For Each Riga As String In Fiduciali
