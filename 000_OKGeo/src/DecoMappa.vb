@@ -159,6 +159,8 @@ Public Module DecoMappa
         Dim Chiavi() As String = {"COMUNE", "FOGLIO", "DATA", "SCALA", "SEZIONE", "ALLEGATO", "PARTICELLA"}
         ParolaComune = ""
         ParolaFoglio = ""
+        ImmagineComune = Nothing
+        ImmagineFOGLIO = Nothing
         For k As Integer = 0 To Parole.Count - 2
             Dim Fine As Integer = k + 1
             Select Case Parole(k)
