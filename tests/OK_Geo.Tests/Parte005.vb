@@ -1,7 +1,8 @@
 Public Class Parte005
     ' VAX.PDF: an extract with 2 x 2 grid marks 10 cm apart and the cartouche "COMUNE DI ROMA
-    ' FOGLIO 12A / DATA 05/03/1998 SCALA 1:2000"; MOSAICO.PDF: the same, twice (two pages). H501_001200.CXF: parcels 125, 126 and 127 (with
-    ' an island), a text, a fiducial point and a line.
+    ' FOGLIO 12A / DATA 05/03/1998 SCALA 1:2000"; MOSAICO.PDF: the same, twice (two pages).
+    ' H501_001200.CXF: parcels 125, 126 and 127 (with an island), a fiducial point between them, a
+    ' text and a line.
     Private ReadOnly Dati As String = Path.Combine(Radice(), "tests", "OK_Geo.Tests", "dati", "005")
 
     ''' <summary>The data folders, the Pregeo resources and PDFtoIMG beside the program (the test
