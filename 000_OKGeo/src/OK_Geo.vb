@@ -13,7 +13,7 @@ Public Module OK_Geo
 
     Public Sub CreaCartellaOK_Geo()
         CartellaOK_Geo = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\OK_GEO"
-        For Each Cartella As String In {"", "\temp", "\risorse", "\risorse\cfg", "\risorse\utente", "\risorse\login", "\risorse\DocfaBackup", "\TempDocfa", "\BackDocfa", "\ARCHIVI\XML", "\ARCHIVI\FUSIONI", "\risorse\COPIA", "\ASEDM\PDF", "\ASEDM\0 Solo Mosaicati"}
+        For Each Cartella As String In {"", "\temp", "\risorse", "\risorse\cfg", "\risorse\utente", "\risorse\login", "\risorse\DocfaBackup", "\TempDocfa", "\BackDocfa", "\ARCHIVI\XML", "\ARCHIVI\FUSIONI", "\risorse\COPIA", "\ASEDM\PDF", "\ASEDM\0 Solo Mosaicati", "\LavoriAperti", "\ZIPUNZIP"}
             System.IO.Directory.CreateDirectory(CartellaOK_Geo & Cartella)
         Next
     End Sub

@@ -348,7 +348,7 @@ Partial Public Class Form1
                 Directory.CreateDirectory(CartellaLavoro)
 
             Else
-
+                CartellaLavoro = CartellaOK_Geo & "\lavori\" & IO.Path.GetFileNameWithoutExtension(NomeDelFile)
                 FileCopy(NomeDelFile, FileLocale)
                 ZipFile.ExtractToDirectory(FileLocale, CartellaOK_Geo & "\ZIPUNZIP")
 

@@ -50,7 +50,7 @@ Partial Public Class Form1
             PuntiEstratto = PuntoTot : LineeEstratto = LineaTot
         ElseIf MancaImmagine = 1 Then
             ' A map without georeference is laid at 0,0 with 1 m per pixel.
-            If DecoMappa.ScalaMappa = 0 Then DecoMappa.ScalaMappa = 1
+            DecoMappa.INORD = 0 : DecoMappa.IEST = 0 : DecoMappa.ScalaMappa = 1
             NomeDelFile = NomeEstratto
             ImportaLista(System.IO.Path.ChangeExtension(NomeEstratto, "PNG") & vbCrLf)
         Else
@@ -254,6 +254,122 @@ Partial Public Class Form1
                 PNG(i).XPNG += Val(Est) - IncrocioXX
                 PNG(i).YPNG += Val(Nord) - IncrocioYY
         End Select
+        AggiornaInquadramento(i)
+    End Sub
+
+    ''' <summary>Riapri TGF: the recent jobs (risorse\Riapri.TXT) are listed, the one chosen by number is opened.</summary>
+    Private Sub ToolStripMenuItem5_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem5.Click
+        If Dir(CartellaOK_Geo & "\risorse\Riapri.TXT") = "" Then
+            MsgBox("Nessun lavoro recente!")
+            Exit Sub
+        End If
+        Dim Elenco() As String = Split(Trim(Replace(My.Computer.FileSystem.ReadAllText(CartellaOK_Geo & "\risorse\Riapri.TXT"), vbCrLf, vbLf)).Trim(vbLf), vbLf)
+        Dim Testo As String = ""
+        For i As Integer = 0 To UBound(Elenco)
+            Testo &= (i + 1).ToString & ") " & Elenco(i) & vbCrLf
+        Next
+        Dim Scelta As Integer = Val(InputBox(Testo & vbCrLf & "Numero del Lavoro da riaprire:", "Riapri TGF", "1"))
+        If Scelta < 1 Or Scelta > Elenco.Length Then Exit Sub
+        NomeDelFile = Elenco(Scelta - 1)
+        ApriLavoroEsistente()
+        Zoom_Tutto()
+    End Sub
+
+    ''' <summary>Salva Veloce: the job goes to its own file; a new job is given a name first.</summary>
+    Private Sub ToolStripMenuItem14_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem14.Click
+        SalvaPuntiELinee()
+        If NomeDelFile = "Nuovo" Then SalvaConNome() Else SalvaDiretto()
+    End Sub
+
+    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click
+        SalvaPuntiELinee()
+        SalvaConNome()
+    End Sub
+
+    ''' <summary>Chiudi: the extract's changes and the job are saved, then the program closes.</summary>
+    Private Sub ChiudiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ChiudiToolStripMenuItem.Click
+        SalvaModificheEstratto()
+        ToolStripMenuItem14.PerformClick()
+        If ContinuaSiNo = 1 Then Close()
+    End Sub
+
+    Private Sub ToolStripMenuItem15_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem15.Click
+        TuttoRasterDXF()
+    End Sub
+
+    Private Sub ToolStripMenuItem7_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem7.Click
+        CaricaEstratti()
+    End Sub
+
+    ''' <summary>
+    ''' The survey points of a list, one a line: its name, then the coordinates in the order the menu
+    ''' item names (Dioptra's CopiaInFile and N.E.Q.D: north, east, height, description; E.N.Q.D and
+    ''' Thopos: east, north, height, description), the fields parted by ";", tab, "," or spaces.
+    ''' Lines whose coordinates are not numbers (headings) are skipped.
+    ''' </summary>
+    Public Sub ImportaPunti(Testo As String, EstPrima As Boolean)
+        For Each Riga As String In Split(Replace(Testo, vbCr, ""), vbLf)
+            Dim Campi() As String
+            If InStr(Riga, ";") > 0 Or InStr(Riga, vbTab) > 0 Then
+                Campi = Split(Replace(Replace(Riga, ",", "."), vbTab, ";"), ";")
+            ElseIf InStr(Riga, ",") > 0 Then
+                Campi = Split(Riga, ",")
+            Else
+                Campi = System.Text.RegularExpressions.Regex.Split(Trim(Riga), " +")
+            End If
+            If UBound(Campi) < 2 OrElse Not (IsNumeric(Trim(Campi(1))) And IsNumeric(Trim(Campi(2)))) Then Continue For
+            Dim Primo As Double = Val(Trim(Campi(1))), Secondo As Double = Val(Trim(Campi(2)))
+            Dim Quota As Double = If(UBound(Campi) > 2, Val(Trim(Campi(3))), 0)
+            Dim Descrizione As String = If(UBound(Campi) > 3, Trim(Campi(4)), "")
+            AggiungiPunto(Trim(Campi(0)), If(EstPrima, Primo, Secondo), If(EstPrima, Secondo, Primo), Quota, Descrizione, "RILIEVO_**", RasterSelezionato.ToString)
+        Next
+        Zoom_Tutto()
+    End Sub
+
+    Private Sub ImportaFilePunti(sender As Object, e As EventArgs) Handles DaCopiaInFileDioptraToolStripMenuItem.Click, NEQDCSVToolStripMenuItem.Click, ENQDCSVToolStripMenuItem.Click, CSVDiThoposToolStripMenuItem.Click
+        Dim FD As New OpenFileDialog
+        FD.Title = CType(sender, ToolStripItem).Text
+        FD.Filter = "Punti (*.CSV *.TXT)|*.CSV;*.TXT|Tutti i file (*.*)|*.*"
+        If FD.ShowDialog() <> DialogResult.OK Then Exit Sub
+        ImportaPunti(My.Computer.FileSystem.ReadAllText(FD.FileName), sender Is ENQDCSVToolStripMenuItem Or sender Is CSVDiThoposToolStripMenuItem)
+    End Sub
+
+    Private Sub IncollaDaListaThoposToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles IncollaDaListaThoposToolStripMenuItem.Click
+        If Clipboard.ContainsText() Then ImportaPunti(Clipboard.GetText(), True)
+    End Sub
+
+    ''' <summary>Georeferenzia Tutte le Mappe: each raster gets the corner and scale that DecoMappa reads of its grid marks.</summary>
+    Private Sub GeoreferenziaTutteLeMappeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GeoreferenziaTutteLeMappeToolStripMenuItem.Click
+        For i As Integer = 0 To RasterTot - 1
+            DecoMappa.ScalaAutomatica(New Bitmap(PNG(i).PNGImmagine))
+            PNG(i).YPNG = DecoMappa.INORD : PNG(i).XPNG = DecoMappa.IEST : PNG(i).ScalaPNG = DecoMappa.ScalaMappa
+            AggiornaInquadramento(i)
+            My.Computer.FileSystem.WriteAllText(System.IO.Path.ChangeExtension(PNG(i).PNGNome, "EMP"), PNG(i).EMP, False, System.Text.Encoding.ASCII)
+        Next
+        Zoom_Tutto()
+    End Sub
+
+    Private Sub EliminaCartiglioToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles EliminaCartiglioToolStripMenuItem1.Click
+        EliminaCartiglioGrafica()
+    End Sub
+
+    ''' <summary>ASEDM Graphics: the maps of the extracts archived in CartellaOK_Geo\ASEDM\&lt;province&gt; (PNG with EMP).</summary>
+    Private Sub ASEDMGraphicsToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ASEDMGraphicsToolStripMenuItem1.Click
+        Dim Elenco As String = ""
+        For Each Provincia As String In System.IO.Directory.GetDirectories(CartellaOK_Geo & "\ASEDM")
+            For Each Mappa As String In My.Computer.FileSystem.GetFiles(Provincia, FileIO.SearchOption.SearchTopLevelOnly, "*.PNG")
+                If Dir(System.IO.Path.ChangeExtension(Mappa, "EMP")) <> "" Then Elenco &= Mappa & vbCrLf
+            Next
+        Next
+        If Elenco = "" Then
+            MsgBox("Nessun Estratto nell'archivio ASEDM!")
+            Exit Sub
+        End If
+        ImportaLista(Elenco)
+    End Sub
+
+    ''' <summary>The INQUADRAMENTO line of the raster's EMP takes its corner and scale.</summary>
+    Private Sub AggiornaInquadramento(i As Integer)
         Dim Righe() As String = Split(PNG(i).EMP, vbCrLf)
         For r As Integer = 0 To UBound(Righe)
             If Righe(r).StartsWith("6|INQUADRAMENTO|") Then

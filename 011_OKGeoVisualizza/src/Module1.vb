@@ -1248,9 +1248,9 @@ Module Module1
         ' finestra in salita ..
         For Each Cartella As String In My.Computer.FileSystem.GetFiles(
       CartellaLavoro,
-    FileIO.SearchOption.SearchTopLevelOnly, "*.JPG")
+    FileIO.SearchOption.SearchTopLevelOnly, "*.JPG", "*.TIF")
 
-            TempEMP = My.Computer.FileSystem.ReadAllText(System.IO.Path.ChangeExtension(Cartella, "EMG"))
+            TempEMP = My.Computer.FileSystem.ReadAllText(System.IO.Path.ChangeExtension(Cartella, If(UCase(System.IO.Path.GetExtension(Cartella)) = ".TIF", "EMF", "EMG")))
 
             Vector = Split(TempEMP, vbCrLf)
             r = Split(Vector(UBound(Vector) - 1), "|")
@@ -1264,7 +1264,9 @@ Module Module1
             ' the clipboard is cleared afterwards.
             Clipboard.SetImage(System.Drawing.Image.FromFile(Cartella))
 
-            PNG(RasterTot).PNGImmagine = Clipboard.GetImage()
+            PNG(RasterTot).PNGImmagine = System.Drawing.Image.FromFile(Cartella)
+            PNG(RasterTot).Base = PNG(RasterTot).PNGImmagine.Width
+            PNG(RasterTot).Altezza = PNG(RasterTot).PNGImmagine.Height
 
             PNG(RasterTot).ScalaPNG = Val(r(4))
             PNG(RasterTot).EMP = TempEMP
@@ -1479,7 +1481,7 @@ Module Module1
                     System.Windows.Forms.Clipboard.SetImage(img)
 
                     ' salvataggio 
-                    Dim bb As Bitmap = New Bitmap(System.Windows.Forms.Clipboard.GetImage())
+                    Dim bb As Bitmap = New Bitmap(img)
                     Dim bigbound2 As New Rectangle(0, 0, DecoMappa.XXX, DecoMappa.YYY)
                     Dim b2 As Bitmap = bb.Clone(bigbound2, System.Drawing.Imaging.PixelFormat.Format1bppIndexed)
                     b = b2
@@ -1489,7 +1491,7 @@ Module Module1
                     ' the EMP is made for it.
                     FileLocale = System.IO.Path.GetDirectoryName(PNG(i).PNGNome) & "\" & System.IO.Path.GetFileNameWithoutExtension(PNG(i).PNGNome) & "_SC.PNG"
                     DecoMappa.NomePNG = FileLocale
-                    b.Save(FileLocale)
+                    b.Save(System.IO.Path.GetFullPath(FileLocale))
                     FileCopy(System.IO.Path.ChangeExtension(PNG(i).PNGNome, "EMP"), System.IO.Path.GetDirectoryName(PNG(i).PNGNome) & "\" & System.IO.Path.GetFileNameWithoutExtension(PNG(i).PNGNome) & "_SC.EMP")
                     PNG(i).PNGImmagineSC = b
 

@@ -186,13 +186,14 @@ Module Module2
 
         ' The list is never empty here because at least one raster exists.
         Clipboard.SetText(ElencoMappe) 'Copio nella Clipboard la Riga del Layer Locale
+        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo + "\risorse\MAPPE.TXT", ElencoMappe, False, System.Text.Encoding.ASCII)
 
         Dim MyInvokedProcess As Process
-        MyInvokedProcess = Process.Start(Application.StartupPath + "\FusioneDXF.exe", System.IO.Path.ChangeExtension(strFileDXF, "DXF"))
+        MyInvokedProcess = Process.Start(Application.StartupPath + "\Planimetrie2DXF.exe", System.IO.Path.ChangeExtension(strFileDXF, "DXF"))
         ' The DXF is opened only after FusioneDXF has finished. Waiting on the viewer blocks the
         ' form until it closes.
         MyInvokedProcess.WaitForExit()
-        MyInvokedProcess = Process.Start(System.IO.Path.ChangeExtension(strFileDXF, "DXF"))
+        MyInvokedProcess = Process.Start("xdg-open", System.IO.Path.ChangeExtension(strFileDXF, "DXF"))
         MyInvokedProcess.WaitForExit()
 
     End Sub

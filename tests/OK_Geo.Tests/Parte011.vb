@@ -449,4 +449,123 @@ Public Class Parte011
         Assert.Equal({14, -1}, {ConfiguraGrafica.AltezzaFont, Configura.PuntiSiNo})
         Assert.Equal("300", Configura.NuovoNomePunto)
     End Sub
+
+    <Fact>
+    Public Sub SalvaVeloceERiapriTGFConIPuntiDelRilievo()
+        Dim F = Visualizza()
+        ArchivioEntita.AggiungiPunto("500", 1500150, 5000160, 1, "Rilievo", "RILIEVO_**", "-1")
+        F.ToolStripMenuItem14.PerformClick()
+        Assert.True(File.Exists(Dato("t.TGF")))
+        Assert.StartsWith(Dato("t.TGF") & vbCrLf, File.ReadAllText(Path.Combine(Casa, "OK_GEO", "risorse", "Riapri.TXT")))
+        Dim Prima = G.CartellaLavoro
+        Risposte.Enqueue("1")
+        F.ToolStripMenuItem5.PerformClick()
+        Assert.NotEqual(Prima, G.CartellaLavoro)
+        Assert.True(File.Exists(Path.Combine(G.CartellaLavoro, "t.PNG")))
+        Assert.Equal(1, ArchivioEntita.RasterTot)
+        Assert.Contains(Punti(), Function(P) P.Nome = "500" And P.Z1 = 1 And P.Descrizione = "Rilievo")
+    End Sub
+
+    <Fact>
+    Public Sub SalvaConNomeApriLavoroNuovoLavoroEChiudi()
+        Dim F = Visualizza()
+        FileScelti.Enqueue(Dato("j.TGF"))
+        F.ToolStripMenuItem1.PerformClick()
+        Assert.True(File.Exists(Dato("j.TGF")))
+        FileScelti.Enqueue(Dato("j.TGF"))
+        F.ToolStripMenuItem22.PerformClick()
+        Assert.Equal(Path.Combine(Casa, "OK_GEO", "lavori", "j"), Path.GetFullPath(G.CartellaLavoro))
+        Assert.True(File.Exists(Path.Combine(G.CartellaLavoro, "t.EMP")))
+        Assert.Equal(Dato("j.TGF"), File.ReadAllText(Path.Combine(G.CartellaLavoro, "NomeDelFile.TXT")))
+        File.WriteAllText(Dato("e.TGF"), "")
+        FileScelti.Enqueue(Dato("e.TGF"))
+        F.ToolStripMenuItem22.PerformClick()
+        Assert.Contains("Nuovo Lavoro!", Messaggi)
+        Assert.True(Directory.Exists(Path.Combine(Casa, "OK_GEO", "lavori", "e")))
+        NomeDelFileJ(F)
+    End Sub
+
+    Private Sub NomeDelFileJ(F As Form1)
+        G.NomeDelFile = Dato("j.TGF")
+        F.ChiudiToolStripMenuItem.PerformClick()
+        Assert.True(File.Exists(Dato("j.TGK")))
+        Assert.True(F.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub EsportaDXFPassaLeMappeAPlanimetrie2DXF()
+        Dim F = Visualizza()
+        Directory.CreateDirectory(Dato("dxf"))
+        FileScelti.Enqueue(Path.Combine(Dato("dxf"), "x.DXF"))
+        Dim Errore = Assert.Throws(Of ComponentModel.Win32Exception)(Sub() F.ToolStripMenuItem15.PerformClick())
+        Assert.True(File.Exists(Path.Combine(Dato("dxf"), "t.EMP")))
+        Dim Elenco = "6|INQUADRAMENTO|5000300|1500000|1|" & Path.GetFullPath(Path.Combine(Dato("dxf"), "t.PNG")) & "|" & vbCrLf
+        Assert.Equal(Elenco, Replace(File.ReadAllText(Path.Combine(Casa, "OK_GEO", "risorse", "MAPPE.TXT")), "\", "/"))
+    End Sub
+
+    <Fact>
+    Public Sub ImportaMappePNGSenzaEMPeTIF()
+        Dim F = Visualizza(False)
+        Using Immagine As New Drawing.Bitmap(40, 20, Drawing.Imaging.PixelFormat.Format24bppRgb)
+            Immagine.Save(Dato("n.PNG"), Drawing.Imaging.ImageFormat.Png)
+            Immagine.Save(Dato("s.TIF"), Drawing.Imaging.ImageFormat.Tiff)
+        End Using
+        DecoMappa.INORD = 100 : DecoMappa.IEST = 200 : DecoMappa.ScalaMappa = 0.5
+        FileScelti.Enqueue(Dato("n.PNG"))
+        F.ToolStripMenuItem7.PerformClick()
+        Assert.Equal(1, ArchivioEntita.RasterTot)
+        Assert.Equal({200.0, 100.0, 0.5}, {G.PNG(0).XPNG, G.PNG(0).YPNG, G.PNG(0).ScalaPNG})
+        Assert.True(File.Exists(Path.Combine(G.CartellaLavoro, "n.EMP")))
+        FileScelti.Enqueue(Dato("s.TIF"))
+        F.ToolStripMenuItem7.PerformClick()
+        Assert.Equal(2, ArchivioEntita.RasterTot)
+        Assert.EndsWith("s.TIF", G.PNG(1).PNGNome)
+        Assert.Equal(40, G.PNG(1).PNGImmagine.Width)
+    End Sub
+
+    <Fact>
+    Public Sub ImportaPuntiDaFileEDaAppunti()
+        Dim F = Visualizza()
+        Dim Prova = Sub(Voce As ToolStripMenuItem, Riga As String)
+                        File.WriteAllText(Dato("p.csv"), "Nome;Nord;Est" & vbCrLf & Riga & vbCrLf)
+                        FileScelti.Enqueue(Dato("p.csv"))
+                        Voce.PerformClick()
+                    End Sub
+        Prova(F.NEQDCSVToolStripMenuItem, "P1;5000010,5;1500020,25;12,3;Spigolo")
+        Prova(F.ENQDCSVToolStripMenuItem, "P2,1500030,5000040,1,Palo")
+        Prova(F.DaCopiaInFileDioptraToolStripMenuItem, "P3  5000050  1500060  2")
+        Prova(F.CSVDiThoposToolStripMenuItem, "P4;1500070;5000080;3;Muro")
+        Clipboard.SetText("P5" & vbTab & "1500090" & vbTab & "5000095" & vbTab & "4")
+        F.IncollaDaListaThoposToolStripMenuItem.PerformClick()
+        Dim Letti = Punti().Where(Function(P) P.Nome.StartsWith("P") And P.Codice = "RILIEVO_**").Select(Function(P) P.Nome & " " & P.X1 & " " & P.Y1 & " " & P.Z1 & " " & P.Descrizione)
+        Assert.Equal({"P1 1500020.25 5000010.5 12.3 Spigolo", "P2 1500030 5000040 1 Palo", "P3 1500060 5000050 2 ", "P4 1500070 5000080 3 Muro", "P5 1500090 5000095 4 "}, Letti)
+    End Sub
+
+    <Fact>
+    Public Sub GeoreferenziaEliminaCartiglioEArchivioASEDM()
+        Dim F = Visualizza(False)
+        Dim Asedm = Path.Combine(Casa, "OK_GEO", "ASEDM", "RM")
+        Directory.CreateDirectory(Asedm)
+        Using Mappa As New Drawing.Bitmap(Dato("t.PNG")), Disegno = Drawing.Graphics.FromImage(Mappa)
+            For Each Segno In {New Drawing.Point(100, 100), New Drawing.Point(200, 100), New Drawing.Point(100, 200), New Drawing.Point(200, 200)}
+                Disegno.DrawLine(Drawing.Pens.Black, Segno.X - 10, Segno.Y, Segno.X + 10, Segno.Y)
+                Disegno.DrawLine(Drawing.Pens.Black, Segno.X, Segno.Y - 10, Segno.X, Segno.Y + 10)
+            Next
+            Mappa.Save(Path.Combine(Asedm, "t.PNG"), Drawing.Imaging.ImageFormat.Png)
+        End Using
+        File.Copy(Dato("t.EMP"), Path.Combine(Asedm, "t.EMP"))
+        F.ASEDMGraphicsToolStripMenuItem1.PerformClick()
+        Assert.Equal(1, ArchivioEntita.RasterTot)
+        Assert.Equal(Path.GetFullPath(G.CartellaLavoro), Path.GetDirectoryName(Path.GetFullPath(G.PNG(0).PNGNome)))
+        Risposte.Enqueue("0")
+        F.EliminaCartiglioToolStripMenuItem1.PerformClick()
+        Assert.Equal({10, 10, 10, 10}, {DecoMappa.CorX1, DecoMappa.CorY1, DecoMappa.CorX2, DecoMappa.CorY2})
+        Assert.True(File.Exists(Path.Combine(G.CartellaLavoro, "t_SC.PNG")))
+        Assert.True(File.Exists(Path.Combine(G.CartellaLavoro, "t_SC.EMP")))
+        Assert.Equal(1, G.MappaSinoSC)
+        F.GeoreferenziaTutteLeMappeToolStripMenuItem.PerformClick()
+        Assert.Equal({-200.0, 400.0, 2.0}, {G.PNG(0).XPNG, G.PNG(0).YPNG, G.PNG(0).ScalaPNG})
+        Dim Riga = "6|INQUADRAMENTO|" & Replace(DecoMappa.INORD.ToString, ",", ".") & "|" & Replace(DecoMappa.IEST.ToString, ",", ".") & "|" & Replace(DecoMappa.ScalaMappa.ToString, ",", ".") & "|0|0|0|" & vbCrLf
+        Assert.EndsWith(Riga, File.ReadAllText(Path.Combine(G.CartellaLavoro, "t.EMP")))
+    End Sub
 End Class
