@@ -106,6 +106,28 @@ Public Class Parte005
     End Sub
 
     <Fact>
+    Public Sub SegniDellaGrigliaDiUnFoglioIntero()
+        ' 12 x 2 crosses 240 px apart (10 cm of paper), beside a long line and a corner that are not marks.
+        Using Foto As New Drawing.Bitmap(3000, 600), G = Drawing.Graphics.FromImage(Foto)
+            G.Clear(Drawing.Color.White)
+            For x = 100 To 100 + 11 * 240 Step 240
+                For Each y In {150, 390}
+                    G.FillRectangle(Drawing.Brushes.Black, x - 15, y - 1, 31, 3)
+                    G.FillRectangle(Drawing.Brushes.Black, x - 1, y - 15, 3, 31)
+                Next
+            Next
+            G.FillRectangle(Drawing.Brushes.Black, 50, 500, 2800, 3)
+            G.FillRectangle(Drawing.Brushes.Black, 50, 500, 3, 80)
+            Estratti2DXF.DecoMappa.ScalaAutomatica(Foto)
+        End Using
+        Assert.Equal({12, 2}, {Estratti2DXF.DecoMappa.NuparX, Estratti2DXF.DecoMappa.NuparY})
+        Assert.Equal(200 / 240, Estratti2DXF.DecoMappa.ScalaMappa, 6)
+        ' The lowest left mark (found within a pixel of its centre) is north 0, east 0.
+        Assert.InRange(Estratti2DXF.DecoMappa.INORD, 389 * 200 / 240, 391 * 200 / 240)
+        Assert.InRange(Estratti2DXF.DecoMappa.IEST, -101 * 200 / 240, -99 * 200 / 240)
+    End Sub
+
+    <Fact>
     Public Sub ModificaElencoComuniLiConservaTutti()
         Dim F = Avvia()
         F.ToolStripLabel1.PerformClick()
