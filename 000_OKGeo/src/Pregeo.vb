@@ -84,11 +84,12 @@ Public Module Pregeo
     End Function
 
     ''' <summary>
-    ''' Writes the province of competence to DrivePregeoProg\pregeo\Default and MisurateAssociate
+    ''' Writes the province of competence to DrivePregeoProg\pregeo\Default (a line: the callers
+    ''' compare PregeoSiglaProvDiComp with the sigla and vbCrLf) and MisurateAssociate
     ''' to the Distanze line of the Pregeo settings, then reads them again into PregeoINI.
     ''' </summary>
     Public Sub SalvaProvinciaCompetenza()
-        My.Computer.FileSystem.WriteAllText(DrivePregeoProg & "\pregeo\Default", Replace(LibrettoSplit.PregeoSiglaProvDiComp, vbCrLf, ""), False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(DrivePregeoProg & "\pregeo\Default", Replace(LibrettoSplit.PregeoSiglaProvDiComp, vbCrLf, "") & vbCrLf, False, System.Text.Encoding.ASCII)
         If Dir(FilePregeoINI()) = "" Then Exit Sub
         Dim Righe As New List(Of String)(Split(Leggi(FilePregeoINI()), vbCrLf))
         Dim Riga As Integer = Righe.FindIndex(Function(R) UCase(R).StartsWith("DISTANZE="))

@@ -75,7 +75,7 @@ Public Class Parte003
         Assert.StartsWith("RM|H501|1|0000|ROMA", File.ReadAllText(Pregeo("pregeo/arch/RM_COMUNI.DAT")))
         Assert.False(File.Exists(Pregeo("FIDUCIAL/DATI/TAF.DB")))
         ' Aggiorna Pregeo: the misurate and the province of competence.
-        Assert.Equal("RM", File.ReadAllText(Pregeo("pregeo/Default")))
+        Assert.Equal("RM" & vbCrLf, File.ReadAllText(Pregeo("pregeo/Default")))
         Assert.EndsWith("\pregeo\arch\RM251201.DIS", F.Label10.Text)
         Assert.Contains("Distanze=" & F.Label10.Text, File.ReadAllText(Pregeo("pregeo/exe/pregeo.config")))
         Assert.Contains("Distanze=" & F.Label10.Text, F.ListBox3.Items.Cast(Of String))
@@ -100,7 +100,7 @@ Public Class Parte003
         Assert.EndsWith("Fatto!", Messaggi.Last())
         Assert.True(File.Exists(Pregeo("pregeo/arch/RM251201.TAF")))
         Assert.True(File.Exists(Pregeo("FIDUCIAL/DATI/TAF.DB")))
-        Assert.Equal("RM", File.ReadAllText(Pregeo("pregeo/Default")))
+        Assert.Equal("RM" & vbCrLf, File.ReadAllText(Pregeo("pregeo/Default")))
         Assert.Contains("Distanze=C:\pregeo\arch\RM240315.DIS", File.ReadAllText(Pregeo("pregeo/exe/pregeo.config")))
         Assert.False(File.Exists(Pregeo("FIDUCIAL/DATI/H501.TAF")))
         Dim G As New OK_TAFMIS.Form1

@@ -161,7 +161,7 @@ Public Class Parte006
         Assert.True(F.IsDisposed)
         Assert.Equal(PregeoEstratti() & "\MI_X.EMP", File.ReadAllText(OK_Geo.CartellaOK_Geo & "/temp/ESTRATTOASSOCIATO.txt"))
         Assert.True(File.Exists(Path.Combine(Estratti(), "MI_X.PNG")))
-        Assert.Equal("MI", File.ReadAllText(Pregeo.DrivePregeoProg & "/pregeo/Default"))
+        Assert.Equal("MI" & vbCrLf, File.ReadAllText(Pregeo.DrivePregeoProg & "/pregeo/Default"))
         ' Started again, it selects the extract, now in the Pregeo folder, and associates it there.
         Dim G = Apri2()
         Assert.Equal("MI_X.PNG", G.ListBox1.SelectedItem)
