@@ -752,7 +752,7 @@ Public Class Scansioni
         Next
         My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\risorse\cfg\Comuni.TXT", testo, False, System.Text.Encoding.ASCII)
 
-        Dim processo As Process = Process.Start("notepad.exe", CartellaOK_Geo & "\risorse\cfg\Comuni.TXT")
+        Dim processo As Process = Process.Start("notepad.exe", """" & CartellaOK_Geo & "\risorse\cfg\Comuni.TXT""")
         processo.WaitForExit()
         testo = My.Computer.FileSystem.ReadAllText(CartellaOK_Geo & "\risorse\cfg\Comuni.TXT")
         Dim ListaComuni = Split(testo, vbCrLf)
