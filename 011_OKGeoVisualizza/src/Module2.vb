@@ -170,7 +170,7 @@ Module Module2
             FileCopy(System.IO.Path.ChangeExtension(FileRemoto, "EMP"), System.IO.Path.ChangeExtension(FileLocale, "EMP"))
             ComponiRigaMappeTXT(PNG(Punto).EMP)
             ' Each row is the RigaMappe set by ComponiRigaMappeTXT, then the local path, then "|".
-            ElencoMappe = ElencoMappe + RigaMappe + FileLocale + "|" + vbCrLf
+            ElencoMappe = ElencoMappe + RigaMappe + System.IO.Path.GetFullPath(FileLocale) + "|" + vbCrLf
             'TRATTO SAVE RASTER 28.11.23 Trasformazione Mappa Scala Padre originale
             'TRATTO SAVE RASTER XX.12.23 Trasformazione Mappa Fg
             FileRemoto = System.IO.Path.GetDirectoryName(PNG(Punto).PNGNome) + "\" + System.IO.Path.GetFileNameWithoutExtension(PNG(Punto).PNGNome) + "_SC.PNG"
@@ -180,7 +180,7 @@ Module Module2
                 FileCopy(FileRemoto, FileLocale)
                 FileCopy(System.IO.Path.ChangeExtension(FileRemoto, "EMP"), System.IO.Path.ChangeExtension(FileLocale, "EMP"))
                 ComponiRigaMappeTXT(PNG(Punto).EMP)
-                ElencoMappe = ElencoMappe + RigaMappe + FileLocale + "|" + vbCrLf
+                ElencoMappe = ElencoMappe + RigaMappe + System.IO.Path.GetFullPath(FileLocale) + "|" + vbCrLf
             End If
         Next Punto
 
