@@ -8,7 +8,7 @@ Public Class Parte011
     Private Casa As String
 
     ''' <summary>A fresh data folder, the test files in Casa/d, Form1 shown (its Load has run).</summary>
-    Private Function Visualizza(Optional ConEstratto As Boolean = True) As Form1
+    Private Function Visualizza(Optional ConEstratto As Boolean = True, Optional Scelto As String = Nothing) As Form1
         Casa = Prepara()
         If Directory.Exists(Path.Combine(Casa, "d")) Then Directory.Delete(Path.Combine(Casa, "d"), True)
         Directory.CreateDirectory(Path.Combine(Casa, "d"))
@@ -18,6 +18,7 @@ Public Class Parte011
         Dim Vecchia = Global.OK_GeoVisualizza.My.MyProject.Forms.m_Form1
         If Vecchia IsNot Nothing AndAlso Not Vecchia.IsDisposed Then Vecchia.Dispose()
         G.EstrattoSiNo = 1 : G.MisurateSiNo = 1 : G.MappaSino = 1 : G.PropostaSiNo = -1 : Configura.PuntiSiNo = 1
+        If Scelto IsNot Nothing Then FileScelti.Enqueue(Dato(Scelto))
         Dim F = Global.OK_GeoVisualizza.My.MyProject.Forms.Form1
         Mostra(F)
         Messaggi.Clear()
@@ -77,6 +78,13 @@ Public Class Parte011
         Assert.Equal("ESTRATTO_PF", Punti.First(Function(P) P.Nome = "PF01").Codice)
         Assert.Equal(4, ArchivioEntita.Linea.Take(ArchivioEntita.LineaTot).Count(Function(L) L.Codice = "ESTRATTO_PA"))
         Assert.Equal(Dato("t.EMP"), F.Text)
+    End Sub
+
+    <Fact>
+    Public Sub SenzaArgomentoNeMosaicoSiSceglieLEstratto()
+        Visualizza(False, "t.EMP")
+        Assert.Equal(Dato("t.EMP"), G.NomeEstratto)
+        Assert.Equal(1, ArchivioEntita.RasterTot)
     End Sub
 
     <Fact>
