@@ -203,7 +203,7 @@ Partial Public Class Form1
     Private Sub SalvaModificheToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SalvaModificheToolStripMenuItem.Click
         SalvaModifiche()
         AzzeraVariabili2()
-        ToolStripButton15.PerformClick()
+        ToolStripButton15_Click(sender, e)
     End Sub
 
     ''' <summary>Seleziona Cornice: the raster under the click becomes the selected one.</summary>
@@ -289,7 +289,7 @@ Partial Public Class Form1
     ''' <summary>Chiudi: the extract's changes and the job are saved, then the program closes.</summary>
     Private Sub ChiudiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ChiudiToolStripMenuItem.Click
         SalvaModificheEstratto()
-        ToolStripMenuItem14.PerformClick()
+        ToolStripMenuItem14_Click(sender, e)
         If ContinuaSiNo = 1 Then Close()
     End Sub
 
