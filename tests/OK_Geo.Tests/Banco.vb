@@ -37,6 +37,8 @@ Public Module Banco
         Next
         Dim Casa As String = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
         Assert.True(Casa.StartsWith(Path.GetTempPath().TrimEnd("/"c)), "HOME must be a temporary folder: " & Casa)
+        ' A job may have moved the current folder (ChDir) into the data folder that goes now.
+        Environment.CurrentDirectory = Casa
         For Each Cartella As String In {"OK_GEO", "Pregeo"}
             If Directory.Exists(Path.Combine(Casa, Cartella)) Then Directory.Delete(Path.Combine(Casa, Cartella), True)
         Next
