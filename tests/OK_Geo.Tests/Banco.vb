@@ -90,6 +90,18 @@ Public Module Banco
         End If
     End Sub
 
+    ''' <summary>Waits for a program started by the test while this one keeps handling its
+    ''' messages: a program that reads the clipboard asks its owner, which may be the test host
+    ''' (a job of an earlier test put something there), and would wait for ever.</summary>
+    Public Function AttendiFine(Programma As Process, Millisecondi As Integer) As Boolean
+        Dim Fine As Date = Now.AddMilliseconds(Millisecondi)
+        Do Until Programma.WaitForExit(50)
+            If Now > Fine Then Return False
+            Application.DoEvents()
+        Loop
+        Return True
+    End Function
+
     Public Sub Attendi(Millisecondi As Integer)
         Dim Fine As Date = Now.AddMilliseconds(Millisecondi)
         Do While Now < Fine
@@ -166,7 +178,7 @@ Public Module Banco
     Public Function EseguiProgramma(Nome As String, Argomenti As String, Optional Secondi As Integer = 60) As Integer
         Dim Avvio As New ProcessStartInfo("mono", """" & Path.Combine(Radice(), "bin", Nome) & """ " & Argomenti) With {.UseShellExecute = False}
         Using Programma As Process = Process.Start(Avvio)
-            If Programma.WaitForExit(Secondi * 1000) Then Return Programma.ExitCode
+            If AttendiFine(Programma, Secondi * 1000) Then Return Programma.ExitCode
             Programma.Kill()
             Return -1
         End Using
@@ -196,9 +208,9 @@ Public Module Banco
         Dim Cartella As String = CartellaProgramma(Programma, If(Finti, {}))
         Dim Avvio As New ProcessStartInfo("mono", "Clicca.exe " & Programma & " " & Finestra & " " & Controllo & If(FileTrascinato Is Nothing, "", " """ & FileTrascinato & """")) With {.UseShellExecute = False, .RedirectStandardOutput = True, .WorkingDirectory = Cartella}
         Using Lavoro As Process = Process.Start(Avvio)
-            Dim Uscita As String = Lavoro.StandardOutput.ReadToEnd()
-            Lavoro.WaitForExit()
-            Return Uscita
+            Dim Uscita = Lavoro.StandardOutput.ReadToEndAsync()
+            AttendiFine(Lavoro, 300000)
+            Return Uscita.Result
         End Using
     End Function
 End Module

@@ -73,12 +73,12 @@ Public Class Parte004
                     Finestra = Ricerca.StandardOutput.ReadToEnd().Trim()
                 End Using
                 If Finestra <> "" Then Exit For
-                Threading.Thread.Sleep(200)
+                Attendi(200)
             Next
             Assert.NotEqual("", Finestra)
-            Threading.Thread.Sleep(500)
+            Attendi(500)
             Process.Start("xdotool", "key --window " & Finestra.Split()(0) & " Return").WaitForExit()
-            Assert.True(Programma.WaitForExit(20000))
+            Assert.True(AttendiFine(Programma, 20000))
         End Using
         Assert.False(Directory.Exists(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "OK_GEO", "risorse")))
     End Sub
@@ -92,7 +92,7 @@ Public Class Parte004
         Using Programma As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Radice(), "bin", "Elab2DXF.exe") & """ OUTDXF" & Dat) With {.UseShellExecute = False})
             For Attesa As Integer = 1 To 100
                 If File.Exists(Path.ChangeExtension(Dat, "DXF")) Then Exit For
-                Threading.Thread.Sleep(200)
+                Attendi(200)
             Next
             Programma.Kill()
         End Using

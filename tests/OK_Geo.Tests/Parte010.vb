@@ -92,13 +92,13 @@ Public Class Parte010
                     Finestra = Ricerca.StandardOutput.ReadToEnd().Trim()
                 End Using
                 If Finestra <> "" Then Exit For
-                Threading.Thread.Sleep(200)
+                Attendi(200)
             Next
             Assert.NotEqual("", Finestra)
             Assert.False(Programma.HasExited)
-            Threading.Thread.Sleep(500)
+            Attendi(500)
             Process.Start("xdotool", "key --window " & Finestra.Split()(0) & " Return").WaitForExit()
-            Assert.True(Programma.WaitForExit(20000))
+            Assert.True(AttendiFine(Programma, 20000))
             Assert.Equal(0, Programma.ExitCode)
         End Using
     End Sub
