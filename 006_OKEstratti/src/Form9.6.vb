@@ -64,8 +64,7 @@ Partial Public Class Form9
         ' until the external program exits.
         Clipboard.SetImage(Bitmap.FromFile(Replace(A, "\", "/")))
         Dim proces As Process
-        proces = Process.Start(Application.StartupPath & "\OK_SalvaIstantanea.EXE")
-        proces.WaitForExit()
+        ModuloDaAttivare = "OK_SalvaIstantanea.EXE" : AttivaModulo()
 
     End Sub
 

@@ -308,5 +308,7 @@ Public Class Parte006
         Assert.NotEmpty(Directory.GetFiles(OK_Geo.CartellaOK_Geo & "/temp", "Foto_*.PNG"))
         F.ToolStripButton21.PerformClick()
         Assert.Contains("Exec=mono", File.ReadAllText(My.Computer.FileSystem.SpecialDirectories.Desktop & "/Gestione Estratti.desktop"))
+        Seleziona(F, "RM_PROVA.PNG").ToolStripButton24.PerformClick()
+        Assert.Equal("Il modulo OK_SalvaIstantanea.EXE non è installato!", Messaggi.Last())
     End Sub
 End Class
