@@ -33,12 +33,12 @@ Public Module RoutineComuni
         Dim Finestra As System.Windows.Forms.Form = System.Windows.Forms.Form.ActiveForm
         If Finestra Is Nothing AndAlso System.Windows.Forms.Application.OpenForms.Count > 0 Then Finestra = System.Windows.Forms.Application.OpenForms(0)
         If Finestra Is Nothing Then Exit Sub
-        Using Foto As New System.Drawing.Bitmap(Finestra.Width, Finestra.Height)
-            Finestra.DrawToBitmap(Foto, New System.Drawing.Rectangle(0, 0, Finestra.Width, Finestra.Height))
-            System.Windows.Forms.Clipboard.SetImage(Foto)
-            Using Flusso As System.IO.Stream = System.IO.File.Create(CartellaOK_Geo & "\temp\Foto_" & Format(Now, "yyyyMMdd_HHmmss") & ".PNG")
-                Foto.Save(Flusso, System.Drawing.Imaging.ImageFormat.Png)
-            End Using
+        ' The picture is not disposed: the clipboard keeps it (Mono hands out this very object).
+        Dim Foto As New System.Drawing.Bitmap(Finestra.Width, Finestra.Height)
+        Finestra.DrawToBitmap(Foto, New System.Drawing.Rectangle(0, 0, Finestra.Width, Finestra.Height))
+        System.Windows.Forms.Clipboard.SetImage(Foto)
+        Using Flusso As System.IO.Stream = System.IO.File.Create(CartellaOK_Geo & "\temp\Foto_" & Format(Now, "yyyyMMdd_HHmmss") & ".PNG")
+            Foto.Save(Flusso, System.Drawing.Imaging.ImageFormat.Png)
         End Using
     End Sub
 

@@ -35,6 +35,9 @@ Public Module Banco
         For Each Aperta As Form In Application.OpenForms.Cast(Of Form).ToList()
             Aperta.Dispose()
         Next
+        ' Nor does the clipboard keep what an earlier job put there (a program started by this
+        ' test may ask this process for it).
+        Clipboard.Clear()
         Dim Casa As String = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
         Assert.True(Casa.StartsWith(Path.GetTempPath().TrimEnd("/"c)), "HOME must be a temporary folder: " & Casa)
         ' A job may have moved the current folder (ChDir) into the data folder that goes now.

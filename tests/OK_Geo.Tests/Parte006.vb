@@ -1,4 +1,5 @@
-Imports OK_Estratti
+' In the program's namespace, so that its forms and modules are named as the program names them.
+Namespace Global.OK_Estratti
 
 Public Class Parte006
     Private Const EMP As String = "0|07092023|T 0000041/2023|H5010|12|0|RM|PUB|SN|ABCDEF|" & vbCrLf & "6|PARTICELLA|123|0|SEMIN|0|0|" & vbCrLf &
@@ -312,3 +313,5 @@ Public Class Parte006
         Assert.Equal("Il modulo OK_SalvaIstantanea.EXE non è installato!", Messaggi.Last())
     End Sub
 End Class
+
+End Namespace

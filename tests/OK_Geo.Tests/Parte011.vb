@@ -1,5 +1,5 @@
-Imports OK_GeoVisualizza
-Imports G = OK_GeoVisualizza.Module1
+' In the program's namespace, so that its forms and modules are named as the program names them.
+Namespace Global.OK_GeoVisualizza
 
 ''' <summary>OK_GeoVisualizza (011). The jobs run on the program's own Form1 (the default instance
 ''' that its modules draw on), over t.EMP/t.PNG (a 100 m square parcel 12 with its misurate, survey
@@ -577,3 +577,5 @@ Public Class Parte011
         Assert.EndsWith(Riga, File.ReadAllText(Path.Combine(G.CartellaLavoro, "t.EMP")))
     End Sub
 End Class
+
+End Namespace
