@@ -33,9 +33,13 @@ Public Module RoutineComuni
         Dim Finestra As System.Windows.Forms.Form = System.Windows.Forms.Form.ActiveForm
         If Finestra Is Nothing AndAlso System.Windows.Forms.Application.OpenForms.Count > 0 Then Finestra = System.Windows.Forms.Application.OpenForms(0)
         If Finestra Is Nothing Then Exit Sub
-        ' The picture is not disposed: the clipboard keeps it (Mono hands out this very object).
-        Dim Foto As New System.Drawing.Bitmap(Finestra.Width, Finestra.Height)
-        Finestra.DrawToBitmap(Foto, New System.Drawing.Rectangle(0, 0, Finestra.Width, Finestra.Height))
+        ' The picture is not disposed: the clipboard keeps it (Mono hands out this very object). It is
+        ' the part of the window that the screen shows.
+        Dim Zona As System.Drawing.Rectangle = System.Drawing.Rectangle.Intersect(Finestra.Bounds, System.Windows.Forms.Screen.FromControl(Finestra).Bounds)
+        Dim Foto As New System.Drawing.Bitmap(Zona.Width, Zona.Height)
+        Using Disegno As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(Foto)
+            Disegno.CopyFromScreen(Zona.Location, System.Drawing.Point.Empty, Zona.Size)
+        End Using
         System.Windows.Forms.Clipboard.SetImage(Foto)
         Using Flusso As System.IO.Stream = System.IO.File.Create(CartellaOK_Geo & "\temp\Foto_" & Format(Now, "yyyyMMdd_HHmmss") & ".PNG")
             Foto.Save(Flusso, System.Drawing.Imaging.ImageFormat.Png)

@@ -88,7 +88,7 @@ Public Class Form1
             End If
             FileRemoto = DialogoFile.FileName
             Riga = My.Computer.FileSystem.ReadAllText(FileRemoto)
-            ' Every occurrence of "9999." becomes "0." before any field is split.
+            ' A field "9999." (a height not measured) becomes "0." before any field is split.
             Riga = Replace(Replace(Riga, " ", ""), ",9999.", ",0.")
             ' Spaces are removed so that fields split on commas alone.
             Riga = Replace(Riga, " ", "")
@@ -300,6 +300,18 @@ Public Class Form1
         DaXYZPregeoADXF()
     End Sub
 
+    ''' <summary>The row ("text|X|Y|") of Righe nearest to the point VX, VY, or -1 when the texts are
+    ''' matched at the set distances (CercaIlPiuVicino = 0).</summary>
+    Private Function IlPiuVicino(Righe As Object, VX As Double, VY As Double) As Integer
+        Dim Minimo As Double = Double.MaxValue
+        If CercaIlPiuVicino = 0 Then Return -1
+        For Indice As Integer = 0 To UBound(Righe) - 1
+            Dim Campi() As String = Split(Righe(Indice), "|")
+            Dim Distanza As Double = Math.Sqrt((Val(Campi(1)) - VX) ^ 2 + (Val(Campi(2)) - VY) ^ 2)
+            If Distanza < Minimo Then Minimo = Distanza : IlPiuVicino = Indice
+        Next
+    End Function
+
     ''' <summary>
     ''' Extracts named points from a DXF into a CSV beside it. Each row holds name, X, Y, height and
     ''' description, taken from text on the configured layers.
@@ -311,6 +323,7 @@ Public Class Form1
         Dim Riga As String
         Dim X, Y As String
         Dim N, VX, VY As Double
+        Dim Scelto As Integer
         Dim DescX, DescY As Double
         Dim Layer As String, QuotaGir As String
         Dim DescrizioneGir As String
@@ -400,13 +413,13 @@ Public Class Form1
             EstrattoQuote = Split(NomiNOK, vbCrLf)
             PuntiNOK = ""
 
-            ' When CercaIlPiuVicino is not 0, none of the matching passes run and the CSV is
-            ' written empty.
-            If CercaIlPiuVicino = 0 Then
+            ' When CercaIlPiuVicino is not 0, each point takes the nearest name, height and
+            ' description instead of the ones at the set distances.
                 For Indice = 0 To UBound(Appoggio) - 1
                     AppoggioQuote = Split(Appoggio(Indice), "|")
                     VX = Val(AppoggioQuote(1))
                     VY = Val(AppoggioQuote(2))
+                    Scelto = IlPiuVicino(EstrattoQuote, VX, VY)
                     For IndiceNomi = 0 To UBound(EstrattoQuote) - 1
                         EstrattoNomi = Split(EstrattoQuote(IndiceNomi), "|")
                         DescX = Val(EstrattoNomi(1))
@@ -416,17 +429,15 @@ Public Class Form1
                         ' a point at (0,0) and a name at (0.9,1.2) give N = 1.5, which matches.
                         ' Points with no match are dropped.
                         N = Math.Sqrt((DescX - VX) ^ 2 + (DescY - VY) ^ 2)
-                        If Math.Abs(N - DistNomi) < 0.1 Then
+                        If IndiceNomi = Scelto Or Scelto = -1 And Math.Abs(N - DistNomi) < 0.1 Then
                             PuntiNOK = PuntiNOK & EstrattoNomi(0) & Appoggio(Indice) & vbCrLf
                             Exit For
                         End If
                     Next
                 Next
-            End If
 
             ' The row "name|X|Y|" gains a height here, matched within 0.01 of DistanzaQuote. Rows
             ' with no match are dropped.
-            If CercaIlPiuVicino = 0 Then
                 Appoggio = Split(PuntiNOK, vbCrLf)
                 EstrattoQuote = Split(Quoteok, vbCrLf)
                 PuntiNOK = ""
@@ -436,12 +447,13 @@ Public Class Form1
                         AppoggioQuote = Split(Appoggio(Indice), "|")
                         VX = Val(AppoggioQuote(1))
                         VY = Val(AppoggioQuote(2))
+                        Scelto = IlPiuVicino(EstrattoQuote, VX, VY)
                         For IndiceNomi = 0 To UBound(EstrattoQuote) - 1
                             EstrattoNomi = Split(EstrattoQuote(IndiceNomi), "|")
                             DescX = Val(EstrattoNomi(1))
                             DescY = Val(EstrattoNomi(2))
                             N = Math.Sqrt((DescX - VX) ^ 2 + (DescY - VY) ^ 2)
-                            If Math.Abs(N - DistQuote) < 0.01 Then
+                            If IndiceNomi = Scelto Or Scelto = -1 And Math.Abs(N - DistQuote) < 0.01 Then
                                 PuntiNOK = PuntiNOK & Appoggio(Indice) & EstrattoNomi(0) & "|" & vbCrLf
                                 Exit For
                             End If
@@ -451,12 +463,10 @@ Public Class Form1
                         PuntiNOK = PuntiNOK & Appoggio(Indice) & "0.000" & "|" & vbCrLf
                     End If
                 Next
-            End If
 
             ' The description is matched within 0.01 of DistanzaDescrizioni and appended last.
             ' Unmatched rows are dropped unless EliminaDescrizione is not 0, in which case the
             ' description is left empty.
-            If CercaIlPiuVicino = 0 Then
                 Appoggio = Split(PuntiNOK, vbCrLf)
                 EstrattoQuote = Split(DescrizioniNOK, vbCrLf)
                 PuntiNOK = ""
@@ -465,12 +475,13 @@ Public Class Form1
                         AppoggioQuote = Split(Appoggio(Indice), "|")
                         VX = Val(AppoggioQuote(1))
                         VY = Val(AppoggioQuote(2))
+                        Scelto = IlPiuVicino(EstrattoQuote, VX, VY)
                         For IndiceNomi = 0 To UBound(EstrattoQuote) - 1
                             EstrattoNomi = Split(EstrattoQuote(IndiceNomi), "|")
                             DescX = Val(EstrattoNomi(1))
                             DescY = Val(EstrattoNomi(2))
                             N = Math.Sqrt((DescX - VX) ^ 2 + (DescY - VY) ^ 2)
-                            If Math.Abs(N - DistanzaDescr) < 0.01 Then
+                            If IndiceNomi = Scelto Or Scelto = -1 And Math.Abs(N - DistanzaDescr) < 0.01 Then
                                 PuntiNOK = PuntiNOK & Appoggio(Indice) & EstrattoNomi(0) & vbCrLf
                                 Exit For
                             End If
@@ -479,7 +490,6 @@ Public Class Form1
                         PuntiNOK = PuntiNOK & Appoggio(Indice) & "" & vbCrLf
                     End If
                 Next
-            End If
             If Export = 1 Then
                 Appoggio = Split(PuntiNOK, vbCrLf)
                 For Indice = 0 To UBound(Appoggio) - 1

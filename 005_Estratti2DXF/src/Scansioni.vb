@@ -277,9 +277,9 @@ Public Class Scansioni
 
         ' The PDF is moved (copied, then deleted) under the new name beside the archived PNG. Once
         ' it is gone, ElencoPDF no longer lists it.
-        If Dir(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileNameWithoutExtension(NomeFilePNG) & ".PDF", vbNormal) <> "" Then
-            FileCopy(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileNameWithoutExtension(NomeFilePNG) & ".PDF", Path.ChangeExtension(FileRemoto, "PDF"))
-            Kill(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileNameWithoutExtension(NomeFilePNG) & ".PDF")
+        If Dir(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileNameWithoutExtension(NomeFilePNG) & Path.GetExtension(NomeFilePNG), vbNormal) <> "" Then
+            FileCopy(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileNameWithoutExtension(NomeFilePNG) & Path.GetExtension(NomeFilePNG), Path.ChangeExtension(FileRemoto, "PDF"))
+            Kill(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileNameWithoutExtension(NomeFilePNG) & Path.GetExtension(NomeFilePNG))
         End If
 
         If Dir(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileNameWithoutExtension(NomeFilePNG) & ".PNG", vbNormal) <> "" Then
@@ -332,8 +332,8 @@ Public Class Scansioni
 
         Dim EMP As String
         EMP = Label12.Text
-        If Dir(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileNameWithoutExtension(NomeFilePNG) & ".PDF", vbNormal) <> "" Then
-            Kill(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileNameWithoutExtension(NomeFilePNG) & ".PDF")
+        If Dir(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileNameWithoutExtension(NomeFilePNG) & Path.GetExtension(NomeFilePNG), vbNormal) <> "" Then
+            Kill(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileNameWithoutExtension(NomeFilePNG) & Path.GetExtension(NomeFilePNG))
         End If
 
         If Dir(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileNameWithoutExtension(NomeFilePNG) & ".PNG", vbNormal) <> "" Then
@@ -497,7 +497,7 @@ Public Class Scansioni
         End If
 
         Dim data_mappa1 As Date = FileDateTime(NomeFilePNG)
-        DecoMappa.ParolaData = data_mappa1
+        DecoMappa.ParolaData = Format(data_mappa1, "dd/MM/yyyy")
 
         ' PDFtoIMG.exe gets no arguments. The only input prepared for it is this fixed-name copy.
         File.Copy(NomeFilePNG, CartellaOK_Geo & "\docs\OK_pdftopng.PDF", True)
@@ -707,7 +707,7 @@ Public Class Scansioni
     End Sub
 
     Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
-        Dim processo As Process = Process.Start(Application.StartupPath & "\OK_GeoVisualizza.exe", Path.ChangeExtension(NomeFilePNG, "PNG"))
+        Dim processo As Process = Process.Start(Path.Combine(Application.StartupPath, "OK_GeoVisualizza.exe"), Path.ChangeExtension(NomeFilePNG, "PNG"))
         processo.WaitForExit()
     End Sub
 

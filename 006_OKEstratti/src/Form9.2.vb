@@ -197,7 +197,7 @@ Partial Public Class Form9
     Private Sub PictureBox1_Click(sender As Object, e As System.EventArgs) Handles PictureBox1.Click
         If ListBox1.SelectedIndex < 0 Then Exit Sub
         Dim MapL As String = Label1.Text & "\" & ListBox1.Items(ListBox1.SelectedIndex)
-        Dim Voutput As Process = Process.Start(System.Windows.Forms.Application.StartupPath & "\OK_GeoVisualizza.exe", """" & MapL & """")
+        Dim Voutput As Process = Process.Start(Path.Combine(System.Windows.Forms.Application.StartupPath, "OK_GeoVisualizza.exe"), """" & MapL & """")
         ' Blocks this window until the viewer closes, then reloads the list.
         Voutput.WaitForExit()
         AggiornaListon()

@@ -98,7 +98,7 @@ Public Class FusioneEStratti
         ' X.PNG becomes X.EMP.
         vettore(UBound(vettore)) = "EMP"
         stringa = Join(vettore, ".")
-        Process.Start(Application.StartupPath & "\OK_GeoVisualizza.exe", """" & stringa & """")
+        Process.Start(Path.Combine(Application.StartupPath, "OK_GeoVisualizza.exe"), """" & stringa & """")
     End Sub
 
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
@@ -119,7 +119,7 @@ Public Class FusioneEStratti
         ' files do nothing.
         If nomeF = "MAPPE.TXT" Then
             FileCopy(CartellaOK_Geo & "\ARCHIVI\FUSIONI\" & ListBox1.Items(ListBox1.SelectedIndex) & "\" & nomeF, CartellaOK_Geo & "\risorse\MAPPE.TXT")
-            Process.Start(Application.StartupPath & "\OK_GeoVisualizza.exe")
+            Process.Start(Path.Combine(Application.StartupPath, "OK_GeoVisualizza.exe"))
         End If
     End Sub
 

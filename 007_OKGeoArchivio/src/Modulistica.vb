@@ -261,7 +261,7 @@ Public Class Modulistica
         Contenuto = PDF_TempLibretto + PDF_Proposta
         My.Computer.FileSystem.WriteAllText(FileName, Contenuto, False, System.Text.Encoding.ASCII)
 
-        Dim myProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start(Application.StartupPath & "\OK_GeoVisualizza.exe", """" & FileName & """")
+        Dim myProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start(IO.Path.Combine(Application.StartupPath, "OK_GeoVisualizza.exe"), """" & FileName & """")
 
         Exit Sub
 

@@ -19,7 +19,8 @@ Public Module Banco
     Private Servizio As Process
 
     Public Function Radice() As String
-        Dim Cartella As String = AppDomain.CurrentDomain.BaseDirectory
+        ' From this test library, wherever the process that loaded it runs.
+        Dim Cartella As String = Path.GetDirectoryName(New Uri(Reflection.Assembly.GetExecutingAssembly().CodeBase).LocalPath)
         Do Until File.Exists(Path.Combine(Cartella, "OK_Geo.sln"))
             Cartella = Path.GetDirectoryName(Cartella.TrimEnd("/"c))
         Loop

@@ -252,7 +252,8 @@ Public Class Parte004
     End Sub
 
     ' The switches: heights set to 0 and descriptions left empty keep every named point; Export
-    ' puts Y before X; "Cerca il più vicino" matches nothing; closing the options stops the job.
+    ' puts Y before X; "Cerca il più vicino" gives each point the nearest name, height and
+    ' description, at whatever distance; closing the options stops the job.
     <Fact>
     Public Sub DXF2CSVOpzioni()
         Dim F = Elab()
@@ -266,21 +267,32 @@ Public Class Parte004
         Assert.Equal("P1,200.0,100.0,0.000," & vbCrLf & "P2,260.0,150.0,0.000," & vbCrLf, File.ReadAllText(Path.ChangeExtension(DXF, "CSV")))
         Predefinite()
         ELAB2DXF.Configurazione.CercaIlPiuVicino = 1
+        ELAB2DXF.Configurazione.DistanzaNomi = "0.7"
+        File.WriteAllText(DXF, File.ReadAllText(DXF).Replace("101.0", "100.4").Replace("198.0", "199.5"))
         FileScelti.Enqueue(DXF)
         F.Button7.PerformClick()
-        Assert.Equal("", File.ReadAllText(Path.ChangeExtension(DXF, "CSV")))
+        Assert.Equal("P1,100.0,200.0,10.50,SPIGOLO" & vbCrLf & "P2,150.0,260.0,10.50,SPIGOLO" & vbCrLf, File.ReadAllText(Path.ChangeExtension(DXF, "CSV")))
         File.Delete(Path.ChangeExtension(DXF, "CSV"))
         RispostaFinestra = DialogResult.Cancel
         F.Button7.PerformClick()
         Assert.False(File.Exists(Path.ChangeExtension(DXF, "CSV")))
     End Sub
 
+    ' The photo is the window as the screen shows it: more than its background colour.
     <Fact>
     Public Sub ScattaUnaFoto()
         Dim F = Elab()
         F.Activate()
         F.ToolStripButton8.PerformClick()
-        Assert.Single(Directory.GetFiles(ELAB2DXF.OK_Geo.CartellaOK_Geo & "/temp", "Foto_*.PNG"))
+        Dim Colori As New HashSet(Of Integer)
+        Using Foto As New Drawing.Bitmap(New MemoryStream(File.ReadAllBytes(Directory.GetFiles(ELAB2DXF.OK_Geo.CartellaOK_Geo & "/temp", "Foto_*.PNG").Single())))
+            For X = 0 To Foto.Width - 1 Step 3
+                For Y = 0 To Foto.Height - 1 Step 3
+                    Colori.Add(Foto.GetPixel(X, Y).ToArgb())
+                Next
+            Next
+        End Using
+        Assert.True(Colori.Count > 1)
     End Sub
 
     <Fact>

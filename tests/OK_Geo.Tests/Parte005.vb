@@ -13,7 +13,7 @@ Public Class Parte005
         Estratti2DXF.Pregeo.CaricaRisorsePregeo()
         File.Copy(Path.Combine(Radice(), "bin", "PDFtoIMG.exe"), Path.Combine(Application.StartupPath, "PDFtoIMG.exe"), True)
         For Each Nome In Pdf
-            File.Copy(Path.Combine(Dati, If(File.Exists(Path.Combine(Dati, Nome)), Nome, "VAX.PDF")), Path.Combine(Estratti2DXF.OK_Geo.CartellaOK_Geo, "ASEDM", "PDF", Nome))
+            File.Copy(Path.Combine(Dati, If(File.Exists(Path.Combine(Dati, UCase(Nome))), UCase(Nome), "VAX.PDF")), Path.Combine(Estratti2DXF.OK_Geo.CartellaOK_Geo, "ASEDM", "PDF", Nome))
         Next
         Estratti2DXF.DecoMappa.VerificaCarattere = 0
         Dim F As New Estratti2DXF.Scansioni
@@ -52,12 +52,13 @@ Public Class Parte005
 
     <Fact>
     Public Sub ArchiviaEstrattoNellaCartellaDellaProvincia()
-        Dim F = Avvia("VAX.PDF", "VAX2.PDF")
+        Dim F = Avvia("VAX.PDF", "vax2.pdf")
         Dim Emp = F.Label12.Text
         F.Button1.PerformClick()
         Assert.Equal(1, F.ListBox1.Items.Count)
         Assert.Empty(Messaggi)
-        ' The second is the same extract: the user is told, and it takes its place.
+        ' The second is the same extract (its PDF named in lower case): the user is told, and it
+        ' takes its place.
         F.Button1.PerformClick()
         Assert.Equal({"Esistente!"}, Messaggi)
         Assert.Equal(0, F.ListBox1.Items.Count)
@@ -71,8 +72,8 @@ Public Class Parte005
 
     <Fact>
     Public Sub ArchiviaMosaicatoEToglieIlPDFDallElenco()
-        ' Two pages: the PDF and two pictures.
-        Dim F = Avvia("MOSAICO.PDF")
+        ' Two pages: the PDF (named in lower case) and two pictures.
+        Dim F = Avvia("mosaico.pdf")
         Assert.Equal("VAX 3", F.Label9.Text)
         Assert.Equal("MOSAICATO", F.TextBox7.Text)
         F.Button1.PerformClick()
@@ -160,13 +161,18 @@ Public Class Parte005
         F.Close()
     End Sub
 
+    ' An extract whose cartouche has no DATA, its file dated 5 March 1998: that date goes in front
+    ' of its name and, day first, into the archive name.
     <Fact>
     Public Sub PreponiDataAiPDF()
-        Dim F = Avvia("VAX.PDF")
-        Dim Data = Format(File.GetLastWriteTime(Asedm("PDF", "VAX.PDF")), "yyyyMMdd")
+        Dim F = Avvia()
+        File.WriteAllText(Asedm("PDF", "VAX.PDF"), File.ReadAllText(Path.Combine(Dati, "VAX.PDF")).Replace("DATA 05/03/1998    SCALA 1:2000", "SCALA 1:2000".PadRight(31)))
+        File.SetLastWriteTime(Asedm("PDF", "VAX.PDF"), New Date(1998, 3, 5))
+        F.ElencoPDF()
         F.ToolStripButton1.PerformClick()
-        Assert.Equal({Data & "_VAX.PDF", Data & "_VAX.PNG"}, Directory.GetFiles(Asedm("PDF")).Select(Function(N) Path.GetFileName(N)).OrderBy(Function(N) N).ToArray())
-        Assert.EndsWith(Data & "_VAX.PDF", CStr(F.ListBox1.Items(0)))
+        Assert.Equal({"19980305_VAX.PDF", "19980305_VAX.PNG"}, Directory.GetFiles(Asedm("PDF")).Select(Function(N) Path.GetFileName(N)).OrderBy(Function(N) N).ToArray())
+        Assert.EndsWith("19980305_VAX.PDF", CStr(F.ListBox1.Items(0)))
+        Assert.Equal("RM_H5010_0012A_19980305_VAX.PDF", F.TextBox1.Text)
         F.Close()
     End Sub
 

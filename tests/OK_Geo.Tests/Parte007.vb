@@ -99,6 +99,39 @@ Public Class Parte007
         Assert.StartsWith("MILANO|12|346|SEMINATIVO|2|1020|VERDI LUCA, VRDLCU70C10F205Z, Proprieta per 1/2|" & vbCrLf & "MILANO|12|346|", File.ReadAllText(Cartella & "/ARCHIVI/Particelle/PARTICELLE-12-F205.txt"))
     End Sub
 
+    ' The real OK_GeoVisualizza, beside OK_GeoArchivio in a folder of their own (with the libraries
+    ' of bin/), comes up with the merged extract whose picture is clicked.
+    <Fact>
+    Public Sub FusioneApertaNelVeroOKGeoVisualizza()
+        Dim Cartella = CartellaProgramma("OK_GeoArchivio.exe")
+        For Each Programma In Directory.GetFiles(Path.Combine(Radice(), "bin"), "*.dll").Concat({Path.Combine(Radice(), "bin", "OK_GeoVisualizza.exe"), Path.Combine(Radice(), "tests", "Figlio", "bin", "Figlio.exe")})
+            File.Copy(Programma, Path.Combine(Cartella, Path.GetFileName(Programma)))
+        Next
+        Process.Start(New ProcessStartInfo("mono", Path.Combine(Cartella, "Figlio.exe") & " " & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "OK_Geo.Tests.dll") & " Prove.Parte007 LavoroFusioneNelVisualizzatore") With {.UseShellExecute = False}).WaitForExit()
+        Dim Lavori = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "OK_GEO", "LavoriAperti")
+        Dim Copia As String = Nothing
+        For Attesa = 1 To 300
+            If Directory.Exists(Lavori) Then Copia = Directory.GetFiles(Lavori, "T.EMP", SearchOption.AllDirectories).FirstOrDefault()
+            If Copia IsNot Nothing Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Process.Start("pkill", "-f " & Cartella).WaitForExit()
+        Assert.NotNull(Copia)
+    End Sub
+
+    Public Shared Sub LavoroFusioneNelVisualizzatore()
+        Dim Fusione = Avvia() & "/ARCHIVI/FUSIONI/F2/"
+        Directory.CreateDirectory(Fusione)
+        For Each Nome In {"t.EMP", "t.PNG"}
+            File.Copy(Path.Combine(Radice(), "tests", "OK_Geo.Tests", "dati", "011", Nome), Fusione & UCase(Nome))
+        Next
+        Dim F As New OK_GeoArchivio.FusioneEStratti
+        Mostra(F)
+        F.ListBox1.SelectedIndex = 0
+        F.ListBox2.SelectedItem = "T.PNG"
+        Clic(F.PictureBox1)
+    End Sub
+
     <Fact>
     Public Sub FusioniAnteprimeEProgrammi()
         NelFiglio("LavoroFusioni")
