@@ -32,7 +32,7 @@ Partial Public Class Form9
             Select Case Lungh
                 Case "EMP"
                     'se c'è EXT
-                    If (UCase(FileEstratto) = UCase(Aux)) Then
+                    If (UCase(Replace(FileEstratto, "\", "/")) = UCase(Replace(Aux, "\", "/"))) Then
                         MsgBox("Impossibile copiare su se stessi!")
                         Exit Sub
                     End If
@@ -53,13 +53,13 @@ Partial Public Class Form9
                     If Dir(CartellaOK_Geo & "\temp\" & "*.PDF") <> "" Then Kill(CartellaOK_Geo & "\temp\*.PDF")
 
                     ExtractToDirectory(FileEstratto, CartellaOK_Geo & "\temp\")
-                    ' Dir returns only the first match, so one EMP and one PNG per archive are
-                    ' taken.
+                    ' Dir returns only the first match, so one EMP per archive is taken, with
+                    ' the PNG of its name.
                     NomeOrig = Dir(CartellaOK_Geo & "\temp\" & "*.EMP")
                     'se c'è EMP
                     FileCopy(CartellaOK_Geo & "\temp\" & NomeOrig, Label1.Text + "\" + NomeOrig)
                     'se c'è PNG
-                    NomeOrig = Dir(CartellaOK_Geo & "\temp\" & "*.PNG")
+                    NomeOrig = Replace(NomeOrig, ".EMP", ".PNG")
                     FileCopy(CartellaOK_Geo & "\temp\" & NomeOrig, Label1.Text + "\" + NomeOrig)
 
                     EstrattoSelezione = NomeOrig

@@ -128,8 +128,13 @@ Public Class Parte006
 
     <Fact>
     Public Sub CopiaZipEImporta()
-        Dim F = Seleziona(Apri(), "RM_PROVA.PNG")
+        Dim F = Seleziona(Apri("ZZ_ULTIMO"), "RM_PROVA.PNG")
+        ' An extract of the folder itself is not copied onto itself.
+        FileScelti.Enqueue(Path.Combine(Estratti(), "RM_PROVA.EMP"))
+        F.ToolStripButton1.PerformClick()
+        Assert.Equal({"Impossibile copiare su se stessi!"}, Messaggi)
         F.ToolStripButton10.PerformClick()
+        Seleziona(F, "ZZ_ULTIMO.PNG").ToolStripButton10.PerformClick()
         Dim Zip As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "copia.zip")
         FileScelti.Enqueue(Zip)
         F.ToolStripButton25.PerformClick()
@@ -138,8 +143,11 @@ Public Class Parte006
         Clic(F.Label9)
         FileScelti.Enqueue(Zip)
         F.ToolStripButton1.PerformClick()
-        Assert.Equal("RM_PROVA.PNG", F.ListBox1.SelectedItem)
-        Assert.True(File.Exists(OK_Geo.CartellaOK_Geo & "/ASEDM/RM_PROVA.EMP"))
+        ' One extract of the two comes in: the EMP with the PNG of its name (on this host Dir finds
+        ' RM_PROVA.EMP and ZZ_ULTIMO.PNG first).
+        Dim EMP = Directory.GetFiles(OK_Geo.CartellaOK_Geo & "/ASEDM", "*.EMP").Single()
+        Assert.Equal(Path.GetFileName(Path.ChangeExtension(EMP, "PNG")), F.ListBox1.SelectedItem)
+        Assert.Single(Directory.GetFiles(OK_Geo.CartellaOK_Geo & "/ASEDM", "*.PNG"))
     End Sub
 
     <Fact>
