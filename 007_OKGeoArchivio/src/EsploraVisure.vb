@@ -226,7 +226,7 @@ Public Class EsploraVisure
                 For K = 0 To UBound(R)
                     FileRemoto = R(K)
                     'Copia tutti i file in C:\P7M
-                    If InStr(UCase(FileRemoto), UCase(CartellaOK_Geo & "\P7M\")) = 0 Then
+                    If InStr(UCase(Replace(FileRemoto, "\", "/")), UCase(Replace(CartellaOK_Geo & "\P7M\", "\", "/"))) = 0 Then
                         FileCopy(FileRemoto, CartellaOK_Geo & "\P7M\" & Path.GetFileName(FileRemoto))
                     Else
                         MsgBox("Impossibile copiare i file su se stessi!")

@@ -255,7 +255,7 @@ Public Class Particelle
             For w = 0 To UBound(ListaTy)
                 FileRemoto = ListaTy(w)
                 ' A file already inside C:\P7M would be copied onto itself, so it is skipped.
-                If InStr(UCase(FileRemoto), UCase(CartellaOK_Geo & "\P7M\")) > 0 Then
+                If InStr(UCase(Replace(FileRemoto, "\", "/")), UCase(Replace(CartellaOK_Geo & "\P7M\", "\", "/"))) > 0 Then
                     MsgBox("Impossibile copiare i file su se stessi!")
                 Else
                     FileCopy(FileRemoto, CartellaOK_Geo & "\P7M\" & Path.GetFileName(FileRemoto))

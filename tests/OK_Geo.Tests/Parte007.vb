@@ -90,11 +90,16 @@ Public Class Parte007
         FileScelti.Enqueue(Dati("VISURA346.xml.p7m"))
         F.ToolStripButton5.PerformClick()
         Assert.Equal({"Visura storica_MI_F205_12_346_2026-12-15.XML"}, F.ListBox2.Items.Cast(Of String))
+        ' A p7m already in OK_GEO/P7M is not copied onto itself, and is read all the same.
+        FileScelti.Enqueue(Cartella & "/P7M/VISURA346.xml.p7m")
+        F.ToolStripButton5.PerformClick()
+        Assert.Equal({"Visura storica_MI_F205_12_346_2026-12-15.XML"}, F.ListBox2.Items.Cast(Of String))
         Dim P As New OK_GeoArchivio.Particelle
         Mostra(P)
         File.Delete(Cartella & "/ARCHIVI/Particelle/PARTICELLE-12-F205.txt")
-        FileScelti.Enqueue(Dati("VISURA346.xml.p7m"))
+        FileScelti.Enqueue(Cartella & "/P7M/VISURA346.xml.p7m")
         P.ToolStripButton7.PerformClick()
+        Assert.Equal({"Impossibile copiare i file su se stessi!", "Impossibile copiare i file su se stessi!"}, Messaggi)
         Assert.Equal({"PARTICELLE-12-F205.txt"}, P.ListBox1.Items.Cast(Of String))
         Assert.StartsWith("MILANO|12|346|SEMINATIVO|2|1020|VERDI LUCA, VRDLCU70C10F205Z, Proprieta per 1/2|" & vbCrLf & "MILANO|12|346|", File.ReadAllText(Cartella & "/ARCHIVI/Particelle/PARTICELLE-12-F205.txt"))
     End Sub
