@@ -53,7 +53,7 @@ Public Module Archivio
     ''' Reads the visura FileXML, copies it into ARCHIVI\XML as
     ''' Titolo_Provincia_Comune_Foglio_Particella_Data.XML, and adds a row for each owner
     ''' ("Comune|Foglio|Particella|Qualita|Classe|Superficie|Nominativo, CodiceFiscale, Diritto|")
-    ''' to ARCHIVI\Particelle\PARTICELLE-Foglio-CodiceComune.txt, unless it is there already.
+    ''' to ARCHIVI\Particelle\PARTICELLE-CodiceComune-Foglio.txt, unless it is there already.
     ''' </summary>
     Public Sub NomePartNML(FileXML As String)
         Dim Archivio As String, Righe As String = "", Riga As String
@@ -62,7 +62,7 @@ Public Module Archivio
             System.IO.Directory.CreateDirectory(CartellaOK_Geo & "\ARCHIVI\XML")
             FileCopy(FileXML, CartellaOK_Geo & "\ARCHIVI\XML\" & .TitoloDiVisura & "_" & .SiglaProvincia & "_" & .CodiceComune & "_" & .Foglio & "_" & .NomeParticella & "_" & .VisuraData & ".XML")
             System.IO.Directory.CreateDirectory(CartellaOK_Geo & "\ARCHIVI\Particelle")
-            Archivio = CartellaOK_Geo & "\ARCHIVI\Particelle\PARTICELLE-" & .Foglio & "-" & .CodiceComune & ".txt"
+            Archivio = CartellaOK_Geo & "\ARCHIVI\Particelle\PARTICELLE-" & .CodiceComune & "-" & .Foglio & ".txt"
             If Dir(Archivio) <> "" Then Righe = My.Computer.FileSystem.ReadAllText(Archivio)
             For Each Intestato As String In Split(.Intestati, vbCrLf)
                 If Intestato = "" Then Continue For

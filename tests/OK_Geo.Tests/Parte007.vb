@@ -96,12 +96,12 @@ Public Class Parte007
         Assert.Equal({"Visura storica_MI_F205_12_346_2026-12-15.XML"}, F.ListBox2.Items.Cast(Of String))
         Dim P As New OK_GeoArchivio.Particelle
         Mostra(P)
-        File.Delete(Cartella & "/ARCHIVI/Particelle/PARTICELLE-12-F205.txt")
+        File.Delete(Cartella & "/ARCHIVI/Particelle/PARTICELLE-F205-12.txt")
         FileScelti.Enqueue(Cartella & "/P7M/VISURA346.xml.p7m")
         P.ToolStripButton7.PerformClick()
         Assert.Equal({"Impossibile copiare i file su se stessi!", "Impossibile copiare i file su se stessi!"}, Messaggi)
-        Assert.Equal({"PARTICELLE-12-F205.txt"}, P.ListBox1.Items.Cast(Of String))
-        Assert.StartsWith("MILANO|12|346|SEMINATIVO|2|1020|VERDI LUCA, VRDLCU70C10F205Z, Proprieta per 1/2|" & vbCrLf & "MILANO|12|346|", File.ReadAllText(Cartella & "/ARCHIVI/Particelle/PARTICELLE-12-F205.txt"))
+        Assert.Equal({"PARTICELLE-F205-12.txt"}, P.ListBox1.Items.Cast(Of String))
+        Assert.StartsWith("MILANO|12|346|SEMINATIVO|2|1020|VERDI LUCA, VRDLCU70C10F205Z, Proprieta per 1/2|" & vbCrLf & "MILANO|12|346|", File.ReadAllText(Cartella & "/ARCHIVI/Particelle/PARTICELLE-F205-12.txt"))
     End Sub
 
     <Fact>
@@ -222,7 +222,7 @@ Public Class Parte007
         Mostra(P)
         FileScelti.Enqueue(Dati("VISURA.XML"))
         P.ToolStripButton2.PerformClick()
-        Assert.Equal({"PARTICELLE-12-F205.txt"}, P.ListBox1.Items.Cast(Of String))
+        Assert.Equal({"PARTICELLE-F205-12.txt"}, P.ListBox1.Items.Cast(Of String))
         P.ListBox1.SelectedIndex = 0
         Assert.Equal("Particelle : 2", P.Label2.Text)
         P.ListBox2.SelectedIndex = 1
@@ -246,11 +246,16 @@ Public Class Parte007
     Public Sub ParticelleDaEstrattiEMP()
         Dim Cartella = Avvia()
         Directory.CreateDirectory(Cartella & "/estratti")
-        File.WriteAllText(Cartella & "/estratti/A.EMP", "0|01022026|AB123/2026|00120|F205|" & vbCrLf & "6|PARTICELLA|345|1|2|" & vbCrLf & "6|PARTICELLA|346|3|4|" & vbCrLf)
+        File.WriteAllText(Cartella & "/estratti/A.EMP", "0|01022026|AB123/2026|F205|12|" & vbCrLf & "6|PARTICELLA|345|1|2|" & vbCrLf & "6|PARTICELLA|346|3|4|" & vbCrLf)
         File.WriteAllText(Cartella & "/estratti/B.EMP", "0|AUTOALLESTITO|0|0|0|0|0|0|0|0|" & vbCrLf & "6|PARTICELLA|999|1|2|" & vbCrLf)
         FileScelti.Enqueue(Cartella & "/estratti")
         Application.OpenForms.OfType(Of OK_GeoArchivio.Avvio).Last().Button5.PerformClick()
-        Assert.Equal("6|PARTICELLA|345|1|2|" & vbCrLf & "6|PARTICELLA|346|3|4|" & vbCrLf, File.ReadAllText(Cartella & "/ARCHIVI/Particelle/PARTICELLE-00120-F205.txt"))
-        Assert.Equal({"PARTICELLE-00120-F205.txt"}, Application.OpenForms.OfType(Of OK_GeoArchivio.Particelle).Last().ListBox1.Items.Cast(Of String))
+        Assert.Equal("6|PARTICELLA|345|1|2|" & vbCrLf & "6|PARTICELLA|346|3|4|" & vbCrLf, File.ReadAllText(Cartella & "/ARCHIVI/Particelle/PARTICELLE-F205-12.txt"))
+        ' A visura of the same sheet joins the same archive.
+        Dim P = Application.OpenForms.OfType(Of OK_GeoArchivio.Particelle).Last()
+        FileScelti.Enqueue(Dati("VISURA.XML"))
+        P.ToolStripButton2.PerformClick()
+        Assert.Equal({"PARTICELLE-F205-12.txt"}, P.ListBox1.Items.Cast(Of String))
+        Assert.Equal(4, File.ReadAllLines(Cartella & "/ARCHIVI/Particelle/PARTICELLE-F205-12.txt").Length)
     End Sub
 End Class
