@@ -7,9 +7,9 @@ Public Class FusioneEStratti
         For Each FileF As String In My.Computer.FileSystem.GetDirectories(CartellaOK_Geo & "\ARCHIVI\FUSIONI\")
             Dim vettore As Object
             Dim stringa As String
-            stringa = UCase(FileF)
+            stringa = FileF
             vettore = Split(stringa, IO.Path.DirectorySeparatorChar)
-            ' The last path segment is the folder name, shown in capitals.
+            ' The last path segment is the folder name, shown as it is spelt.
             ListBox1.Items.Add(vettore(UBound(vettore)))
         Next
     End Sub
@@ -20,7 +20,7 @@ Public Class FusioneEStratti
         Dim stringa As String
         ListBox2.Items.Clear()
         For Each FileF As String In My.Computer.FileSystem.GetFiles(CartellaOK_Geo & "\ARCHIVI\FUSIONI\" & ListBox1.Items(ListBox1.SelectedIndex) & "\")
-            stringa = UCase(FileF)
+            stringa = FileF
             vettore = Split(stringa, IO.Path.DirectorySeparatorChar)
             ListBox2.Items.Add(vettore(UBound(vettore)))
         Next

@@ -111,17 +111,17 @@ Public Class Parte007
 
     Public Shared Sub LavoroFusioni()
         Dim Cartella = Avvia()
-        Dim Fusione = Cartella & "/ARCHIVI/FUSIONI/F1/"
+        Dim Fusione = Cartella & "/ARCHIVI/FUSIONI/lavoro3/"
         Directory.CreateDirectory(Fusione)
         Using Immagine As New Drawing.Bitmap(20, 20), Uscita = File.Create(Fusione & "MAPPA.1.PNG")
             Immagine.Save(Uscita, Drawing.Imaging.ImageFormat.Png)
         End Using
         File.WriteAllText(Fusione & "MAPPA.1.EMP", "0|01022026|AB123/2026|00120|F205|" & vbCrLf & "6|PARTICELLA|345|" & vbCrLf)
         File.WriteAllText(Fusione & "MAPPE.TXT", "6|INQUADRAMENTO|1|2|2000|MAPPA.1.PNG|" & vbCrLf)
-        File.WriteAllText(Fusione & "DISEGNO.DXF", "0" & vbCrLf & "EOF" & vbCrLf)
+        File.WriteAllText(Fusione & "disegno.dxf", "0" & vbCrLf & "EOF" & vbCrLf)
         Dim F As New OK_GeoArchivio.FusioneEStratti
         Mostra(F)
-        Assert.Equal({"F1"}, F.ListBox1.Items.Cast(Of String))
+        Assert.Equal({"lavoro3"}, F.ListBox1.Items.Cast(Of String))
         F.ListBox1.SelectedIndex = 0
         F.ToolStripButton1.PerformClick()
         F.ListBox2.SelectedItem = "MAPPA.1.PNG"
@@ -130,17 +130,17 @@ Public Class Parte007
         F.ListBox2.SelectedItem = "MAPPA.1.EMP"
         Assert.Equal({"0|01022026|AB123/2026|00120|F205|", "6|PARTICELLA|345|"}, F.ListBox3.Items.Cast(Of String))
         Clic(F.ListBox3)
-        F.ListBox2.SelectedItem = "DISEGNO.DXF"
+        F.ListBox2.SelectedItem = "disegno.dxf"
         F.ListBox2.SelectedItem = "MAPPE.TXT"
         F.ToolStripButton2.PerformClick()
         Assert.Equal(File.ReadAllText(Fusione & "MAPPE.TXT"), File.ReadAllText(Cartella & "/risorse/MAPPE.TXT"))
         F.ToolStripButton4.PerformClick()
         Assert.Single(Directory.GetFiles(Cartella & "/temp", "Foto_*.PNG"))
         Dim Avviati = ProgrammiAvviati()
-        Assert.Contains("xdg-open " & Cartella & "\ARCHIVI\FUSIONI\F1" & vbLf, Avviati)
-        Assert.Contains("OK_GeoVisualizza.exe " & Cartella & "\ARCHIVI\FUSIONI\F1\MAPPA.1.EMP" & vbLf, Avviati)
-        Assert.Contains("NOTEPAD.EXE " & Cartella & "\ARCHIVI\FUSIONI\F1\MAPPA.1.EMP", Avviati)
-        Assert.Contains("xdg-open " & Cartella & "\ARCHIVI\FUSIONI\F1\DISEGNO.DXF", Avviati)
+        Assert.Contains("xdg-open " & Cartella & "\ARCHIVI\FUSIONI\lavoro3" & vbLf, Avviati)
+        Assert.Contains("OK_GeoVisualizza.exe " & Cartella & "\ARCHIVI\FUSIONI\lavoro3\MAPPA.1.EMP" & vbLf, Avviati)
+        Assert.Contains("NOTEPAD.EXE " & Cartella & "\ARCHIVI\FUSIONI\lavoro3\MAPPA.1.EMP", Avviati)
+        Assert.Contains("xdg-open " & Cartella & "\ARCHIVI\FUSIONI\lavoro3\disegno.dxf", Avviati)
         Assert.Contains("OK_GeoVisualizza.exe " & vbLf, Avviati)
         F.ToolStripButton3.PerformClick()
         Assert.True(F.IsDisposed)
