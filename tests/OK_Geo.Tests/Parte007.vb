@@ -90,13 +90,18 @@ Public Class Parte007
         FileScelti.Enqueue(Dati("VISURA346.xml.p7m"))
         F.ToolStripButton5.PerformClick()
         Assert.Equal({"Visura storica_MI_F205_12_346_2026-12-15.XML"}, F.ListBox2.Items.Cast(Of String))
+        ' A p7m already in OK_GEO/P7M is not copied onto itself, and is read all the same.
+        FileScelti.Enqueue(Cartella & "/P7M/VISURA346.xml.p7m")
+        F.ToolStripButton5.PerformClick()
+        Assert.Equal({"Visura storica_MI_F205_12_346_2026-12-15.XML"}, F.ListBox2.Items.Cast(Of String))
         Dim P As New OK_GeoArchivio.Particelle
         Mostra(P)
-        File.Delete(Cartella & "/ARCHIVI/Particelle/PARTICELLE-12-F205.txt")
-        FileScelti.Enqueue(Dati("VISURA346.xml.p7m"))
+        File.Delete(Cartella & "/ARCHIVI/Particelle/PARTICELLE-F205-12.txt")
+        FileScelti.Enqueue(Cartella & "/P7M/VISURA346.xml.p7m")
         P.ToolStripButton7.PerformClick()
-        Assert.Equal({"PARTICELLE-12-F205.txt"}, P.ListBox1.Items.Cast(Of String))
-        Assert.StartsWith("MILANO|12|346|SEMINATIVO|2|1020|VERDI LUCA, VRDLCU70C10F205Z, Proprieta per 1/2|" & vbCrLf & "MILANO|12|346|", File.ReadAllText(Cartella & "/ARCHIVI/Particelle/PARTICELLE-12-F205.txt"))
+        Assert.Equal({"Impossibile copiare i file su se stessi!", "Impossibile copiare i file su se stessi!"}, Messaggi)
+        Assert.Equal({"PARTICELLE-F205-12.txt"}, P.ListBox1.Items.Cast(Of String))
+        Assert.StartsWith("MILANO|12|346|SEMINATIVO|2|1020|VERDI LUCA, VRDLCU70C10F205Z, Proprieta per 1/2|" & vbCrLf & "MILANO|12|346|", File.ReadAllText(Cartella & "/ARCHIVI/Particelle/PARTICELLE-F205-12.txt"))
     End Sub
 
     ' The real OK_GeoVisualizza, beside OK_GeoArchivio in a folder of their own (with the libraries
@@ -139,17 +144,17 @@ Public Class Parte007
 
     Public Shared Sub LavoroFusioni()
         Dim Cartella = Avvia()
-        Dim Fusione = Cartella & "/ARCHIVI/FUSIONI/F1/"
+        Dim Fusione = Cartella & "/ARCHIVI/FUSIONI/lavoro3/"
         Directory.CreateDirectory(Fusione)
         Using Immagine As New Drawing.Bitmap(20, 20), Uscita = File.Create(Fusione & "MAPPA.1.PNG")
             Immagine.Save(Uscita, Drawing.Imaging.ImageFormat.Png)
         End Using
         File.WriteAllText(Fusione & "MAPPA.1.EMP", "0|01022026|AB123/2026|00120|F205|" & vbCrLf & "6|PARTICELLA|345|" & vbCrLf)
         File.WriteAllText(Fusione & "MAPPE.TXT", "6|INQUADRAMENTO|1|2|2000|MAPPA.1.PNG|" & vbCrLf)
-        File.WriteAllText(Fusione & "DISEGNO.DXF", "0" & vbCrLf & "EOF" & vbCrLf)
+        File.WriteAllText(Fusione & "disegno.dxf", "0" & vbCrLf & "EOF" & vbCrLf)
         Dim F As New OK_GeoArchivio.FusioneEStratti
         Mostra(F)
-        Assert.Equal({"F1"}, F.ListBox1.Items.Cast(Of String))
+        Assert.Equal({"lavoro3"}, F.ListBox1.Items.Cast(Of String))
         F.ListBox1.SelectedIndex = 0
         F.ToolStripButton1.PerformClick()
         F.ListBox2.SelectedItem = "MAPPA.1.PNG"
@@ -158,17 +163,17 @@ Public Class Parte007
         F.ListBox2.SelectedItem = "MAPPA.1.EMP"
         Assert.Equal({"0|01022026|AB123/2026|00120|F205|", "6|PARTICELLA|345|"}, F.ListBox3.Items.Cast(Of String))
         Clic(F.ListBox3)
-        F.ListBox2.SelectedItem = "DISEGNO.DXF"
+        F.ListBox2.SelectedItem = "disegno.dxf"
         F.ListBox2.SelectedItem = "MAPPE.TXT"
         F.ToolStripButton2.PerformClick()
         Assert.Equal(File.ReadAllText(Fusione & "MAPPE.TXT"), File.ReadAllText(Cartella & "/risorse/MAPPE.TXT"))
         F.ToolStripButton4.PerformClick()
         Assert.Single(Directory.GetFiles(Cartella & "/temp", "Foto_*.PNG"))
         Dim Avviati = ProgrammiAvviati()
-        Assert.Contains("xdg-open " & Cartella & "\ARCHIVI\FUSIONI\F1" & vbLf, Avviati)
-        Assert.Contains("OK_GeoVisualizza.exe " & Cartella & "\ARCHIVI\FUSIONI\F1\MAPPA.1.EMP" & vbLf, Avviati)
-        Assert.Contains("NOTEPAD.EXE " & Cartella & "\ARCHIVI\FUSIONI\F1\MAPPA.1.EMP", Avviati)
-        Assert.Contains("xdg-open " & Cartella & "\ARCHIVI\FUSIONI\F1\DISEGNO.DXF", Avviati)
+        Assert.Contains("xdg-open " & Cartella & "\ARCHIVI\FUSIONI\lavoro3" & vbLf, Avviati)
+        Assert.Contains("OK_GeoVisualizza.exe " & Cartella & "\ARCHIVI\FUSIONI\lavoro3\MAPPA.1.EMP" & vbLf, Avviati)
+        Assert.Contains("NOTEPAD.EXE " & Cartella & "\ARCHIVI\FUSIONI\lavoro3\MAPPA.1.EMP", Avviati)
+        Assert.Contains("xdg-open " & Cartella & "\ARCHIVI\FUSIONI\lavoro3\disegno.dxf", Avviati)
         Assert.Contains("OK_GeoVisualizza.exe " & vbLf, Avviati)
         F.ToolStripButton3.PerformClick()
         Assert.True(F.IsDisposed)
@@ -250,7 +255,7 @@ Public Class Parte007
         Mostra(P)
         FileScelti.Enqueue(Dati("VISURA.XML"))
         P.ToolStripButton2.PerformClick()
-        Assert.Equal({"PARTICELLE-12-F205.txt"}, P.ListBox1.Items.Cast(Of String))
+        Assert.Equal({"PARTICELLE-F205-12.txt"}, P.ListBox1.Items.Cast(Of String))
         P.ListBox1.SelectedIndex = 0
         Assert.Equal("Particelle : 2", P.Label2.Text)
         P.ListBox2.SelectedIndex = 1
@@ -274,11 +279,16 @@ Public Class Parte007
     Public Sub ParticelleDaEstrattiEMP()
         Dim Cartella = Avvia()
         Directory.CreateDirectory(Cartella & "/estratti")
-        File.WriteAllText(Cartella & "/estratti/A.EMP", "0|01022026|AB123/2026|00120|F205|" & vbCrLf & "6|PARTICELLA|345|1|2|" & vbCrLf & "6|PARTICELLA|346|3|4|" & vbCrLf)
+        File.WriteAllText(Cartella & "/estratti/A.EMP", "0|01022026|AB123/2026|F205|12|" & vbCrLf & "6|PARTICELLA|345|1|2|" & vbCrLf & "6|PARTICELLA|346|3|4|" & vbCrLf)
         File.WriteAllText(Cartella & "/estratti/B.EMP", "0|AUTOALLESTITO|0|0|0|0|0|0|0|0|" & vbCrLf & "6|PARTICELLA|999|1|2|" & vbCrLf)
         FileScelti.Enqueue(Cartella & "/estratti")
         Application.OpenForms.OfType(Of OK_GeoArchivio.Avvio).Last().Button5.PerformClick()
-        Assert.Equal("6|PARTICELLA|345|1|2|" & vbCrLf & "6|PARTICELLA|346|3|4|" & vbCrLf, File.ReadAllText(Cartella & "/ARCHIVI/Particelle/PARTICELLE-00120-F205.txt"))
-        Assert.Equal({"PARTICELLE-00120-F205.txt"}, Application.OpenForms.OfType(Of OK_GeoArchivio.Particelle).Last().ListBox1.Items.Cast(Of String))
+        Assert.Equal("6|PARTICELLA|345|1|2|" & vbCrLf & "6|PARTICELLA|346|3|4|" & vbCrLf, File.ReadAllText(Cartella & "/ARCHIVI/Particelle/PARTICELLE-F205-12.txt"))
+        ' A visura of the same sheet joins the same archive.
+        Dim P = Application.OpenForms.OfType(Of OK_GeoArchivio.Particelle).Last()
+        FileScelti.Enqueue(Dati("VISURA.XML"))
+        P.ToolStripButton2.PerformClick()
+        Assert.Equal({"PARTICELLE-F205-12.txt"}, P.ListBox1.Items.Cast(Of String))
+        Assert.Equal(4, File.ReadAllLines(Cartella & "/ARCHIVI/Particelle/PARTICELLE-F205-12.txt").Length)
     End Sub
 End Class
