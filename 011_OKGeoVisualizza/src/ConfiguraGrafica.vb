@@ -251,7 +251,7 @@ Module ConfiguraGrafica
         ' offset centres the extent in the spare room. In the example the view is 400 wide, so
         ' CentroX = Limitex1 - 150.
         CentroX = Limitex1 - (Form1.PictureBox1.Width / Scala - Math.Abs(Limitex1 - Limitex2)) / 2
-        CentroY = LimiteY2 - (Form1.PictureBox1.Height / Scala - Math.Abs(LimiteY1 - LimiteY2)) / 2
+        CentroY = LimiteY2 + (Form1.PictureBox1.Height / Scala - Math.Abs(LimiteY1 - LimiteY2)) / 2
         Ridisegna2()
 
     End Sub
@@ -348,7 +348,7 @@ Module ConfiguraGrafica
         Dim Zoomy As Double = Form1.PictureBox1.Height / Math.Abs(LimiteY2 - LimiteY1)
         If Zoomx < Zoomy Then Scala = Zoomx Else Scala = Zoomy
         CentroX = Limitex1 - (Form1.PictureBox1.Width / Scala - Math.Abs(Limitex1 - Limitex2)) / 2
-        CentroY = LimiteY2 - (Form1.PictureBox1.Height / Scala - Math.Abs(LimiteY1 - LimiteY2)) / 2
+        CentroY = LimiteY2 + (Form1.PictureBox1.Height / Scala - Math.Abs(LimiteY1 - LimiteY2)) / 2
         Ridisegna2()
     End Sub
     Public Sub DimensioneShermo()

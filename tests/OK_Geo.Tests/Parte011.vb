@@ -118,15 +118,25 @@ Public Class Parte011
     Public Sub SenzaArgomentoIlMosaicoDiMappeTXT()
         Casa = Prepara()
         Directory.CreateDirectory(Path.Combine(Casa, "OK_GEO", "risorse"))
-        Dim Mappa = Path.Combine(Radice(), "tests", "OK_Geo.Tests", "dati", "011", "t.PNG")
-        File.WriteAllText(Path.Combine(Casa, "OK_GEO", "risorse", "MAPPE.TXT"), "6|INQUADRAMENTO|5000300|1500000|1|" & Mappa & "|" & vbCrLf & "6|INQUADRAMENTO|5000000|1500300|0.5|" & Mappa & "|" & vbCrLf)
+        Dim Mappa = Path.Combine(Radice(), "tests", "OK_Geo.Tests", "dati", "011", "t.PNG"), Larga = Path.Combine(Casa, "w.PNG")
+        Using Immagine As New Drawing.Bitmap(1000, 40)
+            Immagine.Save(Larga, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        File.WriteAllText(Path.Combine(Casa, "OK_GEO", "risorse", "MAPPE.TXT"), "6|INQUADRAMENTO|5000300|1500000|1|" & Larga & "|" & vbCrLf & "6|INQUADRAMENTO|5000400|1501000|0.5|" & Mappa & "|" & vbCrLf)
         Dim Vecchia = Global.OK_GeoVisualizza.My.MyProject.Forms.m_Form1
         If Vecchia IsNot Nothing AndAlso Not Vecchia.IsDisposed Then Vecchia.Dispose()
-        Mostra(Global.OK_GeoVisualizza.My.MyProject.Forms.Form1)
+        Dim F = Global.OK_GeoVisualizza.My.MyProject.Forms.Form1
+        Mostra(F)
         Assert.Equal(2, ArchivioEntita.RasterTot)
-        Assert.Equal(1500300, G.PNG(1).XPNG)
+        Assert.Equal(1501000, G.PNG(1).XPNG)
         Assert.Equal(0.5, G.PNG(1).ScalaPNG)
         Assert.Contains(ArchivioEntita.Punto.Take(ArchivioEntita.PuntoTot), Function(P) P.Nome = "PF01")
+        ' Zoom Tutto, then zoom to the first map: the drawing (N 5000100..5000400) and the map
+        ' (N 5000260..5000300), far wider than the window, fill its width, centred in its height.
+        Evento(F, "OnKeyDown", New KeyEventArgs(Keys.NumPad5))
+        Assert.Equal(5000250, G.CentroY - F.PictureBox1.Height / G.Scala / 2, 3)
+        Evento(F, "OnKeyDown", New KeyEventArgs(Keys.NumPad0))
+        Assert.Equal(5000280, G.CentroY - F.PictureBox1.Height / G.Scala / 2, 3)
     End Sub
 
     <Fact>
