@@ -605,7 +605,7 @@ Fine:
                         TmpS = OK_Geo.CartellaOK_Geo & "\temp\INFO.TXT"
                         Dim Percorso As String = System.Environment.GetFolderPath(Environment.SpecialFolder.System)
                         ' The result file is opened in Notepad from the Windows system folder.
-                        Process.Start("NOTEPAD.EXE", TmpS)
+                        Process.Start("NOTEPAD.EXE", """" & TmpS & """")
                     Case Cornice
                         SelezionaRaster()
                     Case Info_Punto1

@@ -236,7 +236,7 @@ Partial Public Class Form1
         Dim s, s2 As String
         s = CartellaOK_Geo & "\temp\INFO.TXT"
         s2 = System.Environment.GetFolderPath(Environment.SpecialFolder.System)
-        Process.Start("NOTEPAD.EXE", s)
+        Process.Start("NOTEPAD.EXE", """" & s & """")
 
     End Sub
 
@@ -321,7 +321,7 @@ Partial Public Class Form1
         Dim s, s2 As String
         s = CartellaOK_Geo & "\temp\DISTANZE.txt"
         s2 = System.Environment.GetFolderPath(Environment.SpecialFolder.System)
-        Process.Start("NOTEPAD.EXE", s)
+        Process.Start("NOTEPAD.EXE", """" & s & """")
     End Sub
 
     Private Sub AreeToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles AreeToolStripMenuItem1.Click
@@ -355,7 +355,7 @@ Partial Public Class Form1
         My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\temp\INFO.TXT", RISULTATO, False, System.Text.Encoding.ASCII)
         RISULTATO = CartellaOK_Geo & "\temp\INFO.TXT"
         s2 = System.Environment.GetFolderPath(Environment.SpecialFolder.System)
-        Process.Start("NOTEPAD.EXE", RISULTATO)
+        Process.Start("NOTEPAD.EXE", """" & RISULTATO & """")
     End Sub
 
     Private Sub MisurateDaUnPFToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MisurateDaUnPFToolStripMenuItem.Click
@@ -384,7 +384,7 @@ Partial Public Class Form1
         PUNTI_Type = Replace(PUNTI_Type, ",", ".")
         FileLocale = CartellaOK_Geo & "\temp\INFO_ElencoPunti.TXT"
         My.Computer.FileSystem.WriteAllText(FileLocale, PUNTI_Type, False, System.Text.Encoding.ASCII)
-        Process.Start("NOTEPAD.EXE", FileLocale)
+        Process.Start("NOTEPAD.EXE", """" & FileLocale & """")
     End Sub
 
 End Class

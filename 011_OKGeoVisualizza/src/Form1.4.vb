@@ -440,7 +440,7 @@ Partial Public Class Form1
         ' Notepad is started from the Windows system folder; the process is not waited on.
         NomeEseguibile = Environment.GetFolderPath(Environment.SpecialFolder.System)
 
-        Dim StartProgramProcessInfo As New ProcessStartInfo("NOTEPAD.EXE", NomeFileTesto)
+        Dim StartProgramProcessInfo As New ProcessStartInfo("NOTEPAD.EXE", """" & NomeFileTesto & """")
         Dim m_StartProgramProcess = New Process
         m_StartProgramProcess.StartInfo = StartProgramProcessInfo
         m_StartProgramProcess.Start()

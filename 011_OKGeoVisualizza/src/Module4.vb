@@ -155,7 +155,7 @@ Module Module4
     ''' <summary>Writes the text to temp\INFO.TXT and shows it in Notepad.</summary>
     Public Sub MostraInfo(Testo As String)
         My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\temp\INFO.TXT", Testo, False, System.Text.Encoding.ASCII)
-        Process.Start("NOTEPAD.EXE", CartellaOK_Geo & "\temp\INFO.TXT")
+        Process.Start("NOTEPAD.EXE", """" & CartellaOK_Geo & "\temp\INFO.TXT""")
     End Sub
 
     ''' <summary>

@@ -191,7 +191,7 @@ Public Class Parte011
         Assert.Contains("Distanza = 141.421", Messaggi.Single())
         Assert.Contains("Distanza = 141.421", Temp("DISTANZE.txt"))
         F.ElencoDistanzeToolStripMenuItem.PerformClick()
-        Assert.Contains("DISTANZE.txt", ProgrammiAvviati())
+        NotepadApreFileCheEsistono(1)
         Messaggi.Clear()
         F.ToolStripMenuItem24.PerformClick()
         Dim Xs() As Double = {1500100, 1500200, 1500200, 1500100, 1500100}, Ys() As Double = {5000100, 5000100, 5000200, 5000200, 5000100}
@@ -225,7 +225,14 @@ Public Class Parte011
         F.VerificaStrutturaEstrattoToolStripMenuItem.PerformClick()
         Assert.Contains("Contorni: 1", Temp("INFO.TXT"))
         Assert.Contains("Errori: 0", Temp("INFO.TXT"))
-        Assert.Contains("NOTEPAD.EXE", ProgrammiAvviati())
+        NotepadApreFileCheEsistono(7)
+    End Sub
+
+    ''' <summary>Notepad was started Volte times (the stand-in's log), each time with a file that exists.</summary>
+    Private Sub NotepadApreFileCheEsistono(Volte As Integer)
+        Dim Avvii = ProgrammiAvviati().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(R) R.StartsWith("NOTEPAD.EXE "))
+        Assert.Equal(Volte, Avvii.Count)
+        Assert.All(Avvii, Sub(R) Assert.True(File.Exists(R.Substring(12)), R))
     End Sub
 
     <Fact>
