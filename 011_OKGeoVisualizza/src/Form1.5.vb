@@ -50,7 +50,7 @@ Partial Public Class Form1
             PuntiEstratto = PuntoTot : LineeEstratto = LineaTot
         ElseIf MancaImmagine = 1 Then
             ' A map without georeference is laid at 0,0 with 1 m per pixel.
-            DecoMappa.INORD = 0 : DecoMappa.IEST = 0 : DecoMappa.ScalaMappa = 1
+            If Dir(System.IO.Path.ChangeExtension(NomeEstratto, "EMP")) = "" Then My.Computer.FileSystem.WriteAllText(System.IO.Path.ChangeExtension(NomeEstratto, "EMP"), "0|AUTOALLESTITO|0|0|0|0|0|0|0|0|" & vbCrLf & "6|INQUADRAMENTO|0|0|1|0|0|0|" & vbCrLf, False, System.Text.Encoding.ASCII)
             NomeDelFile = NomeEstratto
             ImportaLista(System.IO.Path.ChangeExtension(NomeEstratto, "PNG") & vbCrLf)
         Else

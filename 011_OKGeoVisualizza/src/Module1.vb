@@ -1119,6 +1119,7 @@ Module Module1
                 Case ".PDF"
                     TempoNomeEstratto = Vector(i)
                     MsgBox(TempoNomeEstratto)
+                    If Not System.IO.File.Exists(Application.StartupPath & "\OK_OGM.exe") Then MsgBox("Il modulo OK_OGM.exe non è installato!", MsgBoxStyle.Exclamation) : Continue For
                     ' Waits for the external converter before looking for its page images.
                     Dim myProcess As Process = Process.Start(Application.StartupPath & "\OK_OGM.exe", TempoNomeEstratto)
                     myProcess.WaitForExit()
@@ -1141,6 +1142,8 @@ Module Module1
                     Else
                         ' A PNG with no EMP gets one built from the DecoMappa frame values. The
                         ' file is written next to the source PNG, not into the working folder.
+                        ' DecoMappa reads the corner and scale of the picture itself (Mono's clipboard does not give it back).
+                        DecoMappa.ScalaAutomatica(System.Drawing.Image.FromFile(System.IO.Path.GetFullPath(Vector(i))))
                         PNG(RasterTot).PNGNome = Vector(i)
                         PNG(RasterTot).YPNG = DecoMappa.INORD
                         PNG(RasterTot).XPNG = DecoMappa.IEST

@@ -535,14 +535,16 @@ Public Class Parte011
             Immagine.Save(Dato("n.PNG"), Drawing.Imaging.ImageFormat.Png)
             Immagine.Save(Dato("s.TIF"), Drawing.Imaging.ImageFormat.Tiff)
         End Using
-        DecoMappa.INORD = 100 : DecoMappa.IEST = 200 : DecoMappa.ScalaMappa = 0.5
         FileScelti.Enqueue(Dato("n.PNG"))
         F.ToolStripMenuItem7.PerformClick()
         Assert.Equal(1, ArchivioEntita.RasterTot)
-        Assert.Equal({200.0, 100.0, 0.5}, {G.PNG(0).XPNG, G.PNG(0).YPNG, G.PNG(0).ScalaPNG})
+        ' DecoMappa's reading of a picture without grid marks: 2000 * 2.54 cm per inch at 96 dpi.
+        Assert.Equal({0.0, 10.583, 0.529}, {G.PNG(0).XPNG, G.PNG(0).YPNG, G.PNG(0).ScalaPNG})
         Assert.True(File.Exists(Path.Combine(G.CartellaLavoro, "n.EMP")))
-        FileScelti.Enqueue(Dato("s.TIF"))
+        ' A PDF needs OK_OGM, which is not installed: the user is told, and the other files come in.
+        FileScelti.Enqueue("""" & Dato("m.PDF") & """ """ & Dato("s.TIF") & """")
         F.ToolStripMenuItem7.PerformClick()
+        Assert.Contains("Il modulo OK_OGM.exe non è installato!", Messaggi)
         Assert.Equal(2, ArchivioEntita.RasterTot)
         Assert.EndsWith("s.TIF", G.PNG(1).PNGNome)
         Assert.Equal(40, G.PNG(1).PNGImmagine.Width)
