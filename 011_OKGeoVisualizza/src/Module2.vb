@@ -155,7 +155,7 @@ Module Module2
         strFileDXF = fd_out.FileName
 
         ' Export into the working folder is refused. The comparison ignores case.
-        If UCase(System.IO.Path.GetDirectoryName(strFileDXF)) = UCase(CartellaLavoro) Then
+        If UCase(System.IO.Path.GetFullPath(System.IO.Path.GetDirectoryName(strFileDXF))) = UCase(System.IO.Path.GetFullPath(CartellaLavoro)) Then
             MsgBox("Cartella Riservata!" & vbCrLf & vbCrLf & "Operazione non Autorizzata!")
             Exit Sub
         End If

@@ -520,6 +520,9 @@ Public Class Parte011
     <Fact>
     Public Sub EsportaDXFPassaLeMappeAPlanimetrie2DXF()
         Dim F = Visualizza()
+        FileScelti.Enqueue(Path.Combine(Path.GetFullPath(G.CartellaLavoro), "x.DXF"))
+        F.ToolStripMenuItem15.PerformClick()
+        Assert.Equal({"Cartella Riservata!" & vbCrLf & vbCrLf & "Operazione non Autorizzata!"}, Messaggi)
         Directory.CreateDirectory(Dato("dxf"))
         FileScelti.Enqueue(Path.Combine(Dato("dxf"), "x.DXF"))
         Dim Errore = Assert.Throws(Of ComponentModel.Win32Exception)(Sub() F.ToolStripMenuItem15.PerformClick())
