@@ -59,6 +59,8 @@ Partial Public Class Form1
             Rigenerazione()
             PuntiEstratto = PuntoTot : LineeEstratto = LineaTot
         End If
+        ' The extract as opened is the first state that Annulla goes back to.
+        Sorry.Clear() : SorryCount = 0 : SorryIndice = -1 : Salvaundo()
         Zoom_Tutto()
     End Sub
 

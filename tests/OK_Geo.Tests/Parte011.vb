@@ -284,6 +284,12 @@ Public Class Parte011
         Dim F = Visualizza()
         F.DisegnaPuntoToolStripMenuItem.PerformClick()
         Clic(F, 1500150, 5000150)
+        ' Back to the extract as opened, and no further.
+        For Each Volta In {1, 2}
+            F.AnnullaToolStripMenuItem.PerformClick()
+            Assert.Equal(File.ReadAllText(Path.Combine(Radice(), "tests", "OK_Geo.Tests", "dati", "011", "t.EMP")), Pregeo.LibrettoSplit.Estratto)
+        Next
+        F.ToolStripMenuItem21.PerformClick()
         Clic(F, 1500160, 5000150)
         Dim Salvato = File.ReadAllText(Dato("t.EMP"))
         Assert.Contains("|5000150.000|1500150.000|" & vbCrLf, Salvato)
