@@ -871,14 +871,19 @@ Module Module1
         Proposta = ""
         ComponiEstratto()
         EMP = LibrettoSplit.Estratto
+        ' The proposal is read as such, as ApriEstratto does, not as more of the extract.
+        Dim Parti = Split(EMP, "6|ESTRATTO DI MAPPA AGGIORNATO|")
+        EMP = Parti(0) : Proposta = If(UBound(Parti) > 0, Parti(1), "") : SplitProposta = Split(Proposta, vbCrLf)
 
         ' CentroX and CentroY are saved here and put back after the reload, so they keep their
-        ' values from before it.
+        ' values from before it; so does the scale.
         Dim CXX As Double = CentroX
         Dim CYY As Double = CentroY
+        Dim SCC As Double = Scala
         CaricaEstrattoOriginale()
         CentroX = CXX
         CentroY = CYY
+        Scala = SCC
     End Sub
 
     ''' <summary>

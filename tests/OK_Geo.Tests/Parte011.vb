@@ -318,6 +318,9 @@ Public Class Parte011
         Nome.Button1.PerformClick()
         F.SalvaModificheToolStripMenuItem.PerformClick()
         Assert.Matches("7\|4\|1\|2\|[0-9]+%\|1\|NC\|99\|99\|2500\|", File.ReadAllText(Dato("t.EMP")))
+        ' Redrawn at the same scale, the proposal's ring (colour A) is not a parcel of the extract.
+        Assert.Equal(20, G.Scala)
+        Assert.DoesNotContain(Punti(), Function(P) P.Nome.EndsWith("=(A)"))
     End Sub
 
     <Fact>
