@@ -223,6 +223,7 @@ Partial Class Form1
         'ToolStripContainer1.TopToolStripPanel
         '
         Me.ToolStripContainer1.TopToolStripPanel.Controls.Add(Me.MenuStrip1)
+        Me.ToolStripContainer1.TopToolStripPanel.MinimumSize = New System.Drawing.Size(0, 73)
         Me.ToolStripContainer1.TopToolStripPanel.Controls.Add(Me.MenuStrip2)
         Me.ToolStripContainer1.TopToolStripPanel.Controls.Add(Me.ToolStrip3)
         Me.ToolStripContainer1.TopToolStripPanel.Controls.Add(Me.ToolStrip2)
@@ -307,6 +308,7 @@ Partial Class Form1
         'ToolStrip5
         '
         Me.ToolStrip5.Dock = System.Windows.Forms.DockStyle.None
+        Me.ToolStrip5.LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.VerticalStackWithOverflow
         Me.ToolStrip5.Font = New System.Drawing.Font("Segoe UI", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ToolStrip5.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButton32, Me.ToolStripDropDownButton2, Me.ToolStripDropDownButton3, Me.ToolStripButton35, Me.ToolStripButton36, Me.ToolStripButton37, Me.ToolStripButton38, Me.ToolStripButton39, Me.ToolStripButton40, Me.ToolStripButton41, Me.ToolStripButton42, Me.ToolStripButton22})
         Me.ToolStrip5.Location = New System.Drawing.Point(0, 3)
@@ -546,7 +548,7 @@ Partial Class Form1
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(1222, 24)
-        Me.MenuStrip1.TabIndex = 6
+        Me.MenuStrip1.TabIndex = 0
         Me.MenuStrip1.Text = "MenuStrip1"
         '
         'FileToolStripMenuItem
@@ -1149,7 +1151,7 @@ Partial Class Form1
         Me.ToolStrip2.Location = New System.Drawing.Point(6, 24)
         Me.ToolStrip2.Name = "ToolStrip2"
         Me.ToolStrip2.Size = New System.Drawing.Size(81, 25)
-        Me.ToolStrip2.TabIndex = 0
+        Me.ToolStrip2.TabIndex = 8
         Me.ToolStrip2.Visible = False
         '
         'ToolStripButton11
@@ -1190,7 +1192,7 @@ Partial Class Form1
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Size = New System.Drawing.Size(1222, 25)
         Me.ToolStrip1.Stretch = True
-        Me.ToolStrip1.TabIndex = 0
+        Me.ToolStrip1.TabIndex = 2
         '
         'ToolStripButton1
         '

@@ -78,6 +78,9 @@ Public Class Parte011
         Assert.Equal("ESTRATTO_PF", Punti.First(Function(P) P.Nome = "PF01").Codice)
         Assert.Equal(4, ArchivioEntita.Linea.Take(ArchivioEntita.LineaTot).Count(Function(L) L.Codice = "ESTRATTO_PA"))
         Assert.Equal(Dato("t.EMP"), F.Text)
+        ' The designer's rows (File ... Copia, Zoom ... Interrompi, the zoom buttons) and the right strip upright.
+        Assert.Equal({0, 24, 48, 73}, {F.MenuStrip1.Top, F.MenuStrip2.Top, F.ToolStrip1.Top, F.ToolStripContainer1.TopToolStripPanel.Height})
+        Assert.True(F.ToolStrip5.Height > F.ToolStrip5.Width)
     End Sub
 
     <Fact>
