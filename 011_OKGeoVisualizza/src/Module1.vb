@@ -871,14 +871,19 @@ Module Module1
         Proposta = ""
         ComponiEstratto()
         EMP = LibrettoSplit.Estratto
+        ' The proposal is read as such, as ApriEstratto does, not as more of the extract.
+        Dim Parti = Split(EMP, "6|ESTRATTO DI MAPPA AGGIORNATO|")
+        EMP = Parti(0) : Proposta = If(UBound(Parti) > 0, Parti(1), "") : SplitProposta = Split(Proposta, vbCrLf)
 
         ' CentroX and CentroY are saved here and put back after the reload, so they keep their
-        ' values from before it.
+        ' values from before it; so does the scale.
         Dim CXX As Double = CentroX
         Dim CYY As Double = CentroY
+        Dim SCC As Double = Scala
         CaricaEstrattoOriginale()
         CentroX = CXX
         CentroY = CYY
+        Scala = SCC
     End Sub
 
     ''' <summary>
@@ -1119,6 +1124,7 @@ Module Module1
                 Case ".PDF"
                     TempoNomeEstratto = Vector(i)
                     MsgBox(TempoNomeEstratto)
+                    If Not System.IO.File.Exists(Application.StartupPath & "\OK_OGM.exe") Then MsgBox("Il modulo OK_OGM.exe non è installato!", MsgBoxStyle.Exclamation) : Continue For
                     ' Waits for the external converter before looking for its page images.
                     Dim myProcess As Process = Process.Start(Application.StartupPath & "\OK_OGM.exe", TempoNomeEstratto)
                     myProcess.WaitForExit()
@@ -1141,6 +1147,8 @@ Module Module1
                     Else
                         ' A PNG with no EMP gets one built from the DecoMappa frame values. The
                         ' file is written next to the source PNG, not into the working folder.
+                        ' DecoMappa reads the corner and scale of the picture itself (Mono's clipboard does not give it back).
+                        DecoMappa.ScalaAutomatica(System.Drawing.Image.FromFile(System.IO.Path.GetFullPath(Vector(i))))
                         PNG(RasterTot).PNGNome = Vector(i)
                         PNG(RasterTot).YPNG = DecoMappa.INORD
                         PNG(RasterTot).XPNG = DecoMappa.IEST

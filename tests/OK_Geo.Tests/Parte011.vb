@@ -78,6 +78,9 @@ Public Class Parte011
         Assert.Equal("ESTRATTO_PF", Punti.First(Function(P) P.Nome = "PF01").Codice)
         Assert.Equal(4, ArchivioEntita.Linea.Take(ArchivioEntita.LineaTot).Count(Function(L) L.Codice = "ESTRATTO_PA"))
         Assert.Equal(Dato("t.EMP"), F.Text)
+        ' The designer's rows (File ... Copia, Zoom ... Interrompi, the zoom buttons) and the right strip upright.
+        Assert.Equal({0, 24, 48, 73}, {F.MenuStrip1.Top, F.MenuStrip2.Top, F.ToolStrip1.Top, F.ToolStripContainer1.TopToolStripPanel.Height})
+        Assert.True(F.ToolStrip5.Height > F.ToolStrip5.Width)
     End Sub
 
     <Fact>
@@ -118,15 +121,25 @@ Public Class Parte011
     Public Sub SenzaArgomentoIlMosaicoDiMappeTXT()
         Casa = Prepara()
         Directory.CreateDirectory(Path.Combine(Casa, "OK_GEO", "risorse"))
-        Dim Mappa = Path.Combine(Radice(), "tests", "OK_Geo.Tests", "dati", "011", "t.PNG")
-        File.WriteAllText(Path.Combine(Casa, "OK_GEO", "risorse", "MAPPE.TXT"), "6|INQUADRAMENTO|5000300|1500000|1|" & Mappa & "|" & vbCrLf & "6|INQUADRAMENTO|5000000|1500300|0.5|" & Mappa & "|" & vbCrLf)
+        Dim Mappa = Path.Combine(Radice(), "tests", "OK_Geo.Tests", "dati", "011", "t.PNG"), Larga = Path.Combine(Casa, "w.PNG")
+        Using Immagine As New Drawing.Bitmap(1000, 40)
+            Immagine.Save(Larga, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        File.WriteAllText(Path.Combine(Casa, "OK_GEO", "risorse", "MAPPE.TXT"), "6|INQUADRAMENTO|5000300|1500000|1|" & Larga & "|" & vbCrLf & "6|INQUADRAMENTO|5000400|1501000|0.5|" & Mappa & "|" & vbCrLf)
         Dim Vecchia = Global.OK_GeoVisualizza.My.MyProject.Forms.m_Form1
         If Vecchia IsNot Nothing AndAlso Not Vecchia.IsDisposed Then Vecchia.Dispose()
-        Mostra(Global.OK_GeoVisualizza.My.MyProject.Forms.Form1)
+        Dim F = Global.OK_GeoVisualizza.My.MyProject.Forms.Form1
+        Mostra(F)
         Assert.Equal(2, ArchivioEntita.RasterTot)
-        Assert.Equal(1500300, G.PNG(1).XPNG)
+        Assert.Equal(1501000, G.PNG(1).XPNG)
         Assert.Equal(0.5, G.PNG(1).ScalaPNG)
         Assert.Contains(ArchivioEntita.Punto.Take(ArchivioEntita.PuntoTot), Function(P) P.Nome = "PF01")
+        ' Zoom Tutto, then zoom to the first map: the drawing (N 5000100..5000400) and the map
+        ' (N 5000260..5000300), far wider than the window, fill its width, centred in its height.
+        Evento(F, "OnKeyDown", New KeyEventArgs(Keys.NumPad5))
+        Assert.Equal(5000250, G.CentroY - F.PictureBox1.Height / G.Scala / 2, 3)
+        Evento(F, "OnKeyDown", New KeyEventArgs(Keys.NumPad0))
+        Assert.Equal(5000280, G.CentroY - F.PictureBox1.Height / G.Scala / 2, 3)
     End Sub
 
     <Fact>
@@ -181,7 +194,7 @@ Public Class Parte011
         Assert.Contains("Distanza = 141.421", Messaggi.Single())
         Assert.Contains("Distanza = 141.421", Temp("DISTANZE.txt"))
         F.ElencoDistanzeToolStripMenuItem.PerformClick()
-        Assert.Contains("DISTANZE.txt", ProgrammiAvviati())
+        NotepadApreFileCheEsistono(1)
         Messaggi.Clear()
         F.ToolStripMenuItem24.PerformClick()
         Dim Xs() As Double = {1500100, 1500200, 1500200, 1500100, 1500100}, Ys() As Double = {5000100, 5000100, 5000200, 5000200, 5000100}
@@ -215,7 +228,14 @@ Public Class Parte011
         F.VerificaStrutturaEstrattoToolStripMenuItem.PerformClick()
         Assert.Contains("Contorni: 1", Temp("INFO.TXT"))
         Assert.Contains("Errori: 0", Temp("INFO.TXT"))
-        Assert.Contains("NOTEPAD.EXE", ProgrammiAvviati())
+        NotepadApreFileCheEsistono(7)
+    End Sub
+
+    ''' <summary>Notepad was started Volte times (the stand-in's log), each time with a file that exists.</summary>
+    Private Sub NotepadApreFileCheEsistono(Volte As Integer)
+        Dim Avvii = ProgrammiAvviati().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(R) R.StartsWith("NOTEPAD.EXE "))
+        Assert.Equal(Volte, Avvii.Count)
+        Assert.All(Avvii, Sub(R) Assert.True(File.Exists(R.Substring(12)), R))
     End Sub
 
     <Fact>
@@ -267,6 +287,12 @@ Public Class Parte011
         Dim F = Visualizza()
         F.DisegnaPuntoToolStripMenuItem.PerformClick()
         Clic(F, 1500150, 5000150)
+        ' Back to the extract as opened, and no further.
+        For Each Volta In {1, 2}
+            F.AnnullaToolStripMenuItem.PerformClick()
+            Assert.Equal(File.ReadAllText(Path.Combine(Radice(), "tests", "OK_Geo.Tests", "dati", "011", "t.EMP")), Pregeo.LibrettoSplit.Estratto)
+        Next
+        F.ToolStripMenuItem21.PerformClick()
         Clic(F, 1500160, 5000150)
         Dim Salvato = File.ReadAllText(Dato("t.EMP"))
         Assert.Contains("|5000150.000|1500150.000|" & vbCrLf, Salvato)
@@ -295,6 +321,9 @@ Public Class Parte011
         Nome.Button1.PerformClick()
         F.SalvaModificheToolStripMenuItem.PerformClick()
         Assert.Matches("7\|4\|1\|2\|[0-9]+%\|1\|NC\|99\|99\|2500\|", File.ReadAllText(Dato("t.EMP")))
+        ' Redrawn at the same scale, the proposal's ring (colour A) is not a parcel of the extract.
+        Assert.Equal(20, G.Scala)
+        Assert.DoesNotContain(Punti(), Function(P) P.Nome.EndsWith("=(A)"))
     End Sub
 
     <Fact>
@@ -503,6 +532,9 @@ Public Class Parte011
     <Fact>
     Public Sub EsportaDXFPassaLeMappeAPlanimetrie2DXF()
         Dim F = Visualizza()
+        FileScelti.Enqueue(Path.Combine(Path.GetFullPath(G.CartellaLavoro), "x.DXF"))
+        F.ToolStripMenuItem15.PerformClick()
+        Assert.Equal({"Cartella Riservata!" & vbCrLf & vbCrLf & "Operazione non Autorizzata!"}, Messaggi)
         Directory.CreateDirectory(Dato("dxf"))
         FileScelti.Enqueue(Path.Combine(Dato("dxf"), "x.DXF"))
         Dim Errore = Assert.Throws(Of ComponentModel.Win32Exception)(Sub() F.ToolStripMenuItem15.PerformClick())
@@ -518,14 +550,16 @@ Public Class Parte011
             Immagine.Save(Dato("n.PNG"), Drawing.Imaging.ImageFormat.Png)
             Immagine.Save(Dato("s.TIF"), Drawing.Imaging.ImageFormat.Tiff)
         End Using
-        DecoMappa.INORD = 100 : DecoMappa.IEST = 200 : DecoMappa.ScalaMappa = 0.5
         FileScelti.Enqueue(Dato("n.PNG"))
         F.ToolStripMenuItem7.PerformClick()
         Assert.Equal(1, ArchivioEntita.RasterTot)
-        Assert.Equal({200.0, 100.0, 0.5}, {G.PNG(0).XPNG, G.PNG(0).YPNG, G.PNG(0).ScalaPNG})
+        ' DecoMappa's reading of a picture without grid marks: 2000 * 2.54 cm per inch at 96 dpi.
+        Assert.Equal({0.0, 10.583, 0.529}, {G.PNG(0).XPNG, G.PNG(0).YPNG, G.PNG(0).ScalaPNG})
         Assert.True(File.Exists(Path.Combine(G.CartellaLavoro, "n.EMP")))
-        FileScelti.Enqueue(Dato("s.TIF"))
+        ' A PDF needs OK_OGM, which is not installed: the user is told, and the other files come in.
+        FileScelti.Enqueue("""" & Dato("m.PDF") & """ """ & Dato("s.TIF") & """")
         F.ToolStripMenuItem7.PerformClick()
+        Assert.Contains("Il modulo OK_OGM.exe non è installato!", Messaggi)
         Assert.Equal(2, ArchivioEntita.RasterTot)
         Assert.EndsWith("s.TIF", G.PNG(1).PNGNome)
         Assert.Equal(40, G.PNG(1).PNGImmagine.Width)
