@@ -90,8 +90,8 @@ Public Class Form1
         'Carica le TAF Comune Province 
         ListBox8.Items.Clear()
         Dim PartePiuPiccola As String
-        ' The name without extension is the part after the last backslash, cut at its first dot,
-        ' e.g. ...\DATI\A123.TAF gives A123. The .TAF test ignores case.
+        ' The name without extension is the part after the last path separator, cut at its first
+        ' dot, e.g. ...\DATI\A123.TAF gives A123. The .TAF test ignores case.
         For Each foundFile As String In My.Computer.FileSystem.GetFiles(DrivePregeoProg & "\FIDUCIAL\DATI")
             If InStr(UCase(foundFile), ".TAF") > 0 Then
                 xxx = Split(foundFile, IO.Path.DirectorySeparatorChar)
@@ -548,7 +548,7 @@ Public Class Form1
             ' and its .TAF file is overwritten, so only the last group for that code is kept.
             For DaB = 1 To DaA Step Lunghezza
                 ' The slice is always 250 characters, whatever the stride. With a 252 stride the
-                ' CR LF is left out, and WriteLine adds its own.
+                ' CR LF is left out, and each record is written back with its own CR LF.
                 Piccolo = Mid(Tutto, DaB, 250)
 
                 If Trim(Mid(Piccolo, 1, 5)) = Comune Then

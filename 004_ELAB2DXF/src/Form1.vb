@@ -142,8 +142,7 @@ Public Class Form1
     End Sub
 
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
-        ' Waits for the contact module to exit, then restarts so the Demo/Attivo state is read
-        ' again.
+        ' Starts the contact module, then restarts so the Demo/Attivo state is read again.
         ModuloDaAttivare = "OK_modulodicontatto.exe"
         AttivaModulo()
         Application.Restart()

@@ -477,8 +477,8 @@ Public Class Scansioni
             PictureBox4.Image.Dispose() : PictureBox4.Image = Nothing
         End If
 
-        ' c:\docs is emptied so images left from the previous PDF are neither counted nor copied
-        ' as the new ones.
+        ' CartellaOK_Geo\docs is emptied so images left from the previous PDF are neither counted
+        ' nor copied as the new ones.
         Directory.CreateDirectory(CartellaOK_Geo & "\docs")
         If Dir(CartellaOK_Geo & "\docs\*.*", vbNormal) <> "" Then
             Kill(CartellaOK_Geo & "\docs\*.*")

@@ -121,8 +121,7 @@ Partial Public Class Form9
 
         'FArea selezione 07/09/2023
         If Mid(ss, 1, Len(DrivePregeoProg & "\pregeo\estratti\")) <> DrivePregeoProg & "\pregeo\estratti\" Then
-            ' The prefix test checks 19 characters, which equals DrivePregeoProg plus
-            ' "\PREGEO\ESTRATTI\" only when the drive part is two characters, e.g. "C:".
+            ' The prefix test takes the whole length of DrivePregeoProg plus "\pregeo\estratti\".
             If Dir(ss) = "" Then
                 MsgBox("Il file : " & ss & vbCrLf & "NON è stato trovato!")
                 Exit Sub

@@ -26,7 +26,7 @@ Partial Public Class Form9
 
         Linee = My.Computer.FileSystem.ReadAllText(Label1.Text & "\" & ListBox1.Items(ListBox1.SelectedIndex))
         ' InStr is 1-based, so this matches "PDF" starting within the first 19 characters; such
-        ' content is shown as text.
+        ' content is shown as text, unless the file is itself a PDF (it starts with "%PDF").
         If InStr(Linee, "PDF") > 0 And InStr(Linee, "PDF") < 20 And Mid(Linee, 1, 4) <> "%PDF" Then
             MsgBox(Linee)
             'Estratto Immagine
@@ -303,8 +303,8 @@ Partial Public Class Form9
 
         Orario = Split(TESTO, ".")
 
-        ' TESTO was upper-cased, so the extension is compared as "PNG"; PNG files go to the shell
-        ' Print verb, everything else opens in Notepad.
+        ' The extension is compared upper-cased; PNG files go to xdg-open (the shell's Print verb),
+        ' everything else opens in Notepad.
         Select Case UCase(Orario(UBound(Orario)))
             Case "PNG"
 

@@ -95,7 +95,7 @@ Partial Public Class Form9
         AggiornaListon()
 
 
-        ' Expects the new copy to be listed right after the original.
+        ' The new copy is selected by its name.
         ListBox1.SelectedIndex = ListBox1.FindString(fpoint & ".")
 
     End Sub
@@ -251,7 +251,7 @@ Partial Public Class Form9
     Private Sub ToolStripButton14_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton14.Click  'incolla copia in cartella ok_estr
         If PictureBox1.Image IsNot Nothing Then
 
-            ' The shown image is disposed before files in this folder are overwritten.
+            ' The shown image is taken off the picture box before files in this folder are overwritten.
             PictureBox1.Image = Nothing
 
         End If

@@ -60,8 +60,8 @@ Partial Public Class Form9
         B(UBound(B)) = "PNG"
         C = Label1.Text & "\"
         A = C & Join(B, ".")
-        ' Bitmap.FromFile keeps the PNG locked while the image lives. The UI then stays blocked
-        ' until the external program exits.
+        ' Bitmap.FromFile keeps the PNG locked while the image lives. OK_SalvaIstantanea is
+        ' started through AttivaModulo, not waited for.
         Clipboard.SetImage(Bitmap.FromFile(Replace(A, "\", "/")))
         Dim proces As Process
         ModuloDaAttivare = "OK_SalvaIstantanea.EXE" : AttivaModulo()
@@ -94,7 +94,7 @@ Partial Public Class Form9
                 Exit Sub
             End If
         End If
-        ' includeBaseDirectory True puts every entry under a COPIA folder inside the archive.
+        ' includeBaseDirectory False puts the entries at the root of the archive, not under COPIA.
         ZipFile.CreateFromDirectory(CartellaOK_Geo & "\risorse\COPIA", A, CompressionLevel.Optimal, False)
         MsgBox("Fatto!")
     End Sub

@@ -55,7 +55,7 @@ Public Class EsploraVisure
             ' checks first.
             FileRemoto = ListBox2.Items(ListBox2.SelectedIndex)
             ' Archive entries are bare file names while imported entries are full paths, so a name
-            ' with no backslash is resolved inside ARCHIVI\XML.
+            ' with neither a backslash nor a slash is resolved inside ARCHIVI\XML.
             If InStr(FileRemoto, "\") = 0 And InStr(FileRemoto, "/") = 0 Then FileRemoto = CartellaOK_Geo & "\ARCHIVI\XML\" & FileRemoto
             LetturaXML(FileRemoto)
 
@@ -100,8 +100,7 @@ Public Class EsploraVisure
             TextBox2.Text = ""
             a = ""
             For r = 0 To ListBox1.Items.Count - 1
-                ' Each line is expected to hold a colon; only the text up to a second colon is
-                ' kept as the value.
+                ' Each line is expected to hold a colon; the value is all the text after the first one.
                 b = Split(ListBox1.Items(r), ":", 2)
                 a = a & Trim(b(0)) & vbTab & Trim(b(1)) & vbCrLf
             Next
@@ -225,7 +224,7 @@ Public Class EsploraVisure
                 R = .FileNames.ToArray
                 For K = 0 To UBound(R)
                     FileRemoto = R(K)
-                    'Copia tutti i file in C:\P7M
+                    'Copia tutti i file in CartellaOK_Geo\P7M
                     If InStr(UCase(Replace(FileRemoto, "\", "/")), UCase(Replace(CartellaOK_Geo & "\P7M\", "\", "/"))) = 0 Then
                         FileCopy(FileRemoto, CartellaOK_Geo & "\P7M\" & Path.GetFileName(FileRemoto))
                     Else
@@ -235,7 +234,7 @@ Public Class EsploraVisure
                 If Dir(Application.StartupPath & "\P7m_XML.exe") <> "" Then
                     FileCopy(Application.StartupPath & "\P7m_XML.exe", CartellaOK_Geo & "\P7M\P7m_XML.exe")
                     ' The helper is copied beside the p7m files and the form waits for it to exit,
-                    ' so the XML files it leaves in C:\P7M exist before the folder is scanned.
+                    ' so the XML files it leaves in CartellaOK_Geo\P7M exist before the folder is scanned.
                     PR = Process.Start(CartellaOK_Geo & "\P7M\P7m_XML.exe")
                     PR.WaitForExit()
                     ' Legge il percorso file di tutti i file XML

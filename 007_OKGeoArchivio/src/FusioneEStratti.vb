@@ -41,8 +41,8 @@ Public Class FusioneEStratti
         TextBox1.Visible = False
         PictureBox1.Visible = False
         ListBox3.Visible = False
-        ' The segment after the first dot of the upper-cased name picks the preview, so PNG shows
-        ' an image, EMP, TXT and DAT show lines, and DXF opens externally.
+        ' The extension (after the last dot) of the upper-cased name picks the preview, so PNG
+        ' shows an image, EMP, TXT and DAT show lines, and DXF opens externally.
         Select Case vettore(UBound(vettore))
             Case "PNG"
                 PictureBox1.Image = Image.FromFile(Replace(stringa, "\", "/"))

@@ -254,7 +254,7 @@ Public Class Particelle
             ListaTy = openFileDialog1.FileNames.ToArray()
             For w = 0 To UBound(ListaTy)
                 FileRemoto = ListaTy(w)
-                ' A file already inside C:\P7M would be copied onto itself, so it is skipped.
+                ' A file already inside CartellaOK_Geo\P7M would be copied onto itself, so it is skipped.
                 If InStr(UCase(Replace(FileRemoto, "\", "/")), UCase(Replace(CartellaOK_Geo & "\P7M\", "\", "/"))) > 0 Then
                     MsgBox("Impossibile copiare i file su se stessi!")
                 Else
@@ -268,7 +268,7 @@ Public Class Particelle
                 Dim processx As Process
                 processx = Process.Start(CartellaOK_Geo & "\P7M\P7m_XML.exe")
                 processx.WaitForExit()
-                ' Every .XML file in C:\P7M is imported, including files left there by earlier
+                ' Every .XML file in CartellaOK_Geo\P7M is imported, including files left there by earlier
                 ' runs, not only those from this selection.
                 For Each foundFile As String In My.Computer.FileSystem.GetFiles(CartellaOK_Geo & "\P7M\")
 

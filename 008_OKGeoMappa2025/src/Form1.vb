@@ -120,9 +120,8 @@ Partial Public Class Form1
             ' becomes "15/03/24".
             misurata = Mid(misurata, 7, 2) + "/" + Mid(misurata, 5, 2) + "/" + Mid(misurata, 3, 2)
 
-            ' DateTime.Parse uses the current culture, so this string is read correctly only where
-            ' the day comes first. Non-digit characters in those positions throw a
-            ' FormatException, which nothing here catches.
+            ' ParseExact reads it day first (dd/MM/yy). Non-digit characters in those positions
+            ' throw a FormatException, which nothing here catches.
             Dim today5 As DateTime = DateTime.ParseExact(misurata, "dd/MM/yy", Nothing)
             Dim today7 As DateTime = CDate(oggi)
 
@@ -346,7 +345,7 @@ Partial Public Class Form1
         Dim temp As String
         temp = "0"
         ' Resets the flag to "0" so TafScaduta asks again. WriteAllText throws
-        ' DirectoryNotFoundException if RISORSE\CFG does not exist.
+        ' DirectoryNotFoundException if risorse\cfg does not exist.
         My.Computer.FileSystem.WriteAllText(CartellaOK_Geo + "\risorse\cfg\NONCHIEDERMELOPIUAggiornaTaf.TXT",
                                                 temp, False, System.Text.Encoding.ASCII)
 
@@ -526,8 +525,6 @@ Partial Public Class Form1
 
         My.Computer.FileSystem.WriteAllText(CartellaOK_Geo + "\temp\qualita.TXT",
                                             NEWTESTO, False, System.Text.Encoding.ASCII)
-        ' The case differs from the name written above, but Windows paths are case-insensitive, so
-        ' this is the same file.
         NEWTESTO = CartellaOK_Geo + "\temp\qualita.TXT"
         Process.Start("NOTEPAD.EXE", """" + NEWTESTO + """")
 
@@ -590,7 +587,7 @@ Partial Public Class Form1
 
     Private Sub ToolStripMenuItem7_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem7.Click
 
-        '' apre C:\Users\Administrator\Downloads
+        '' apre la cartella Downloads dell'utente
 
         Process.Start("xdg-open", """" + System.Environment.GetFolderPath(System.Environment.SpecialFolder.UserProfile) + "\Downloads""")
 
@@ -885,8 +882,7 @@ Partial Public Class Form1
     Private Sub NormalizzaPregeoCONFIGToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NormalizzaPregeoCONFIGToolStripMenuItem.Click
         '' RIGENERA PREGEO.CONFIG
         Dim mypregeoconfig As String
-        ' Works on a fixed path on drive C, independent of Pregeo.DrivePregeoProg used by the
-        ' other Pregeo menu items.
+        ' Works under Pregeo.DrivePregeoProg, as the other Pregeo menu items do.
         If Dir(Pregeo.DrivePregeoProg + "\pregeo\exe\pregeo.config") = "" Then
             MsgBox(Pregeo.DrivePregeoProg + "\pregeo\exe\pregeo.config" + vbCrLf + vbCrLf + "Non trovato!")
             Exit Sub
@@ -1039,8 +1035,8 @@ Partial Public Class Form1
             Dim myFile As String = CType(e.Data.GetData(DataFormats.FileDrop), Array).GetValue(0).ToString
             Dim myNomeFile As String
 
-            ' Quotes are removed and the name is upper-cased, so ".cxf" and ".p7m" match
-            ' regardless of case. Other extensions are ignored silently.
+            ' Quotes are removed and the extension is compared upper-cased, so ".cxf" and ".p7m"
+            ' match whatever their case; the name keeps its case. Other extensions are ignored.
             myNomeFile = Replace(myFile, """", "")
             If UCase(Path.GetExtension(myNomeFile)) = ".P7M" Or UCase(Path.GetExtension(myNomeFile)) = ".CXF" Then
                 SalvaLinkCXF(myNomeFile)

@@ -71,8 +71,6 @@ Public Class Form2
         OK_Geo.FileLocale = FileLocale
         OK_Geo.FileRemoto = FileRemoto
         DownLoadDiretto()
-        ' Windows paths ignore case, so this is the same file that was just written as
-        ' \Temp\Info.txt.
         If Not File.Exists(CartellaOK_Geo & "\temp\info.txt") Then
             MsgBox("Il file " & CartellaOK_Geo & "\temp\info.txt" & vbCrLf & "Non è stato trovato!" & vbCrLf & "Verificare connessione Internet!")
             Exit Sub
@@ -401,8 +399,8 @@ Public Class Form2
     End Sub
 
     Private Sub ToolStripButton9_Click_1(sender As System.Object, e As System.EventArgs) Handles ToolStripButton9.Click
-        ' The clipboard is emptied first, so that after Alt+PrintScreen it holds only the new
-        ' capture of the active window.
+        ' The clipboard is emptied first; ScattaUnaFoto then puts the picture of this window on it
+        ' and saves it in temp.
         Clipboard.Clear()
         ScattaUnaFoto()
     End Sub

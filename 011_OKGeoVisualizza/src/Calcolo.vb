@@ -27,7 +27,8 @@ Module Calcolo
 
 
     ''' <summary>
-    ''' The new point is placed at the midpoint of the two picked points.
+    ''' The new point is the foot of the perpendicular from the third picked point to the line
+    ''' through the first two.
     ''' </summary>
     Public Sub PuntoPiede()
         NomePunto.ShowDialog()

@@ -105,8 +105,8 @@ Module ConfiguraGrafica
 
         Dim Elemento As String
         Elemento = System.IO.Path.ChangeExtension(NomeEstratto, "EMP")
-        ' An extract opened from a raster (title containing EX_JPG or EX_TIF) is saved under a new
-        ' name. Its PNG is copied beside it with the same base name.
+        ' An extract opened from a raster (NomeEstratto containing EX_JPG or EX_TIF) is saved under
+        ' a new name. Its PNG is copied beside it with the same base name.
         If InStr(Elemento, "EX_JPG") > 0 Or InStr(Elemento, "EX_TIF") > 0 Then
             Dim Salvataggio As New SaveFileDialog
             Salvataggio.Filter = "Estratto EMP (*.EMP)|*.EMP"
@@ -119,8 +119,7 @@ Module ConfiguraGrafica
                 My.Computer.FileSystem.WriteAllText(Elemento, LibrettoSplit.Estratto, False, System.Text.Encoding.ASCII)
                 Dim FileRaster As String
                 FileRaster = System.IO.Path.ChangeExtension(NomeEstratto, "PNG")
-                ' Only an upper-case .EMP in the title is replaced. The target name is upper-cased
-                ' first, so its replace always matches.
+                ' FileRaster is already the PNG; the target's .EMP is replaced whatever its case.
                 FileRaster = Replace(FileRaster, ".EMP", ".PNG", , , CompareMethod.Binary)
 
                 Elemento = Replace(Elemento, ".EMP", ".PNG", , , CompareMethod.Text)

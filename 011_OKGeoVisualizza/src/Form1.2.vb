@@ -355,8 +355,8 @@ Fine:
                                 Dim Vet As String()
                                 Vet = Split(LibrettoSplit.Estratto7, vbCrLf)
                                 TempEstratto = ""
-                                ' Estratto7 lines without "%" are kept as they are. The extract
-                                ' rings are then rebuilt from Riga7Split and appended.
+                                ' No Estratto7 line is kept: the extract rings are rebuilt from
+                                ' Riga7Split and appended.
                                 For i = 0 To UBound(Vet) - 1
                                     ' Riga7Split holds every ring (see EsplodiSette), so none is kept from here.
                                 Next
@@ -604,7 +604,7 @@ Fine:
                         My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\temp\INFO.TXT", Tosto, False, System.Text.Encoding.ASCII)
                         TmpS = OK_Geo.CartellaOK_Geo & "\temp\INFO.TXT"
                         Dim Percorso As String = System.Environment.GetFolderPath(Environment.SpecialFolder.System)
-                        ' The result file is opened in Notepad from the Windows system folder.
+                        ' The result file is opened in Notepad.
                         Process.Start("NOTEPAD.EXE", """" & TmpS & """")
                     Case Cornice
                         SelezionaRaster()

@@ -323,7 +323,6 @@ Partial Public Class Form1
 
         FD.InitialDirectory = CartellaOK_Geo & "\lavori\"
         If FD.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-            ' Upper-cased here, so every path built from NomeDelFile is upper case too.
             NomeDelFile = FD.FileName
             CaricaLavoro()
         End If
@@ -340,8 +339,7 @@ Partial Public Class Form1
             ' temp\JOB1.ZIP.
             FileLocale = CartellaOK_Geo & "\temp\" & IO.Path.GetFileNameWithoutExtension(NomeDelFile) & ".ZIP"
             ' A zero-length file starts a new job: the folder is created and nothing is extracted.
-            ' Only this branch sets CartellaLavoro; the other branch copies into whatever
-            ' CartellaLavoro already holds.
+            ' Both branches set CartellaLavoro to lavori\<name>.
             If FileLen(NomeDelFile) = 0 Then
                 MsgBox("Nuovo Lavoro!")
                 CartellaLavoro = CartellaOK_Geo & "\lavori\" & IO.Path.GetFileNameWithoutExtension(NomeDelFile)
@@ -431,13 +429,13 @@ Partial Public Class Form1
                 End If
             Next I2
         Next I1
-        ' Overwrites the previous report each run; the TEMP folder must already exist.
+        ' Overwrites the previous report each run; the temp folder must already exist.
         My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\temp\INFO.TXT", INFO, False, System.Text.Encoding.ASCII)
 
         Dim NomeFileTesto, NomeEseguibile As String
 
         NomeFileTesto = CartellaOK_Geo & "\temp\INFO.TXT"
-        ' Notepad is started from the Windows system folder; the process is not waited on.
+        ' Notepad is started by name; the process is not waited on.
         NomeEseguibile = Environment.GetFolderPath(Environment.SpecialFolder.System)
 
         Dim StartProgramProcessInfo As New ProcessStartInfo("NOTEPAD.EXE", """" & NomeFileTesto & """")

@@ -30,7 +30,7 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Opens a job (.TGF) or an extract, a map or a booklet (EMP, PNG, JPG, TIF, PDF, DAT, SMP, XMP:
+    ''' Opens a job (.TGF) or an extract, a map or a booklet (EMP, PNG, JPG, TIF, PDF, SMP, XMP:
     ''' ApriEstratto finds the EMP and the PNG of the same name). An empty name asks for the file.
     ''' </summary>
     Public Sub ApriFile(Percorso As String)

@@ -1145,9 +1145,9 @@ Module Module1
                         FileCopy(System.IO.Path.ChangeExtension(Vector(i), "EMP"), CartellaLavoro & "\" & System.IO.Path.GetFileNameWithoutExtension(Vector(i)) & ".EMP")
                         FileCopy(System.IO.Path.ChangeExtension(Vector(i), "PNG"), CartellaLavoro & "\" & System.IO.Path.GetFileNameWithoutExtension(Vector(i)) & ".PNG")
                     Else
-                        ' A PNG with no EMP gets one built from the DecoMappa frame values. The
-                        ' file is written next to the source PNG, not into the working folder.
-                        ' DecoMappa reads the corner and scale of the picture itself (Mono's clipboard does not give it back).
+                        ' A PNG with no EMP gets one built from the corner and scale that DecoMappa
+                        ' reads from the picture (Mono's clipboard does not give it back), written
+                        ' next to the source PNG; both are then copied into the working folder.
                         DecoMappa.ScalaAutomatica(System.Drawing.Image.FromFile(System.IO.Path.GetFullPath(Vector(i))))
                         PNG(RasterTot).PNGNome = Vector(i)
                         PNG(RasterTot).YPNG = DecoMappa.INORD

@@ -127,7 +127,7 @@ Module Module2
             End If
             PNG(IdRaster).PNGImmagine.Save(PNG(IdRaster).PNGNome)
         Next
-        ' mappe.txt is rewritten with only the rasters currently loaded.
+        ' MAPPE.TXT is rewritten with only the rasters currently loaded.
         My.Computer.FileSystem.WriteAllText(CartellaOK_Geo + "\risorse\MAPPE.TXT", TotaleMappe, False, System.Text.Encoding.ASCII)
     End Sub
 
@@ -190,7 +190,7 @@ Module Module2
 
         Dim MyInvokedProcess As Process
         MyInvokedProcess = Process.Start(Application.StartupPath + "\Planimetrie2DXF.exe", System.IO.Path.ChangeExtension(strFileDXF, "DXF"))
-        ' The DXF is opened only after FusioneDXF has finished. Waiting on the viewer blocks the
+        ' The DXF is opened only after Planimetrie2DXF has finished. Waiting on the viewer blocks the
         ' form until it closes.
         MyInvokedProcess.WaitForExit()
         MyInvokedProcess = Process.Start("xdg-open", System.IO.Path.ChangeExtension(strFileDXF, "DXF"))
