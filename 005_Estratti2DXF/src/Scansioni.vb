@@ -277,9 +277,9 @@ Public Class Scansioni
 
         ' The PDF is moved (copied, then deleted) under the new name beside the archived PNG. Once
         ' it is gone, ElencoPDF no longer lists it.
-        If Dir(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileNameWithoutExtension(NomeFilePNG) & Path.GetExtension(NomeFilePNG), vbNormal) <> "" Then
-            FileCopy(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileNameWithoutExtension(NomeFilePNG) & Path.GetExtension(NomeFilePNG), Path.ChangeExtension(FileRemoto, "PDF"))
-            Kill(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileNameWithoutExtension(NomeFilePNG) & Path.GetExtension(NomeFilePNG))
+        If Dir(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileName(NomeFilePNG), vbNormal) <> "" Then
+            FileCopy(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileName(NomeFilePNG), Path.ChangeExtension(FileRemoto, "PDF"))
+            Kill(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileName(NomeFilePNG))
         End If
 
         If Dir(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileNameWithoutExtension(NomeFilePNG) & ".PNG", vbNormal) <> "" Then
@@ -332,8 +332,8 @@ Public Class Scansioni
 
         Dim EMP As String
         EMP = Label12.Text
-        If Dir(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileNameWithoutExtension(NomeFilePNG) & Path.GetExtension(NomeFilePNG), vbNormal) <> "" Then
-            Kill(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileNameWithoutExtension(NomeFilePNG) & Path.GetExtension(NomeFilePNG))
+        If Dir(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileName(NomeFilePNG), vbNormal) <> "" Then
+            Kill(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileName(NomeFilePNG))
         End If
 
         If Dir(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileNameWithoutExtension(NomeFilePNG) & ".PNG", vbNormal) <> "" Then

@@ -1148,11 +1148,11 @@ Module Module1
                         ' A PNG with no EMP gets one built from the corner and scale that DecoMappa
                         ' reads from the picture (Mono's clipboard does not give it back), written
                         ' next to the source PNG; both are then copied into the working folder.
-                        DecoMappa.ScalaAutomatica(System.Drawing.Image.FromFile(System.IO.Path.GetFullPath(Vector(i))))
+                        PNG(RasterTot).PNGImmagine = System.Drawing.Image.FromFile(System.IO.Path.GetFullPath(Vector(i)))
+                        DecoMappa.ScalaAutomatica(PNG(RasterTot).PNGImmagine)
                         PNG(RasterTot).PNGNome = Vector(i)
                         PNG(RasterTot).YPNG = DecoMappa.INORD
                         PNG(RasterTot).XPNG = DecoMappa.IEST
-                        PNG(RasterTot).PNGImmagine = System.Drawing.Image.FromFile(System.IO.Path.GetFullPath(Vector(i)))
                         PNG(RasterTot).ScalaPNG = DecoMappa.ScalaMappa
                         ' Frame line: north, east and scale with three decimals, e.g. 5012345.6789
                         ' becomes 5012345.679. CaricaCartellaLavoro reads these back as fields 2,
