@@ -870,10 +870,8 @@ Module Module1
         EMP = ""
         Proposta = ""
         ComponiEstratto()
-        EMP = LibrettoSplit.Estratto
         ' The proposal is read as such, as ApriEstratto does, not as more of the extract.
-        Dim Parti = Split(EMP, "6|ESTRATTO DI MAPPA AGGIORNATO|")
-        EMP = Parti(0) : Proposta = If(UBound(Parti) > 0, Parti(1), "") : SplitProposta = Split(Proposta, vbCrLf)
+        SeparaProposta(LibrettoSplit.Estratto)
 
         ' CentroX and CentroY are saved here and put back after the reload, so they keep their
         ' values from before it; so does the scale.
@@ -941,6 +939,14 @@ Module Module1
         End If
     End Sub
 
+    ''' <summary>EMP = Testo up to the proposal marker, Proposta and SplitProposta what follows it
+    ''' ("" with no marker).</summary>
+    Sub SeparaProposta(Testo As String)
+        Dim Parti = Split(Testo, "6|ESTRATTO DI MAPPA AGGIORNATO|")
+        EMP = Parti(0)
+        Proposta = If(UBound(Parti) > 0, Parti(1), "") : SplitProposta = Split(Proposta, vbCrLf)
+    End Sub
+
     ''' <summary>
     ''' Adds to the drawing the points and lines of every loaded raster's extract, then the free
     ''' points and lines stored in DXC, then redraws.
@@ -953,9 +959,7 @@ Module Module1
         ' last raster's extract.
         For i = 0 To RasterTot - 1 Step 1
             ' The proposal is read as such, as ApriEstratto does, not as more of the extract.
-            Dim Parti = Split(PNG(i).EMP, "6|ESTRATTO DI MAPPA AGGIORNATO|")
-            EMP = Parti(0)
-            Proposta = If(UBound(Parti) > 0, Parti(1), "") : SplitProposta = Split(Proposta, vbCrLf)
+            SeparaProposta(PNG(i).EMP)
             CaricaEstrattoOriginale()
             Rigenerazione()
         Next
