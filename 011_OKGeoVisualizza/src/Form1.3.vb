@@ -153,16 +153,18 @@ Partial Public Class Form1
             Proposta = ""
             Libretto = ""
             LibrettoSplit.Estratto = Sorry(SorryIndice)
-            Module1.EMP = LibrettoSplit.Estratto
+            SeparaProposta(LibrettoSplit.Estratto)
 
-            ' The view centre is kept across the reload so that undo does not move the map.
+            ' The view centre and scale are kept across the reload so that undo does not move the map.
             Dim CentroXPrec As Double = CentroX
             Dim CentroYPrec As Double = CentroY
+            Dim ScalaPrec As Double = Scala
 
             CaricaEstrattoOriginale()
 
             CentroX = CentroXPrec
             CentroY = CentroYPrec
+            Scala = ScalaPrec
 
             Ridisegna2()
         End If

@@ -287,11 +287,16 @@ Public Class Parte011
         Dim F = Visualizza()
         F.DisegnaPuntoToolStripMenuItem.PerformClick()
         Clic(F, 1500150, 5000150)
-        ' Back to the extract as opened, and no further.
+        Dim Scala = G.Scala
+        ' Back to the extract as opened, and no further, at the same scale.
         For Each Volta In {1, 2}
             F.AnnullaToolStripMenuItem.PerformClick()
             Assert.Equal(File.ReadAllText(Path.Combine(Radice(), "tests", "OK_Geo.Tests", "dati", "011", "t.EMP")), Pregeo.LibrettoSplit.Estratto)
+            Assert.Equal(Scala, G.Scala)
         Next
+        ' Rigenera after Annulla keeps the proposal apart from the extract.
+        F.ToolStripButton15.PerformClick()
+        Assert.DoesNotContain(Punti(), Function(P) P.Nome.EndsWith("=(A)"))
         F.ToolStripMenuItem21.PerformClick()
         Clic(F, 1500160, 5000150)
         Dim Salvato = File.ReadAllText(Dato("t.EMP"))
