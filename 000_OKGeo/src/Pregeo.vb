@@ -41,7 +41,7 @@ Public Module Pregeo
             Cartella.ShowDialog()
             If Cartella.SelectedPath <> "" Then
                 DrivePregeoProg = Cartella.SelectedPath
-                My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\OK_GeoPregeo.TXT", DrivePregeoProg, False, System.Text.Encoding.ASCII)
+                My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\OK_GeoPregeo.TXT", DrivePregeoProg, False, System.Text.Encoding.UTF8)
             End If
         End If
         PercorsoWindows = System.Environment.GetFolderPath(System.Environment.SpecialFolder.Windows)

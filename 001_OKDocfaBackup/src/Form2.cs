@@ -221,7 +221,7 @@ namespace OK_DocfaBackup
                 Module1.CartellaDocfa = FolderBrowserDialog1.SelectedPath;
                 if (Operators.CompareString(Module1.CartellaDocfa, "", false) != 0)
                 {
-                    OK_DocfaBackup.My.MyProject.Computer.FileSystem.WriteAllText(OK_Geo.CartellaOK_Geo + @"\OK_GeoPlan.TXT", Module1.CartellaDocfa, false, System.Text.Encoding.ASCII);
+                    OK_DocfaBackup.My.MyProject.Computer.FileSystem.WriteAllText(OK_Geo.CartellaOK_Geo + @"\OK_GeoPlan.TXT", Module1.CartellaDocfa, false, System.Text.Encoding.UTF8);
                 }
                 else
                 {

@@ -20,7 +20,7 @@ Partial Class Form1
             FolderBrowserDialog1.ShowDialog()
             CartellaDocfa = FolderBrowserDialog1.SelectedPath
             If CartellaDocfa <> "" Then
-                My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\OK_GeoPlan.TXT", CartellaDocfa, False, System.Text.Encoding.ASCII)
+                My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\OK_GeoPlan.TXT", CartellaDocfa, False, System.Text.Encoding.UTF8)
             Else
                 MsgBox("IL file NCUSTO.DAT NON è STATO TROVATO!" & vbCrLf & "Verificare installazione di Docfa!")
                 End

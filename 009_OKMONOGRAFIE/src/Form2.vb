@@ -250,7 +250,6 @@ Public Class Form2
         Clipboard.SetText(FileRemoto)
         Dim FileLocale As String = DrivePregeoProg & "\fiducial\monografie\" & ListBox6.Items(ListBox6.SelectedIndex) & ".PDF"
         Label6.Text = ListBox6.Items(ListBox6.SelectedIndex) & ".PDF"
-        ListBox5.Items.Add(Label6.Text)
         OK_Geo.FileLocale = FileLocale
         OK_Geo.FileRemoto = FileRemoto
         ' There are up to three attempts, each made only while the file is still missing. A PDF
@@ -260,6 +259,8 @@ Public Class Form2
         If Not File.Exists(FileLocale) Then DownLoadDiretto()
 
         If Not File.Exists(FileLocale) Then Exit Sub
+        ' The archive list gets the file once, and only when it is there.
+        If Not ListBox5.Items.Contains(Label6.Text) Then ListBox5.Items.Add(Label6.Text)
         Dim proc As System.Diagnostics.Process
         proc = System.Diagnostics.Process.Start("explorer.exe", """" & FileLocale & """")
     End Sub
