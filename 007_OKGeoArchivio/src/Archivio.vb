@@ -69,7 +69,7 @@ Public Module Archivio
                 Riga = .NomeComune & "|" & .Foglio & "|" & .NomeParticella & "|" & .Qualita & "|" & .Classe & "|" & .SuperficieNominale & "|" & Replace(Intestato, ": ", ", ") & "|"
                 If InStr(Righe, Riga) = 0 Then Righe = Righe & Riga & vbCrLf
             Next
-            My.Computer.FileSystem.WriteAllText(Archivio, Righe, False, System.Text.Encoding.ASCII)
+            My.Computer.FileSystem.WriteAllText(Archivio, Righe, False, System.Text.Encoding.UTF8)
         End With
     End Sub
 End Module

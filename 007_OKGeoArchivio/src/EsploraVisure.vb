@@ -100,8 +100,9 @@ Public Class EsploraVisure
             TextBox2.Text = ""
             a = ""
             For r = 0 To ListBox1.Items.Count - 1
-                ' Each line is expected to hold a colon; the value is all the text after the first one.
+                ' The value is all the text after the first colon; a line without one has an empty value.
                 b = Split(ListBox1.Items(r), ":", 2)
+                If UBound(b) = 0 Then b = {b(0), ""}
                 a = a & Trim(b(0)) & vbTab & Trim(b(1)) & vbCrLf
             Next
             TextBox2.Text = a
@@ -139,7 +140,8 @@ Public Class EsploraVisure
 
     Private Sub ListBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListBox2.SelectedIndexChanged
         If ListBox2.SelectedIndex < 0 Then
-            MsgBox("Seleziona la Visura da aprire!")
+            ' Clearing the list fires this event too, with nothing left to choose.
+            If ListBox2.Items.Count > 0 Then MsgBox("Seleziona la Visura da aprire!")
             Exit Sub
         End If
         CaricaDafile()
@@ -198,6 +200,7 @@ Public Class EsploraVisure
         For l = 0 To ListBox1.Items.Count - 1
             a = ListBox1.Items(l)
             b = Split(a, ":", 2)
+            If UBound(b) = 0 Then b = {b(0), ""}
             ' Values are joined by tabs, trailing tab included, so a paste into a spreadsheet
             ' fills a single row.
             T = T & Trim(b(1)) & vbTab
@@ -237,6 +240,7 @@ Public Class EsploraVisure
                     ' so the XML files it leaves in CartellaOK_Geo\P7M exist before the folder is scanned.
                     PR = Process.Start(CartellaOK_Geo & "\P7M\P7m_XML.exe")
                     PR.WaitForExit()
+                    PR.Close()
                     ' Legge il percorso file di tutti i file XML
                     For Each percorsofile In My.Computer.FileSystem.GetFiles(CartellaOK_Geo & "\P7M\")
                         If IO.Path.GetExtension(UCase(percorsofile)) = ".XML" Then

@@ -66,11 +66,12 @@ Public Class FusioneEStratti
                 aCapo = My.Computer.FileSystem.ReadAllText(stringa)
                 vettore = Split(aCapo, vbCrLf)
                 ListBox3.Items.Clear()
-                ' Stops before the last piece, so text ending in CRLF adds no blank line: "A" CRLF
-                ' "B" CRLF gives A, B.
+                ' The last piece is added only when not empty, so text ending in CRLF adds no
+                ' blank line: "A" CRLF "B" CRLF gives A, B, and so does "A" CRLF "B".
                 For cnt = 0 To UBound(vettore) - 1
                     ListBox3.Items.Add(vettore(cnt))
                 Next cnt
+                If vettore(UBound(vettore)) <> "" Then ListBox3.Items.Add(vettore(UBound(vettore)))
             Case "DXF"
                 Process.Start("xdg-open", """" & stringa & """")
         End Select

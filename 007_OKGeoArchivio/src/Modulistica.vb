@@ -256,8 +256,9 @@ Public Class Modulistica
         A(UBound(A)) = "DAT"
         FileName = Join(A, ".")
 
-        ' This reuses PDF_TempLibretto and PDF_Proposta as the last parse left them, with no
-        ' re-read. Changing the selection re-parses, so this is normally the selected file.
+        ' The selected PDF is parsed again, as an import may have parsed another file since.
+        PDF_Modulistica = My.Computer.FileSystem.ReadAllText(DrivePregeoProg & "\fiducial\modulistica\" & ListBox1.Items(ListBox1.SelectedIndex))
+        EsplodiPDFPubblicoPregeo()
         Contenuto = PDF_TempLibretto + PDF_Proposta
         My.Computer.FileSystem.WriteAllText(FileName, Contenuto, False, System.Text.Encoding.ASCII)
 

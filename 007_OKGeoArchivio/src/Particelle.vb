@@ -50,13 +50,12 @@ Public Class Particelle
                 End If
 
 
-                ' The last element is whatever follows the final CRLF, which is empty when the
-                ' file ends with a newline.
-                For i = 0 To UBound(x) - 1
+                ' The last element is whatever follows the final CRLF: empty when the file ends
+                ' with a newline, else the last line.
+                For i = 0 To UBound(x)
                     If InStr(x(i), "6|PARTICELLA|") > 0 Then
-                        ' The match is by substring, so a parcel line already contained inside a
-                        ' longer stored line counts as present and is not added again.
-                        If InStr(NomeFilePart, x(i)) > 0 Then
+                        ' The match is on whole stored lines, each ending with CRLF.
+                        If InStr(vbCrLf & NomeFilePart, vbCrLf & x(i) & vbCrLf) > 0 Then
                             'nn faccio nulla
                         Else
                             NomeFilePart = NomeFilePart & x(i) & vbCrLf
@@ -65,9 +64,8 @@ Public Class Particelle
 
                 Next
 
-                ' The whole archive file is rewritten in ASCII, so any non-ASCII character is
-                ' stored as "?".
-                My.Computer.FileSystem.WriteAllText(CartellaParticelle & "PARTICELLE-" & s(3) & "-" & s(4) & ".txt", NomeFilePart, False, System.Text.Encoding.ASCII)
+                ' The whole archive file is rewritten in UTF-8, as ReadAllText reads it back.
+                My.Computer.FileSystem.WriteAllText(CartellaParticelle & "PARTICELLE-" & s(3) & "-" & s(4) & ".txt", NomeFilePart, False, System.Text.Encoding.UTF8)
             End If
 
 
@@ -268,6 +266,7 @@ Public Class Particelle
                 Dim processx As Process
                 processx = Process.Start(CartellaOK_Geo & "\P7M\P7m_XML.exe")
                 processx.WaitForExit()
+                processx.Close()
                 ' Every .XML file in CartellaOK_Geo\P7M is imported, including files left there by earlier
                 ' runs, not only those from this selection.
                 For Each foundFile As String In My.Computer.FileSystem.GetFiles(CartellaOK_Geo & "\P7M\")

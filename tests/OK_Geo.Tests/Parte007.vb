@@ -75,6 +75,14 @@ Public Class Parte007
         Assert.Contains("Particella:    345", F.ListBox1.Items.Cast(Of String))
         F.ToolStripButton1.PerformClick()
         Assert.Contains("Visura già in Archivio!", Messaggi)
+        ' An owner's name wrapped onto two lines leaves a line with no colon: an empty value.
+        File.WriteAllText(Cartella & "/a capo.xml", File.ReadAllText(Dati("VISURA.XML")).Replace("ROSSI MARIO", "ROSSI" & vbCrLf & "MARIO"))
+        FileScelti.Enqueue(Cartella & "/a capo.xml")
+        F.ToolStripButton3.PerformClick()
+        F.ListBox2.SelectedIndex = 0
+        Assert.Contains("ROSSI" & vbTab & vbCrLf & "MARIO" & vbTab & "RSSMRA80A01F205X", F.TextBox2.Text)
+        F.ToolStripButton6.PerformClick()
+        Assert.EndsWith(vbTab & vbTab & "RSSMRA80A01F205X, Proprieta per 1/2" & vbTab & "BNCNNA82B41F205Y, Proprieta per 1/2" & vbTab, Clipboard.GetText())
         F.Close()
     End Sub
 
@@ -240,6 +248,10 @@ Public Class Parte007
     Public Shared Sub LavoroModulisticaAnteprima()
         Dim F = Modulistica()
         Dim PDF = OK_GeoArchivio.Pregeo.DrivePregeoProg & "\fiducial\modulistica\MODULISTICA"
+        ' A PDF refused on import leaves the listed one selected, and that one is previewed.
+        File.Copy(Dati("VISURA.XML"), OK_GeoArchivio.OK_Geo.CartellaOK_Geo & "/temp/vuoto.pdf")
+        FileScelti.Enqueue(OK_GeoArchivio.OK_Geo.CartellaOK_Geo & "/temp/vuoto.pdf")
+        F.ToolStripButton8.PerformClick()
         F.ToolStripButton9.PerformClick()
         Assert.Equal(String.Join(vbCrLf, F.ListBox2.Items.Cast(Of String)) & vbCrLf, File.ReadAllText(PDF & ".DAT"))
         F.ToolStripButton10.PerformClick()
