@@ -102,7 +102,8 @@ salta:
 
 
     Private Sub ListBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListBox1.SelectedIndexChanged
-
+        ' Refilling the list after a download clears the selection.
+        If ListBox1.SelectedIndex < 0 Then Exit Sub
         Button2.Text = "Copiare indirizzo " & ListBox1.Items(ListBox1.SelectedIndex)
         IndiceProvincia = ListBox1.SelectedIndex
 
