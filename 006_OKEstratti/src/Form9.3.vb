@@ -36,11 +36,10 @@ Partial Public Class Form9
                         MsgBox("Impossibile copiare su se stessi!")
                         Exit Sub
                     End If
-                    ' The EMP is copied before the PNG. If the PNG copy raises, the EMP is already
-                    ' in place.
+                    ' The EMP is copied before the PNG, which is copied only where there is one.
                     FileCopy(FileEstratto, Aux)
                     'se c'è immagine
-                    FileCopy(Replace(FileEstratto, ".EMP", ".PNG"), Replace(Aux, ".EMP", ".PNG"))
+                    If Dir(IO.Path.ChangeExtension(FileEstratto, "PNG")) <> "" Then FileCopy(IO.Path.ChangeExtension(FileEstratto, "PNG"), Replace(Aux, ".EMP", ".PNG"))
                     MsgBox(NomeOrig & " importato in " & Label1.Text & "\")
                     EstrattoSelezione = UCase(NomeOrig)
                     AggiornaListon()
@@ -57,10 +56,14 @@ Partial Public Class Form9
                     ' the PNG of its name.
                     NomeOrig = Dir(CartellaOK_Geo & "\temp\" & "*.EMP")
                     'se c'è EMP
+                    If NomeOrig = "" Then
+                        MsgBox("Nessun EMP nell'archivio!")
+                        Exit Sub
+                    End If
                     FileCopy(CartellaOK_Geo & "\temp\" & NomeOrig, Label1.Text + "\" + NomeOrig)
                     'se c'è PNG
                     NomeOrig = Replace(NomeOrig, ".EMP", ".PNG")
-                    FileCopy(CartellaOK_Geo & "\temp\" & NomeOrig, Label1.Text + "\" + NomeOrig)
+                    If Dir(CartellaOK_Geo & "\temp\" & NomeOrig) <> "" Then FileCopy(CartellaOK_Geo & "\temp\" & NomeOrig, Label1.Text + "\" + NomeOrig)
 
                     EstrattoSelezione = NomeOrig
                     AggiornaListon()
@@ -107,7 +110,7 @@ Partial Public Class Form9
         Dim Buff
         Dim ss As String
 
-        If Selezione < 0 Then
+        If ListBox1.SelectedIndex < 0 Then
             MsgBox("Selezionare un EStratto!")
             Exit Sub
         End If
@@ -143,9 +146,8 @@ Partial Public Class Form9
             End If
         End If
 
-        ' The file is overwritten, and Encoding.ASCII turns any non-ASCII character in the path
-        ' into "?".
-        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\temp\ESTRATTOASSOCIATO.txt", ss, False, Encoding.ASCII)
+        ' The file is overwritten, in UTF-8, so accented letters of the path are kept.
+        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\temp\ESTRATTOASSOCIATO.txt", ss, False, Encoding.UTF8)
 
         If ToolStripButton7.Text = "Associa" Then
             ' Label13 reads "Provincia Estratto:" plus a Prosigle line, and its first two
@@ -156,7 +158,7 @@ Partial Public Class Form9
             Buff(1) = Mid(Buff(1), 1, 2)
             If Buff(1) <> "" Then
                 'PROVINCIA
-                If Trim(LibrettoSplit.PregeoSiglaProvDiComp) <> Buff(1) & vbCrLf Then
+                If Trim(Replace(LibrettoSplit.PregeoSiglaProvDiComp, vbCrLf, "")) <> Buff(1) Then
 
                     If MsgBox("Vuoi associare la Provincia di : " & vbCrLf & vbCrLf & Label13.Text & vbCrLf & vbCrLf & "in Pregeo?", vbYesNo) = vbYes Then
                         LibrettoSplit.PregeoSiglaProvDiComp = Buff(1)
@@ -183,8 +185,8 @@ Partial Public Class Form9
         If ListBox1.SelectedIndex < 0 Then Exit Sub
         Selezione = ListBox1.SelectedIndex
         EstrattoSelezione = UCase(ListBox1.Items(Selezione))
-        ' The index is zero-based, so the first of 5 items shows "0/5".
-        Label3.Text = ListBox1.SelectedIndex.ToString & "/" & ListBox1.Items.Count.ToString
+        ' The index is zero-based, so one is added: the first of 5 items shows "1/5".
+        Label3.Text = (ListBox1.SelectedIndex + 1).ToString & "/" & ListBox1.Items.Count.ToString
         Label3.Visible = True
 
         VisualizzaEstrattoSelezionato()
@@ -206,9 +208,9 @@ Partial Public Class Form9
         'DA PROSIGLE PRENDE LA PROVINCIA
         Buff = Split(Prosigle, vbCrLf)
 
-        ' The last Prosigle segment is never checked. If no line matches, Label13 keeps its
-        ' previous text.
-        For q = 0 To UBound(Buff) - 1
+        ' If no line matches, Label13 names no province.
+        Label13.Text = "Provincia Estratto:"
+        For q = 0 To UBound(Buff)
             If Mid(Buff(q), 1, 2) = Buff1(6) Then
                 'lo restituisce la stringa
                 Label13.Text = "Provincia Estratto:" & Buff(q)
@@ -222,8 +224,8 @@ Partial Public Class Form9
         Dim Ss As String = ListBox1.Items(ListBox1.SelectedIndex)
         Dim Buff As Object
         Buff = Split(Ss, ".")
-        ' Buff(0) keeps the name only up to its first dot.
-        Ss = Label1.Text & "\" & Buff(0) & ".EMP"
+        ' Only the text after the last dot is replaced.
+        Ss = Label1.Text & "\" & IO.Path.ChangeExtension(Ss, "EMP")
         Dim Percorso As String = Environment.GetFolderPath(Environment.SpecialFolder.System)
 
         Dim objProc As Process = System.Diagnostics.Process.Start("notepad", """" & Ss & """")

@@ -17,7 +17,7 @@ Partial Public Class Form9
 
         ListBox5.Items.Clear()
 
-        If ListBox1.Items.Count < 1 Then
+        If ListBox1.Items.Count < 1 Or ListBox1.SelectedIndex < 0 Then
             Exit Sub
         End If
 
@@ -48,9 +48,11 @@ Partial Public Class Form9
             Label5.Visible = True
 
             ' The picture box gets a clone so img can be disposed here, releasing the file opened
-            ' by the Bitmap constructor.
+            ' by the Bitmap constructor; the image it showed before is disposed once replaced.
+            Dim Precedente As Image = PictureBox1.Image
             PictureBox1.Image = img.Clone
             img.Dispose()
+            If Precedente IsNot Nothing Then Precedente.Dispose()
 
 
             ' The EMP is expected next to the PNG under the same base name.
@@ -72,6 +74,8 @@ Partial Public Class Form9
             ' The full EMP text is handed over before the AUTOALLESTITO check, so it is set for
             ' those extracts too.
             Pregeo.LibrettoSplit.Estratto = Linee
+            ' A text whose last line has no line break gets one, so every line below is read.
+            If Microsoft.VisualBasic.Right(Linee, 2) <> vbCrLf Then Linee = Linee & vbCrLf
 
             Elenco = Split(Linee, vbCrLf)
 
@@ -202,6 +206,8 @@ Partial Public Class Form9
             If Trim(Linee) = "" Then
                 Exit Sub
             End If
+            ' A text whose last line has no line break gets one, so every line below is read.
+            If Microsoft.VisualBasic.Right(Linee, 2) <> vbCrLf Then Linee = Linee & vbCrLf
 
             elencoestratti = Split(Linee, vbCrLf)
 
@@ -357,12 +363,12 @@ Partial Public Class Form9
         Dim NomeAppLanciata As String = "Rinomina EStratto"
         Dim newName As String
 
-        ' The base name is everything before the first dot.
-        Dim Campi = Split(Vecchionome, ".")
+        ' The base name is everything before the last dot.
+        Dim Campi = {IO.Path.GetFileNameWithoutExtension(Vecchionome)}
 
         newName = InputBox(frmTitolo, NomeAppLanciata, Campi(0), -1, -1)
 
-        If newName Is "" Then Exit Sub
+        If newName = "" Then Exit Sub
 
 
         ' Renaming is refused if either target exists, so the EMP and PNG pair stays matched.

@@ -14,8 +14,8 @@ Partial Public Class Form9
             Dim SplitFile = Split(NomeFile, ".")
 
 
-            ' Only the text before the first dot is kept, so a name with more dots loses the rest.
-            NomeFile = Label1.Text + "\" & SplitFile(0) & ".EMP"
+            ' Only the text after the last dot is replaced.
+            NomeFile = Label1.Text + "\" & IO.Path.ChangeExtension(NomeFile, "EMP")
             Dim CartellaSistema As String = Environment.GetFolderPath(Environment.SpecialFolder.System)
             Dim exp As Process = Process.Start("notepad", """" & NomeFile & """")
             ' Blocks this form until Notepad is closed.
@@ -153,16 +153,17 @@ Partial Public Class Form9
         AggiornaListon()
 
 
-        ' Selects the copy just created, then rewrites it with only its first line and the line
-        ' before the final empty element. This assumes the text ends with a CRLF.
+        ' Selects the copy just created where it is listed, then rewrites it with only its first
+        ' line and the line before the final empty element; a text without a final CRLF gets one.
         ListBox1.SelectedIndex = ListBox1.FindString(fpoint & ".")
-        Nomefile = ListBox1.Items(ListBox1.SelectedIndex)
+        Nomefile = fpoint & ".EMP"
         oldspl = Split(Nomefile, ".")
         oldspl(UBound(oldspl)) = "EMP"
         Nomefile = Join(oldspl, ".")
 
 
         Testo = My.Computer.FileSystem.ReadAllText(Label1.Text + "\" + Nomefile)
+        If Microsoft.VisualBasic.Right(Testo, 2) <> vbCrLf Then Testo = Testo & vbCrLf
         linedo = Split(Testo, vbCrLf)
         Testo = linedo(0) & vbCrLf & linedo(UBound(linedo) - 1) & vbCrLf
         My.Computer.FileSystem.WriteAllText(Label1.Text + "\" + Nomefile, Testo, False, System.Text.Encoding.ASCII)

@@ -132,7 +132,7 @@ Partial Public Class Form9
                 Titolo = "Ricerca per Criterio"
                 Def = A
                 InVal = (InputBox(Msg, Titolo, Def))
-                If InVal Is "" Then
+                If InVal = "" Then
                     MsgBox("Criterio di ricerca non inserito!")
                     Exit Sub
                 End If
@@ -158,7 +158,7 @@ Partial Public Class Form9
                 Titolo = "Ricerca per Qualità"
                 Def = A
                 InVal = (InputBox(Msg, Titolo, Def))
-                If InVal Is "" Then
+                If InVal = "" Then
                     MsgBox("Qualità non inserita!")
                     Exit Sub
                 End If
@@ -205,7 +205,7 @@ Partial Public Class Form9
                 Titolo = "Ricerca per particella"
                 Def = A
                 InVal = (InputBox(Msg, Titolo, Def))
-                If InVal Is "" Then
+                If InVal = "" Then
                     MsgBox("Particella non inserita!")
                     Exit Sub
                 End If
@@ -232,7 +232,7 @@ Partial Public Class Form9
                 Titolo = "Ricerca per DATA precedente"
                 Def = ""
                 InVal = (InputBox(Msg, Titolo, Def))
-                If InVal Is "" Then
+                If InVal = "" Then
                     MsgBox("Data non inserita!")
                     Exit Sub
                 End If
@@ -273,7 +273,7 @@ Partial Public Class Form9
                 Titolo = "Ricerca per CF Tecnico"
                 Def = ""
                 InVal = (InputBox(Msg, Titolo, Def))
-                If InVal Is "" Then
+                If InVal = "" Then
                     MsgBox("Tecnico non inserito!")
                     Exit Sub
                 End If
@@ -363,7 +363,10 @@ Partial Public Class Form9
             ' deleted.
             FileCopy(A, CartellaOK_Geo & "\temp\ERASE.PNG")
             ListBox1.SelectedIndex = -1
-            PictureBox1.Image = Bitmap.FromFile(Replace(CartellaOK_Geo & "\temp\ERASE.PNG", "\", "/"))
+            Dim Anteprima As Image = Bitmap.FromFile(Replace(CartellaOK_Geo & "\temp\ERASE.PNG", "\", "/"))
+            ' A copy is shown, so ERASE.PNG is not kept open for the next delete.
+            PictureBox1.Image = New Bitmap(Anteprima)
+            Anteprima.Dispose()
             My.Computer.FileSystem.DeleteFile(
         A,
         Microsoft.VisualBasic.FileIO.UIOption.AllDialogs,

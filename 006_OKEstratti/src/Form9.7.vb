@@ -33,9 +33,9 @@ Partial Public Class Form9
         ' The rewritten file starts with the AUTOALLESTITO header and keeps only the type 7, type
         ' 8 and "6|INQUADRAMENTO|" lines.
         Dim NuovaStringa As String = "0|AUTOALLESTITO|0|0|0|0|0|0|0|0|" & vbCrLf
-        ' The last split piece is skipped; when the file ends with a line break that piece is
-        ' empty.
-        For indice = 0 To UBound(ArraySplit) - 1
+        ' The last split piece is read too: it is the last record when the file does not end with
+        ' a line break, and empty (so skipped) when it does.
+        For indice = 0 To UBound(ArraySplit)
             ' Val reads only the leading number, so "7|..." gives 7.
             If Val(ArraySplit(indice)) = 7 Or InStr(ArraySplit(indice), "6|INQUADRAMENTO|") > 0 Or Val(ArraySplit(indice)) = 8 Then
                 NuovaStringa = NuovaStringa & ArraySplit(indice) & vbCrLf
@@ -69,6 +69,7 @@ Partial Public Class Form9
                     If ImmaginePng.PixelFormat.ToString = "Format1bppIndexed" Then
                         ListBox1.Items.RemoveAt(x)
                     End If
+                    ImmaginePng.Dispose()
                 End If
             Else
                 ListBox1.Items.RemoveAt(x)
@@ -91,7 +92,8 @@ Partial Public Class Form9
         For indice = 0 To ListBox1.Items.Count - 1
             Me.Text = indice.ToString
             fila = Label1.Text & "\" & ListBox1.Items(indice)
-            Clipboard.SetImage(Image.FromFile(Replace(fila, "\", "/")))
+            Dim ImmagineFile As Image = Image.FromFile(Replace(fila, "\", "/"))
+            Clipboard.SetImage(ImmagineFile)
             Dim OriginalImage As Bitmap = New Bitmap(Replace(fila, "\", "/"))
             Dim CloneRectangle As New Rectangle(0, 0, OriginalImage.Width, OriginalImage.Height)
             Dim ClonedDuplicate As Bitmap = Clone1bpp(OriginalImage)
@@ -99,6 +101,8 @@ Partial Public Class Form9
             ' The copy is saved under the same name, which is how ToolStripButton28 copies it back
             ' over the original.
             ClonedDuplicate.Save(Replace(CartellaOK_Geo & "\temp\" & ListBox1.Items(indice), "\", "/"))
+            ClonedDuplicate.Dispose()
+            ImmagineFile.Dispose()
         Next
         Clipboard.Clear()
         Label15.Visible = False
@@ -109,7 +113,7 @@ Partial Public Class Form9
         If ListBox1.SelectedIndex < 0 Then Exit Sub
         Selezione = ListBox1.SelectedIndex
         EstrattoSelezione = UCase(ListBox1.Items(Selezione))
-        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\temp\EstrattoDefault.TXT", Label1.Text & "\" & EstrattoSelezione, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\temp\EstrattoDefault.TXT", Label1.Text & "\" & EstrattoSelezione, False, System.Text.Encoding.UTF8)
     End Sub
 
     Private Sub ToolStripButton28_Click(sender As Object, e As EventArgs) Handles ToolStripButton28.Click

@@ -90,15 +90,19 @@ Public Class Parte006
 
     <Fact>
     Public Sub ElencaEMostraEstratto()
-        Dim F = Seleziona(Apri(), "RM_PROVA.PNG")
+        Dim F = Seleziona(Apri("RM_SENZA"), "RM_PROVA.PNG")
         Assert.Equal("Dim.PNG 20x10  Scale 2000-2000 ANNO 2023", F.Label5.Text)
         Assert.Equal("Provincia Estratto:RM,ROMA", F.Label13.Text)
         Assert.Equal("6|PARTICELLA|123|0|SEMIN|0|0|", F.ListBox5.Items(0))
         ' ArchiviaWEGIS: a WEGIS extract that is shown goes into the archive.
         Assert.True(File.Exists(OK_Geo.CartellaOK_Geo & "/ASEDM/RM/RM_H5010_12_20230907_0000041.PNG"))
+        ' An EMP whose last line has no line break reads the same.
+        File.WriteAllText(Path.Combine(Estratti(), "RM_SENZA.EMP"), EMP.TrimEnd())
+        Assert.Equal("Dim.PNG 20x10  Scale 2000-2000 ANNO 2023", Seleziona(F, "RM_SENZA.PNG").Label5.Text)
         F.RadioButton1.Checked = True
         Seleziona(F, "RM_PROVA.EMP")
         Assert.Equal(7, F.ListBox2.Items.Count)
+        Assert.Equal(7, Seleziona(F, "RM_SENZA.EMP").ListBox2.Items.Count)
         Assert.False(F.PictureBox1.Visible)
         ' A real PDF opens in the viewer, once; it is not shown as text.
         File.WriteAllText(Path.Combine(Estratti(), "A.PDF"), "%PDF-1.4" & vbLf & "%%EOF")
@@ -111,13 +115,16 @@ Public Class Parte006
 
     <Fact>
     Public Sub FiltriDiRicerca()
-        Dim F = Apri("MI_ALTRO")
+        Dim F = Seleziona(Apri("MI_ALTRO"), "RM_PROVA.PNG")
         File.WriteAllText(Path.Combine(Estratti(), "SOLO.PNG"), "")
         Clic(F.Label1)
         Risposte.Enqueue("mi")
         F.ListBox6.SelectedIndex = 0
         Clic(F.ListBox6)
         Assert.Equal({"MI_ALTRO.PNG", "SOLO.PNG"}, F.ListBox1.Items.Cast(Of String).ToArray())
+        ' The selected extract is filtered out: Associa asks for one.
+        F.ToolStripButton7.PerformClick()
+        Assert.Equal("Selezionare un EStratto!", Messaggi.Last())
         F.ToolStripButton4.PerformClick()
         Assert.Equal({"SOLO.PNG"}, F.ListBox1.Items.Cast(Of String).ToArray())
         ' The province shown under the list keeps that province's extracts.
@@ -148,6 +155,19 @@ Public Class Parte006
         Dim EMP = Directory.GetFiles(OK_Geo.CartellaOK_Geo & "/ASEDM", "*.EMP").Single()
         Assert.Equal(Path.GetFileName(Path.ChangeExtension(EMP, "PNG")), F.ListBox1.SelectedItem)
         Assert.Single(Directory.GetFiles(OK_Geo.CartellaOK_Geo & "/ASEDM", "*.PNG"))
+        ' An EMP without its PNG comes in alone, from a ZIP or by itself; a ZIP without an EMP brings nothing.
+        Dim Casa As String = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
+        Estratto(Casa & "/solo", "SOLO")
+        Directory.CreateDirectory(Casa & "/png") : File.Move(Casa & "/solo/SOLO.PNG", Casa & "/png/SOLO.PNG")
+        IO.Compression.ZipFile.CreateFromDirectory(Casa & "/solo", Casa & "/emp.zip")
+        IO.Compression.ZipFile.CreateFromDirectory(Casa & "/png", Casa & "/png.zip")
+        For Each Scelto As String In {"/emp.zip", "/solo/SOLO.EMP", "/png.zip"}
+            FileScelti.Enqueue(Casa & Scelto)
+            F.ToolStripButton1.PerformClick()
+        Next
+        Assert.Equal(2, Directory.GetFiles(OK_Geo.CartellaOK_Geo & "/ASEDM", "*.EMP").Length)
+        Assert.StartsWith("SOLO.EMP importato in ", Messaggi(Messaggi.Count - 2))
+        Assert.Equal("Nessun EMP nell'archivio!", Messaggi.Last())
     End Sub
 
     <Fact>
@@ -254,6 +274,13 @@ Public Class Parte006
         Assert.Equal("ZZ_H5010_12_20230907_0000043.PNG", F.ListBox1.SelectedItem)
         Assert.Equal(2, File.ReadAllLines(Path.Combine(Estratti(), "ZZ_H5010_12_20230907_0000043.EMP")).Length)
         Assert.Equal(7, File.ReadAllLines(Path.Combine(Estratti(), "ZZ_H5010_12_20230907_0000042.EMP")).Length)
+        ' Listed as another type (an SMP beside it), and with no line break after its last line, the
+        ' new copy is reduced all the same.
+        File.WriteAllText(Path.Combine(Estratti(), "RM_PROVA.SMP"), "")
+        File.WriteAllText(Path.Combine(Estratti(), "RM_PROVA.EMP"), EMP.TrimEnd())
+        Clic(F.Label1) : F.RadioButton3.Checked = True
+        Seleziona(F, "RM_PROVA.SMP").ToolStripButton17.PerformClick()
+        Assert.Equal("6|INQUADRAMENTO|4640000.000|2300000.000|2000|0|0|0|", File.ReadAllLines(Path.Combine(Estratti(), "RM_H5010_12_20230907_0000042.EMP"))(1))
     End Sub
 
     <Fact>
@@ -291,6 +318,8 @@ Public Class Parte006
     Public Sub RendiAutoallestitoELibretto()
         Dim F = Seleziona(Apri(), "RM_PROVA.PNG")
         RispostaMessaggio = DialogResult.Yes
+        ' The last record is kept also when the file does not end with a line break.
+        File.WriteAllText(Path.Combine(Estratti(), "RM_PROVA.EMP"), EMP.TrimEnd())
         F.ToolStripButton8.PerformClick()
         Assert.Equal("0|AUTOALLESTITO|0|0|0|0|0|0|0|0|" & vbCrLf & "7|3|1|2|3|" & vbCrLf & "8|1|4640000.000|2300000.000|" & vbCrLf & "8|2|4640010.000|2300000.000|" & vbCrLf & "6|INQUADRAMENTO|4640000.000|2300000.000|2000|0|0|0|" & vbCrLf, File.ReadAllText(Path.Combine(Estratti(), "RM_PROVA.EMP")))
         F.ToolStripButton19.PerformClick()
