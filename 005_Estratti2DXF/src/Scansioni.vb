@@ -27,10 +27,10 @@ Public Class Scansioni
             testo = My.Computer.FileSystem.ReadAllText(OK_Geo.CartellaOK_Geo & "\risorse\cfg\Comuni.TXT")
             ListaComuni = Split(testo, vbCrLf)
             ListBox3.Items.Clear()
-            ' Only split elements 1 to n-1 are loaded. The first line and the empty piece after
-            ' the final CrLf are not added.
-            For ct = 1 To UBound(ListaComuni) - 1
-                ListBox3.Items.Add(ListaComuni(ct))
+            ' The first line (the header) and blank lines are not added; the last line is, with or
+            ' without a final CrLf.
+            For ct = 1 To UBound(ListaComuni)
+                If Trim(ListaComuni(ct)) <> "" Then ListBox3.Items.Add(ListaComuni(ct))
             Next
         Else
             ' These are fixed-width records after the first 2 characters are dropped: code at 1-4,
@@ -71,14 +71,14 @@ Public Class Scansioni
     End Sub
     ''' <summary>
     ''' Runs on every keystroke in TextBox2. The first pass wants an exact match on the third "_"
-    ''' field with spaces removed. The second accepts the typed text at the start of any field after
-    ''' an underscore, ignoring apostrophes. The first hit in sorted order wins. With no hit the box
-    ''' turns yellow and a message is shown.
+    ''' field, spaces removed from both. The second accepts the typed text at the start of any field
+    ''' after an underscore, ignoring spaces and apostrophes on both sides. The first hit in sorted
+    ''' order wins. With no hit the box turns yellow and a message is shown.
     ''' </summary>
     Sub CaricaDatiDaText2()
         Dim ct As Integer
         Dim cod_comune As String
-        Dim ParolaDestra As String = TextBox2.Text
+        Dim ParolaDestra As String = Replace(TextBox2.Text, " ", "")
         Dim ParolaSinistra
         Dim provo As String
 
@@ -102,7 +102,7 @@ Public Class Scansioni
             provo = Replace(provo, " ", "")
             provo = Replace(provo, "'", "")
             ParolaSinistra = Split(provo, "_")
-            If InStr(provo, "_" & ParolaDestra) > 0 Then
+            If InStr(provo, "_" & Replace(ParolaDestra, "'", "")) > 0 Then
                 cod_comune = ParolaSinistra(1)
                 ListBox3.SelectedIndex = ct
                 ComponiNome()
@@ -226,7 +226,7 @@ Public Class Scansioni
 
     End Sub
     Public Sub ArchiviaEstratto()
-        If Trim(TextBox1.Text) = "" Then
+        If Trim(TextBox1.Text) = "" Or ListBox1.SelectedIndex < 0 Then
             MsgBox("Seleziona un Estratto VAX!")
 
             Exit Sub
@@ -292,17 +292,17 @@ Public Class Scansioni
         Label8.Text = ListBox1.Items.Count.ToString
     End Sub
     Public Sub ArchiviaMosaicato()
-        If Trim(TextBox1.Text) = "" Then
+        If Trim(TextBox1.Text) = "" Or ListBox1.SelectedIndex < 0 Then
             MsgBox("Seleziona un Estratto VAX!")
 
             Exit Sub
         End If
         ImmagineTot.Dispose()
         If PictureBox1.Image IsNot Nothing Then
-            PictureBox1.Image.Dispose()
+            PictureBox1.Image.Dispose() : PictureBox1.Image = Nothing
         End If
         If PictureBox2.Image IsNot Nothing Then
-            PictureBox2.Image.Dispose()
+            PictureBox2.Image.Dispose() : PictureBox2.Image = Nothing
         End If
         If DecoMappa.ImmagineComune IsNot Nothing Then
             DecoMappa.ImmagineComune.Dispose()
@@ -315,10 +315,10 @@ Public Class Scansioni
         End If
 
         If PictureBox3.Image IsNot Nothing Then
-            PictureBox3.Image.Dispose()
+            PictureBox3.Image.Dispose() : PictureBox3.Image = Nothing
         End If
         If PictureBox4.Image IsNot Nothing Then
-            PictureBox4.Image.Dispose()
+            PictureBox4.Image.Dispose() : PictureBox4.Image = Nothing
         End If
 
         Dim NomeFilePiano As String
@@ -330,9 +330,13 @@ Public Class Scansioni
             End If
         Next
 
+        ' The EMP places the first picture, the one the scan analysed, so it takes that picture's
+        ' name; the PDF is moved beside the pictures under the new name.
         Dim EMP As String
         EMP = Label12.Text
+        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\ASEDM\0 Solo Mosaicati\" & NomeFilePiano & "1.EMP", EMP, False, System.Text.Encoding.ASCII)
         If Dir(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileName(NomeFilePNG), vbNormal) <> "" Then
+            FileCopy(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileName(NomeFilePNG), CartellaOK_Geo & "\ASEDM\0 Solo Mosaicati\" & NomeFilePiano & ".PDF")
             Kill(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileName(NomeFilePNG))
         End If
 
@@ -757,7 +761,7 @@ Public Class Scansioni
         testo = My.Computer.FileSystem.ReadAllText(CartellaOK_Geo & "\risorse\cfg\Comuni.TXT")
         Dim ListaComuni = Split(testo, vbCrLf)
         ListBox3.Items.Clear()
-        For ct = 1 To UBound(ListaComuni) - 1
+        For ct = 1 To UBound(ListaComuni)
             If Trim(ListaComuni(ct)) <> "" Then
                 ListBox3.Items.Add(ListaComuni(ct))
             End If

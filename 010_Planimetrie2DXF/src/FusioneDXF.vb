@@ -73,6 +73,8 @@ Public Class FusioneDXF
             ' drawing units and Pezzo(5) the image path. Val needs a dot as decimal separator.
             ScalaXSuY = Val(Pezzo(2))
             percorsoNomeImage = Pezzo(5)
+            ' The previous sheet's image is released before the next is opened; the last one below.
+            If MM IsNot Nothing Then MM.Dispose()
             MM = New Bitmap(percorsoNomeImage)
             altezzaImg = MM.Height
             LarghezzaImg = MM.Width
@@ -248,8 +250,8 @@ Public Class FusioneDXF
 
         Next
 
-        ' With no 7 records this adds one entry without ids.
-        SETTEU.Items.Add(Replace(s1, "||", "|") & VecchioElemento)
+        ' With no 7 records there is no outline, and no entry is added.
+        If SETTE.Items.Count > 0 Then SETTEU.Items.Add(Replace(s1, "||", "|") & VecchioElemento)
 
         For indice = 0 To SETTEU.Items.Count - 1
 

@@ -62,6 +62,9 @@ Public Class Parte005
         F.Button1.PerformClick()
         Assert.Equal({"Esistente!"}, Messaggi)
         Assert.Equal(0, F.ListBox1.Items.Count)
+        ' None is left: another click only asks for one.
+        F.Button1.PerformClick()
+        Assert.Equal({"Esistente!", "Seleziona un Estratto VAX!"}, Messaggi)
         For Each Estensione In {".PNG", ".PDF"}
             Assert.True(File.Exists(Asedm("RM", "RM_H5010_0012A_19980305_VAX" & Estensione)), Estensione)
         Next
@@ -76,10 +79,16 @@ Public Class Parte005
         Dim F = Avvia("mosaico.pdf")
         Assert.Equal("VAX 3", F.Label9.Text)
         Assert.Equal("MOSAICATO", F.TextBox7.Text)
+        Dim Emp = F.Label12.Text
         F.Button1.PerformClick()
-        For Each Numero In {1, 2}
-            Assert.True(File.Exists(Asedm("0 Solo Mosaicati", "RM_H5010_0012A_19980305_MOSAICATO" & Numero & ".PNG")))
+        ' The last one: no new scan replaces the pictures it showed, and they are drawn again.
+        For Each Riquadro In {F.PictureBox1, F.PictureBox2, F.PictureBox3, F.PictureBox4}
+            Riquadro.DrawToBitmap(New Drawing.Bitmap(10, 10), New Drawing.Rectangle(0, 0, 10, 10))
         Next
+        For Each Nome In {"1.PNG", "2.PNG", ".PDF"}
+            Assert.True(File.Exists(Asedm("0 Solo Mosaicati", "RM_H5010_0012A_19980305_MOSAICATO" & Nome)), Nome)
+        Next
+        Assert.Equal(Emp, File.ReadAllText(Asedm("0 Solo Mosaicati", "RM_H5010_0012A_19980305_MOSAICATO1.EMP")))
         Assert.Empty(Directory.GetFiles(Asedm("PDF")))
         Assert.Equal(0, F.ListBox1.Items.Count)
         F.Close()
@@ -94,6 +103,9 @@ Public Class Parte005
         Assert.Equal("MI_F2050_00070_19980305_VAX.PDF", F.TextBox1.Text)
         F.TextBox2.Text = "FIUMI"
         Assert.StartsWith("RM_M297", F.TextBox1.Text)
+        ' Typed with its space, as far as the user has got.
+        F.TextBox2.Text = "VIBO V"
+        Assert.StartsWith("VV_F537", F.TextBox1.Text)
         ' A click on a comune of the list (padded, as built from Pregeo's Comunt.DAT) chooses it.
         F.ListBox3.SelectedIndex = 3
         F.GetType().GetMethod("ListBox3_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {F.ListBox3, EventArgs.Empty})
@@ -137,10 +149,12 @@ Public Class Parte005
         Assert.Equal(5, Elenco.Length)
         Assert.Equal(4, F.ListBox3.Items.Count)
         F.Close()
-        ' Started again, the list comes from the file with its first comune.
+        ' Started again, the list comes from the file with its first comune, and with one the user
+        ' added as the last line, with no line end.
+        File.AppendAllText(Path.Combine(Estratti2DXF.OK_Geo.CartellaOK_Geo, "risorse", "cfg", "Comuni.TXT"), "VV_D122_CRISTINA_VV")
         Dim G As New Estratti2DXF.Scansioni
         Mostra(G)
-        Assert.Equal(4, G.ListBox3.Items.Count)
+        Assert.Equal(5, G.ListBox3.Items.Count)
         Assert.Equal(Elenco(1), G.ListBox3.Items(0))
         G.Close()
     End Sub

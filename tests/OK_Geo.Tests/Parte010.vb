@@ -36,6 +36,10 @@ Public Class Parte010
     <Fact>
     Public Sub FogliEContorniInUnDXFConContorno()
         Dim Cartella = Fogli()
+        ' A third sheet, F2's picture and place, whose EMP has points and no outline.
+        File.Copy(Path.Combine(Cartella, "F2.PNG"), Path.Combine(Cartella, "F3.PNG"))
+        File.WriteAllText(Path.Combine(Cartella, "F3.EMP"), "0|AUTOALLESTITO|0|0|0|0|0|0|0|0|" & vbCrLf & "8|1|4960|1110|" & vbCrLf & "8|2|4960|1150|" & vbCrLf & "6|INQUADRAMENTO|5000|1100|1|0|0|0|" & vbCrLf)
+        Planimetrie2DXF.Module1.MappeTXT &= "6|INQUADRAMENTO|5000|1100|1|" & Path.Combine(Cartella, "F3.PNG") & "|" & vbCrLf
         Planimetrie2DXF.Avvio.VisualizzaContorno = 1
         Mostra(New Planimetrie2DXF.FusioneDXF)
         Dim DXF = Path.Combine(Cartella, "Fusione.DXF")
@@ -60,7 +64,7 @@ Public Class Parte010
         ' A DXF reader (Debian's python3-ezdxf) reads it and finds nothing to mend.
         Dim Lettore As New ProcessStartInfo("/usr/bin/python3", "-c ""import sys,ezdxf;from ezdxf import recover;d,a=recover.readfile(sys.argv[1]);print(len(a.errors),len(d.modelspace().query('IMAGE')),len(d.modelspace().query('LWPOLYLINE')))"" """ & DXF & """") With {.UseShellExecute = False, .RedirectStandardOutput = True}
         Using Lettura As Process = Process.Start(Lettore)
-            Assert.Equal("0 2 3", Lettura.StandardOutput.ReadToEnd().Trim())
+            Assert.Equal("0 3 3", Lettura.StandardOutput.ReadToEnd().Trim())
         End Using
     End Sub
 
