@@ -36,7 +36,9 @@ Module Calcolo
             Comando_Disegno = 0 : Exit Sub
         End If
         Configura.Nome = Configura.NuovoNomePunto
-        ' The third pick is projected onto the line through the first two.
+        ' The third pick is projected onto the line through the first two, which two coincident
+        ' picks do not define.
+        If PrimoPuntoX = SecondoPuntoX And PrimoPuntoY = SecondoPuntoY Then MsgBox("Punti coincidenti!") : Exit Sub
         Dim t As Double = ((TerzoPuntoX - PrimoPuntoX) * (SecondoPuntoX - PrimoPuntoX) + (TerzoPuntoY - PrimoPuntoY) * (SecondoPuntoY - PrimoPuntoY)) / ((SecondoPuntoX - PrimoPuntoX) ^ 2 + (SecondoPuntoY - PrimoPuntoY) ^ 2)
         Configura.X = PrimoPuntoX + (SecondoPuntoX - PrimoPuntoX) * t
         Configura.Y = PrimoPuntoY + (SecondoPuntoY - PrimoPuntoY) * t
@@ -56,6 +58,8 @@ Module Calcolo
         End If
         ' D is the horizontal distance only, and Z is interpolated with the same ratio.
         Configura.D = Math.Sqrt((PrimoPuntoX - SecondoPuntoX) ^ 2 + (PrimoPuntoY - SecondoPuntoY) ^ 2)
+        ' Two coincident picks give no direction to go along.
+        If Configura.D = 0 Then MsgBox("Punti coincidenti!") : Exit Sub
         Dim D As String
         D = InputBox("Distanza 2 Punti = " + Format(Configura.D, "####0.000") + vbCrLf + "Inserisci Distanza", "Punto in Allineamento")
         Configura.Distanza1 = Val(D)
@@ -82,6 +86,7 @@ Module Calcolo
             Exit Sub
         End If
         Configura.D = Math.Sqrt((PrimoPuntoX - SecondoPuntoX) ^ 2 + (PrimoPuntoY - SecondoPuntoY) ^ 2)
+        If Configura.D = 0 Then MsgBox("Punti coincidenti!") : Exit Sub
         Dim D As String
         D = InputBox("Distanza 2 Punti = " + Format(Configura.D, "####0.000") + vbCrLf + vbCrLf + "Distanza dal Primo Punto:", "Punto Distanza")
         If Val(D) <= 0 Then Exit Sub
@@ -110,6 +115,7 @@ Module Calcolo
     ''' </summary>
     Public Sub PuntoSquadro()
         CARPO(PrimoPuntoX, PrimoPuntoY, SecondoPuntoX, SecondoPuntoY)
+        If Configura.D = 0 Then MsgBox("Punti coincidenti!") : Exit Sub
         Dim str As String, D As Double, A As Double
         str = InputBox("Distanza = " + Format(Configura.D, "####0.000") + vbCrLf + "Azimut = " + Format(Configura.AZCent, "####0.0000") + vbCrLf + "Inserisci Distanza", "Punto a Squadro")
         D = Val(str)
@@ -145,12 +151,13 @@ Module Calcolo
         ' half-angle formula would divide by zero.
         If DY + Configura.D < 1 / 10000 Then
             Configura.AZ = Math.PI
+            Configura.AZCent = 200
         Else
             ' Half-angle form of atan2. Example: DX 10, DY 0 gives 2·atan(1) = π/2, which is 100
             ' gon.
             Configura.AZ = 2 * Math.Atan(DX / (DY + Configura.D))
             If Configura.AZ < 0 Then Configura.AZ = Configura.AZ + 2 * Math.PI
-            If Not Configura.AZ = 0 Then Configura.AZCent = Configura.AZ / Math.PI * 200
+            Configura.AZCent = Configura.AZ / Math.PI * 200
         End If
     End Sub
 

@@ -112,8 +112,8 @@ Module ConfiguraGrafica
             Salvataggio.Filter = "Estratto EMP (*.EMP)|*.EMP"
             Salvataggio.FilterIndex = 1
             Salvataggio.RestoreDirectory = False
-            ' If the dialog is cancelled, the pending points and contours stay buffered for the
-            ' next save.
+            ' If the dialog is cancelled, the new points and contours, already merged into the
+            ' extract above, are written by the next save.
             If Salvataggio.ShowDialog() = DialogResult.OK Then
                 Elemento = Salvataggio.FileName
                 My.Computer.FileSystem.WriteAllText(Elemento, LibrettoSplit.Estratto, False, System.Text.Encoding.ASCII)
@@ -124,6 +124,10 @@ Module ConfiguraGrafica
 
                 Elemento = Replace(Elemento, ".EMP", ".PNG", , , CompareMethod.Text)
                 FileCopy(FileRaster, Elemento)
+                TempNuoviPunti = ""
+                TempNuoviContorni = ""
+                NumeroAnteprimaContorno = 0
+            Else
                 TempNuoviPunti = ""
                 TempNuoviContorni = ""
                 NumeroAnteprimaContorno = 0
@@ -212,6 +216,8 @@ Module ConfiguraGrafica
                     SalvaModifiche()
                 End If
             Case Disegno_Punto_Top
+                ' The survey points are searched, so the seed is not a distance from the extract's.
+                Distanza = Double.MaxValue
                 For I = 0 To PuntoTot - 1
                     Minimo = Math.Sqrt((Punto(I).X1 - IncrocioXX) ^ 2 + (Punto(I).Y1 - IncrocioYY) ^ 2)
                     If Minimo < Distanza Then

@@ -86,6 +86,7 @@ Partial Public Class Form1
                         ' The Point constructor takes integers, so the Double coordinates are
                         ' rounded to whole pixels here.
                         gr.DrawString("TETTOIA", myFont, myBrush, New Point(SecondoPuntoX, SecondoPuntoY))
+                        gr.Dispose() : myFont.Dispose() : myBrush.Dispose()
                         PNG(RasterSelezionato).PNGImmagine = bmp
 
                     Case ColoraPixel
@@ -95,6 +96,11 @@ Partial Public Class Form1
 
                         SecondoPuntoX = (PrimoPuntoX - PNG(RasterSelezionato).XPNG) / PNG(RasterSelezionato).ScalaPNG
                         SecondoPuntoY = -(PrimoPuntoY - PNG(RasterSelezionato).YPNG) / PNG(RasterSelezionato).ScalaPNG
+                        ' A click outside the raster leaves without editing or redrawing.
+                        If SecondoPuntoX < 0 Then Exit Sub
+                        If SecondoPuntoY < 0 Then Exit Sub
+                        If CInt(SecondoPuntoX) >= PNG(RasterSelezionato).PNGImmagine.Width Then Exit Sub
+                        If CInt(SecondoPuntoY) >= PNG(RasterSelezionato).PNGImmagine.Height Then Exit Sub
                         PNG(RasterSelezionato).PNGImmagine.SetPixel(SecondoPuntoX, SecondoPuntoY, Color.Black)
 
                     Case MostraColorePixel
@@ -103,6 +109,10 @@ Partial Public Class Form1
                         PrimoPuntoY = PuntoMouseY
                         SecondoPuntoX = (PrimoPuntoX - PNG(RasterSelezionato).XPNG) / PNG(RasterSelezionato).ScalaPNG
                         SecondoPuntoY = -(PrimoPuntoY - PNG(RasterSelezionato).YPNG) / PNG(RasterSelezionato).ScalaPNG
+                        If SecondoPuntoX < 0 Then Exit Sub
+                        If SecondoPuntoY < 0 Then Exit Sub
+                        If CInt(SecondoPuntoX) >= PNG(RasterSelezionato).PNGImmagine.Width Then Exit Sub
+                        If CInt(SecondoPuntoY) >= PNG(RasterSelezionato).PNGImmagine.Height Then Exit Sub
                         ' Color.ToString gives the "Color [A=.., R=.., G=.., B=..]" form, which is
                         ' copied to the clipboard and also shown.
                         Dim col = PNG(RasterSelezionato).PNGImmagine.GetPixel(SecondoPuntoX, SecondoPuntoY).ToString
@@ -115,11 +125,12 @@ Partial Public Class Form1
                         PrimoPuntoY = PuntoMouseY
                         SecondoPuntoX = (PrimoPuntoX - PNG(RasterSelezionato).XPNG) / PNG(RasterSelezionato).ScalaPNG
                         SecondoPuntoY = -(PrimoPuntoY - PNG(RasterSelezionato).YPNG) / PNG(RasterSelezionato).ScalaPNG
-                        ' A click left of or above the raster leaves without editing or redrawing.
+                        ' A click outside the raster leaves without editing or redrawing. The
+                        ' pixel is the coordinate rounded, as SetPixel takes it.
                         If SecondoPuntoX < 0 Then Exit Sub
                         If SecondoPuntoY < 0 Then Exit Sub
-                        If SecondoPuntoX >= PNG(RasterSelezionato).PNGImmagine.Width Then Exit Sub
-                        If SecondoPuntoY >= PNG(RasterSelezionato).PNGImmagine.Height Then Exit Sub
+                        If CInt(SecondoPuntoX) >= PNG(RasterSelezionato).PNGImmagine.Width Then Exit Sub
+                        If CInt(SecondoPuntoY) >= PNG(RasterSelezionato).PNGImmagine.Height Then Exit Sub
                         ' Color.Transparent has alpha zero, so the pixel is cleared rather than
                         ' painted.
                         PNG(RasterSelezionato).PNGImmagine.SetPixel(SecondoPuntoX, SecondoPuntoY, Color.Transparent)
@@ -139,9 +150,8 @@ Partial Public Class Form1
                                 SecondoPuntoX = PuntoMouseX
                                 SecondoPuntoY = PuntoMouseY
                                 SecondoPuntoNome = PuntoMouseNome
-                                ' The swap passes through Integer, so a swapped coordinate comes
-                                ' back rounded to a whole unit.
-                                Dim tempXX, tempYY As Integer
+                                ' The swap keeps the coordinates as they are, fractions included.
+                                Dim tempXX, tempYY As Double
                                 ' The corners are reordered so X1,Y1 is always the lower corner
                                 ' and X2,Y2 the upper one, whichever corner was clicked first.
                                 If SecondoPuntoX < PrimoPuntoX Then
@@ -540,7 +550,7 @@ Fine:
                         If Mid(UCase(PuntoMouseNome), 1, 2) <> "PF" Then Exit Sub
                         ListaMisurate.Clear()
                         For i = 0 To UBound(SplitEMP) - 1
-                            If InStr(SplitEMP(i), "6|DISTANZA|") > 0 And InStr(SplitEMP(i), PuntoMouseNome) > 0 Then
+                            If InStr(SplitEMP(i), "6|DISTANZA|") > 0 And InStr(SplitEMP(i), "|" + PuntoMouseNome + "|") > 0 Then
                                 Dim Vet() As String = Split(SplitEMP(i), "|")
                                 Dim Tmp As String
                                 ' The two station names are put in text order so that A-B and B-A

@@ -49,8 +49,10 @@ Partial Public Class Form1
             Rigenerazione()
             PuntiEstratto = PuntoTot : LineeEstratto = LineaTot
         ElseIf MancaImmagine = 1 Then
-            ' A map without georeference is laid at 0,0 with 1 m per pixel.
+            ' A map without georeference is laid at 0,0 with 1 m per pixel; its EMP is the extract
+            ' that the edits go into, not the one opened before.
             If Dir(System.IO.Path.ChangeExtension(NomeEstratto, "EMP")) = "" Then My.Computer.FileSystem.WriteAllText(System.IO.Path.ChangeExtension(NomeEstratto, "EMP"), "0|AUTOALLESTITO|0|0|0|0|0|0|0|0|" & vbCrLf & "6|INQUADRAMENTO|0|0|1|0|0|0|" & vbCrLf, False, System.Text.Encoding.ASCII)
+            LibrettoSplit.Estratto = My.Computer.FileSystem.ReadAllText(System.IO.Path.ChangeExtension(NomeEstratto, "EMP"))
             NomeDelFile = NomeEstratto
             ImportaLista(System.IO.Path.ChangeExtension(NomeEstratto, "PNG") & vbCrLf)
         Else

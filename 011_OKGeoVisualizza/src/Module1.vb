@@ -163,12 +163,13 @@ Module Module1
             TemporaneoPerDialog = CartellaOK_Geo & "\temp\EX_JPG.PNG"
             If IO.File.Exists(CartellaOK_Geo & "\temp\EX_JPG.PNG") = True Then
                 ' A Bitmap built from a file keeps that file open, so the old image is disposed
-                ' before Kill deletes the temp copy it may have come from.
+                ' before Kill deletes the temp copy it may have come from, and the copy's EMP,
+                ' which holds the earlier scan's extract.
                 If BitMap Is Nothing Then
                 Else
                     BitMap.Dispose()
                 End If
-                Kill(CartellaOK_Geo & "\temp\EX_JPG.PNG")
+                Kill(CartellaOK_Geo & "\temp\EX_JPG.*")
             End If
             FileCopy(TempNomeEstratto, TemporaneoPerDialog)
             NomeEstratto = TemporaneoPerDialog
@@ -181,7 +182,7 @@ Module Module1
                 Else
                     BitMap.Dispose()
                 End If
-                Kill(CartellaOK_Geo & "\temp\EX_TIF.PNG")
+                Kill(CartellaOK_Geo & "\temp\EX_TIF.*")
             End If
             FileCopy(TempNomeEstratto, TemporaneoPerDialog)
             NomeEstratto = TemporaneoPerDialog
@@ -1069,15 +1070,15 @@ Module Module1
 
 
     ''' <summary>
-    ''' Writes LibrettoSplit.Estratto back over the opened file, only when
-    ''' SalvaModificheEstrattoSiNo is set and the user says yes. With ASCII encoding, any character
-    ''' outside ASCII is written as "?".
+    ''' Writes LibrettoSplit.Estratto back to the EMP of the opened file (the one beside it when a
+    ''' map was opened), only when SalvaModificheEstrattoSiNo is set and the user says yes. With
+    ''' ASCII encoding, any character outside ASCII is written as "?".
     ''' </summary>
     Sub SalvaModificheEstratto()
         If SalvaModificheEstrattoSiNo = 0 Then Exit Sub
         If MsgBox("Salvare le modifiche all'Estratto?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-            My.Computer.FileSystem.WriteAllText(NomeEstratto, LibrettoSplit.Estratto, False, System.Text.Encoding.ASCII)
-            MsgBox("Salvato " & vbCrLf & vbCrLf & NomeEstratto)
+            My.Computer.FileSystem.WriteAllText(System.IO.Path.ChangeExtension(NomeEstratto, "EMP"), LibrettoSplit.Estratto, False, System.Text.Encoding.ASCII)
+            MsgBox("Salvato " & vbCrLf & vbCrLf & System.IO.Path.ChangeExtension(NomeEstratto, "EMP"))
             SalvaModificheEstrattoSiNo = 0
         End If
     End Sub
@@ -1144,7 +1145,9 @@ Module Module1
                     System.IO.Directory.Delete("c:\docs", True)
 
                 Case ".PNG"
-                    Clipboard.SetImage(System.Drawing.Image.FromFile(System.IO.Path.GetFullPath(Vector(i))))
+                    Using Copia As Image = System.Drawing.Image.FromFile(System.IO.Path.GetFullPath(Vector(i)))
+                        Clipboard.SetImage(Copia)
+                    End Using
                     If Dir(System.IO.Path.ChangeExtension(Vector(i), "EMP")) <> "" Then
                         FileCopy(System.IO.Path.ChangeExtension(Vector(i), "EMP"), CartellaLavoro & "\" & System.IO.Path.GetFileNameWithoutExtension(Vector(i)) & ".EMP")
                         FileCopy(System.IO.Path.ChangeExtension(Vector(i), "PNG"), CartellaLavoro & "\" & System.IO.Path.GetFileNameWithoutExtension(Vector(i)) & ".PNG")
@@ -1240,7 +1243,8 @@ Module Module1
                 PNG(RasterTot).YPNG = Val(r(2))
                 PNG(RasterTot).XPNG = Val(r(3))
                 ' Image.FromFile keeps the file open while the image is alive, so these files
-                ' cannot be deleted or replaced meanwhile.
+                ' cannot be deleted or replaced meanwhile; the image the slot held is released.
+                If PNG(RasterTot).PNGImmagine IsNot Nothing Then PNG(RasterTot).PNGImmagine.Dispose()
                 PNG(RasterTot).PNGImmagine = Image.FromFile(Cartella)
                 PNG(RasterTot).ScalaPNG = Val(r(4))
 
@@ -1250,6 +1254,7 @@ Module Module1
 
                 TempCartella = System.IO.Path.GetDirectoryName(Cartella) & "\" & System.IO.Path.GetFileNameWithoutExtension(Cartella) & "_SC.PNG"
                 If Dir(TempCartella) <> "" Then
+                    If PNG(RasterTot).PNGImmagineSC IsNot Nothing Then PNG(RasterTot).PNGImmagineSC.Dispose()
                     PNG(RasterTot).PNGImmagineSC = Image.FromFile(TempCartella)
                 End If
                 RasterTot = RasterTot + 1
@@ -1274,8 +1279,11 @@ Module Module1
 
             ' The JPG passes through the clipboard, so whatever the user had copied is lost, and
             ' the clipboard is cleared afterwards.
-            Clipboard.SetImage(System.Drawing.Image.FromFile(Cartella))
+            Using Copia As Image = System.Drawing.Image.FromFile(Cartella)
+                Clipboard.SetImage(Copia)
+            End Using
 
+            If PNG(RasterTot).PNGImmagine IsNot Nothing Then PNG(RasterTot).PNGImmagine.Dispose()
             PNG(RasterTot).PNGImmagine = System.Drawing.Image.FromFile(Cartella)
             PNG(RasterTot).Base = PNG(RasterTot).PNGImmagine.Width
             PNG(RasterTot).Altezza = PNG(RasterTot).PNGImmagine.Height
@@ -1477,6 +1485,7 @@ Module Module1
                     Dim bitmap1 As Bitmap = New Bitmap(FileRemoto)
                     Dim bigbound As New Rectangle(0, 0, bitmap1.Width, bitmap1.Height)
                     Dim b As Bitmap = bitmap1.Clone(bigbound, System.Drawing.Imaging.PixelFormat.Format1bppIndexed)
+                    bitmap1.Dispose()
                     DecoMappa.Immagine = b
                     CaricaCartiglio()
 
@@ -1496,6 +1505,7 @@ Module Module1
                     Dim bb As Bitmap = New Bitmap(img)
                     Dim bigbound2 As New Rectangle(0, 0, DecoMappa.XXX, DecoMappa.YYY)
                     Dim b2 As Bitmap = bb.Clone(bigbound2, System.Drawing.Imaging.PixelFormat.Format1bppIndexed)
+                    bb.Dispose()
                     b = b2
 
 

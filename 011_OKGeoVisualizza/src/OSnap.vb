@@ -6,7 +6,8 @@ Module OSnap
     ''' </summary>
     Public Sub OsnapPunto()
         Dim Dminimo As Double, d As Double, i As Integer
-        Dminimo = Math.Sqrt((PuntoX(i) - IncrocioXX) ^ 2 + (PuntoY(i) - IncrocioYY) ^ 2)
+        ' Any point is nearer than the seed, so the nearest one, the first of the list too, is taken.
+        Dminimo = Double.MaxValue
         For i = 0 To PuntoNumero - 1
             d = Math.Sqrt((PuntoX(i) - IncrocioXX) ^ 2 + (PuntoY(i) - IncrocioYY) ^ 2)
             If d < Dminimo Then

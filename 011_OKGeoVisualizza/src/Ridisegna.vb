@@ -477,8 +477,8 @@ Module Ridisegna
             End If
 
             ' Names containing "+" are shown whole. Otherwise, with MostraNomeProposta = 0, only
-            ' the second "-" field is shown, so "12-34" shows "34". These labels are not culled
-            ' against the canvas.
+            ' the second "-" field is shown, so "12-34" shows "34" (a name without "-" whole).
+            ' These labels are not culled against the canvas.
             If PropostaSiNo = 1 Then
                 For Contatore = 0 To NumeroParticelleP - 1
                     PX = Convert.ToSingle(((XParticellaP(Contatore) - CentroX) * Scala))
@@ -488,7 +488,7 @@ Module Ridisegna
                     Else
                         If MostraNomeProposta = 0 Then
                             PartiParticella = Split(NParticellaP(Contatore), "-")
-                            g.DrawString(PartiParticella(1), drawFont1, drawBrush, PX, PY)
+                            g.DrawString(PartiParticella(Math.Min(1, UBound(PartiParticella))), drawFont1, drawBrush, PX, PY)
                         Else
                             g.DrawString(NParticellaP(Contatore), drawFont1, drawBrush, PX, PY)
                         End If
@@ -597,11 +597,15 @@ Module Ridisegna
             If g IsNot Nothing Then
                 CType(g, IDisposable).Dispose()
             End If
+            drawFontballo.Dispose() : drawFontballo2.Dispose() : PennaPNG.Dispose()
         End Try
 
         ' The new bitmap is only shown once every layer has been drawn, and Refresh repaints the
         ' form with it straight away.
+        ' The bitmap shown so far is released once the new one replaces it.
+        Dim Precedente As Image = Form1.PictureBox1.Image
         Form1.PictureBox1.Image = Image1
+        If Precedente IsNot Nothing AndAlso Precedente IsNot Image1 Then Precedente.Dispose()
         Form1.Text = NomeDelFile
         Form1.Refresh()
 

@@ -81,6 +81,11 @@ Public Class Parte011
         ' The designer's rows (File ... Copia, Zoom ... Interrompi, the zoom buttons) and the right strip upright.
         Assert.Equal({0, 24, 48, 73}, {F.MenuStrip1.Top, F.MenuStrip2.Top, F.ToolStrip1.Top, F.ToolStripContainer1.TopToolStripPanel.Height})
         Assert.True(F.ToolStrip5.Height > F.ToolStrip5.Width)
+        ' A proposal whose name field is padded ("| 1|") still draws, with names shortened.
+        File.WriteAllText(Dato("q.EMP"), Replace(File.ReadAllText(Dato("t.EMP")), "|R|12|1|A|", "|R|12| 1|A|"))
+        G.PropostaSiNo = 1 : G.MostraNomeProposta = 0
+        F.ApriFile(Dato("q.EMP"))
+        Assert.Equal(Dato("q.EMP"), F.Text)
     End Sub
 
     <Fact>
@@ -109,12 +114,25 @@ Public Class Parte011
         Dim F = Visualizza(False)
         Using Immagine As New Drawing.Bitmap(40, 20, Drawing.Imaging.PixelFormat.Format24bppRgb)
             Immagine.Save(Dato("i.JPG"), Drawing.Imaging.ImageFormat.Jpeg)
+            Immagine.Save(Dato("n.PNG"), Drawing.Imaging.ImageFormat.Png)
         End Using
         F.ApriFile(Dato("i.JPG"))
         Assert.True(File.Exists(Path.Combine(G.CartellaLavoro, "EX_JPG.PNG")))
         Assert.Equal(1, ArchivioEntita.RasterTot)
         Assert.Equal(40, G.PNG(0).Base)
         Assert.Equal(1, G.PNG(0).ScalaPNG)
+        ' Two extract points, the first save cancelled: the saved extract holds each once.
+        F.DisegnaPuntoToolStripMenuItem.PerformClick()
+        Clic(F, 10, -5)
+        FileScelti.Enqueue(Dato("i.EMP"))
+        Clic(F, 20, -5)
+        Assert.Single(Text.RegularExpressions.Regex.Matches(File.ReadAllText(Dato("i.EMP")), "\|-5.000\|10.000\|"))
+        ' A map without EMP opened after an extract: its edits do not take that extract in.
+        F.ApriFile(Dato("t.EMP"))
+        F.ApriFile(Dato("n.PNG"))
+        F.DisegnaPuntoToolStripMenuItem.PerformClick()
+        Clic(F, 10, -5)
+        Assert.DoesNotContain("PF01", File.ReadAllText(Dato("n.EMP")))
     End Sub
 
     <Fact>
@@ -216,9 +234,12 @@ Public Class Parte011
         Assert.StartsWith("12" & vbTab & vbTab & "10000" & vbCrLf, Temp("INFO.TXT"))
         F.AreeToolStripMenuItem1.PerformClick()
         Assert.StartsWith("6" & vbTab & "PARTICELLA" & vbTab & "F" & vbTab & "1" & vbTab & "A" & vbTab & "M=12      " & vbTab & "SG=10000  " & vbTab & "0" & vbTab & "M", Temp("INFO.TXT"))
+        File.WriteAllText(Dato("t.EMP"), Replace(File.ReadAllText(Dato("t.EMP")), "6|SCHEMA", "6|DISTANZA|PF011|3|50.00|0|0|" & vbCrLf & "6|SCHEMA"))
+        F.ApriFile(Dato("t.EMP"))
         F.MisurateDaUnPFToolStripMenuItem.PerformClick()
         Clic(F, 1500250, 5000150)
         Assert.Contains("Media = 100.020 2", Temp("INFO.TXT"))
+        Assert.DoesNotContain("PF011", Temp("INFO.TXT"))
         F.ElencoPuntiToolStripMenuItem.PerformClick()
         Assert.Contains("PF01" & vbTab & "5000150" & vbTab & "1500250", Temp("INFO_ElencoPunti.TXT"))
         F.PuntiViciniToolStripMenuItem.PerformClick()
@@ -311,6 +332,12 @@ Public Class Parte011
         F.SalvaModificheToolStripMenuItem.PerformClick()
         Assert.DoesNotContain("|1500160.000|", File.ReadAllText(Dato("t.EMP")))
         Assert.Contains(Punti(), Function(P) P.X1 = 1500150 And P.Codice = "ESTRATTO_%%")
+        ' Opened by its PNG, the extract's changes confirmed at closing go to the EMP beside it.
+        F.ApriFile(Dato("t.PNG"))
+        F.DisegnaPuntoToolStripMenuItem.PerformClick()
+        RispostaMessaggio = DialogResult.Yes
+        F.Close()
+        Assert.Equal(File.ReadAllBytes(Path.Combine(Radice(), "tests", "OK_Geo.Tests", "dati", "011", "t.PNG")), File.ReadAllBytes(Dato("t.PNG")))
     End Sub
 
     <Fact>
@@ -410,6 +437,12 @@ Public Class Parte011
         Clic(F, 1500142, 5000140)
         Clic(F, 1500160, 5000160)
         Assert.Contains(Punti(), Function(P) P.Nome = "102" And P.X1 = 1500160)
+        ' Point 1 moved away, a free point goes where it was.
+        Clic(F, 1500100, 5000100)
+        Clic(F, 1500110, 5000110)
+        F.LiberoToolStripMenuItem.PerformClick()
+        Clic(F, 1500100, 5000100)
+        Assert.Contains(Punti(), Function(P) P.X1 = 1500100 And P.Y1 = 5000100)
         F.SingoloToolStripMenuItem.PerformClick()
         Clic(F, 1500141, 5000140)
         Assert.Equal("KILL", Punti().First(Function(P) P.Nome = "200").Codice)
@@ -453,6 +486,7 @@ Public Class Parte011
         G.RasterSelezionato = 0
         F.ComandoTAG = "COLORAPIXEL" : F.EseguiComandoTAG()
         Clic(F, 1500050.5, 5000249.5)
+        Clic(F, 1500300.2, 5000249.5)
         Assert.Equal(Drawing.Color.Black.ToArgb(), G.PNG(0).PNGImmagine.GetPixel(50, 50).ToArgb())
         G.RasterSelezionato = 0
         F.ComandoTAG = "ELIMINAPIXEL" : F.EseguiComandoTAG()
@@ -462,6 +496,7 @@ Public Class Parte011
         G.RasterSelezionato = 0
         F.ComandoTAG = "MOSTRACOLOREPIXEL" : F.EseguiComandoTAG()
         Clic(F, 1500050.5, 5000249.5)
+        Clic(F, 1500050.5, 5000349.5)
         Assert.Equal({"Color [A=255, R=0, G=0, B=0]"}, Messaggi)
         G.RasterSelezionato = 0
         F.ComandoTAG = "SELEZIONAPIXEL" : F.EseguiComandoTAG()
