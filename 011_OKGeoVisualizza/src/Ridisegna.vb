@@ -602,10 +602,7 @@ Module Ridisegna
 
         ' The new bitmap is only shown once every layer has been drawn, and Refresh repaints the
         ' form with it straight away.
-        ' The bitmap shown so far is released once the new one replaces it.
-        Dim Precedente As Image = Form1.PictureBox1.Image
         Form1.PictureBox1.Image = Image1
-        If Precedente IsNot Nothing AndAlso Precedente IsNot Image1 Then Precedente.Dispose()
         Form1.Text = NomeDelFile
         Form1.Refresh()
 
