@@ -157,9 +157,6 @@ Partial Public Class Form9
         ' line and the line before the final empty element; a text without a final CRLF gets one.
         ListBox1.SelectedIndex = ListBox1.FindString(fpoint & ".")
         Nomefile = fpoint & ".EMP"
-        oldspl = Split(Nomefile, ".")
-        oldspl(UBound(oldspl)) = "EMP"
-        Nomefile = Join(oldspl, ".")
 
 
         Testo = My.Computer.FileSystem.ReadAllText(Label1.Text + "\" + Nomefile)

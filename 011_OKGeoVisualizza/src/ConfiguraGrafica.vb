@@ -124,14 +124,10 @@ Module ConfiguraGrafica
 
                 Elemento = Replace(Elemento, ".EMP", ".PNG", , , CompareMethod.Text)
                 FileCopy(FileRaster, Elemento)
-                TempNuoviPunti = ""
-                TempNuoviContorni = ""
-                NumeroAnteprimaContorno = 0
-            Else
-                TempNuoviPunti = ""
-                TempNuoviContorni = ""
-                NumeroAnteprimaContorno = 0
             End If
+            TempNuoviPunti = ""
+            TempNuoviContorni = ""
+            NumeroAnteprimaContorno = 0
 
         Else
             My.Computer.FileSystem.WriteAllText(Elemento, LibrettoSplit.Estratto, False, System.Text.Encoding.ASCII)
