@@ -49,7 +49,7 @@ namespace OK_DocfaBackup
             TextBox1.Text = Conversions.ToString(ListBox1.Items[ListBox1.SelectedIndex]);
             Button2.Enabled = true;
             Button5.Enabled = true;
-            NewLateBinding.LateCall(WebBrowser1, null, "Navigate", new object[] { Operators.ConcatenateObject(Label2.Text + @"\", ListBox1.Items[ListBox1.SelectedIndex]) }, null, null, null, true);
+            WebBrowser1.Navigate(Label2.Text + @"\" + ListBox1.Items[ListBox1.SelectedIndex]);
         }
 
         private void Button5_Click(object sender, EventArgs e)
@@ -85,8 +85,8 @@ namespace OK_DocfaBackup
             string sCartella = FolderBrowserDialog1.SelectedPath;
             if (Operators.CompareString(sCartella, "", false) != 0)
             {
-                object TDirectory = Strings.Split(sCartella, System.IO.Path.DirectorySeparatorChar.ToString());
-                OK_DocfaBackup.My.MyProject.Computer.FileSystem.CopyDirectory(sCartella, Conversions.ToString(Operators.ConcatenateObject(OK_Geo.CartellaOK_Geo + @"\risorse\DocfaBackup\", NewLateBinding.LateIndexGet(TDirectory, new object[] { Information.UBound((Array)TDirectory, 1) }, null))), Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing);
+                string[] TDirectory = Strings.Split(sCartella, System.IO.Path.DirectorySeparatorChar.ToString());
+                OK_DocfaBackup.My.MyProject.Computer.FileSystem.CopyDirectory(sCartella, OK_Geo.CartellaOK_Geo + @"\risorse\DocfaBackup\" + TDirectory[Information.UBound(TDirectory)], Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing);
                 AggiornaCartelle();
                 Interaction.MsgBox("Fatto!", MsgBoxStyle.OkOnly);
             }
@@ -160,9 +160,9 @@ namespace OK_DocfaBackup
             OpenFileDialog1.RestoreDirectory = false;
             if (OpenFileDialog1.ShowDialog() == System.Windows.Forms.DialogResult.OK)
             {
-                object TDirectory = Strings.Split(OpenFileDialog1.FileName, System.IO.Path.DirectorySeparatorChar.ToString());
-                TDirectory = Strings.Split(Conversions.ToString(NewLateBinding.LateIndexGet(TDirectory, new object[] { Information.UBound((Array)TDirectory, 1) }, null)), ".");
-                sDirectory = Conversions.ToString(NewLateBinding.LateIndexGet(TDirectory, new object[] { 0 }, null));
+                string[] TDirectory = Strings.Split(OpenFileDialog1.FileName, System.IO.Path.DirectorySeparatorChar.ToString());
+                TDirectory = Strings.Split(TDirectory[Information.UBound(TDirectory)], ".");
+                sDirectory = TDirectory[0];
                 if (System.IO.Directory.Exists(OK_Geo.CartellaOK_Geo + @"\risorse\DocfaBackup\" + sDirectory))
 
                     if (Interaction.MsgBox("Backup esistente : " + sDirectory + " Sovrascrivere???", MsgBoxStyle.YesNo) == MsgBoxResult.Yes)
@@ -414,9 +414,9 @@ namespace OK_DocfaBackup
             OpenFileDialog1.RestoreDirectory = false;
             if (OpenFileDialog1.ShowDialog() == System.Windows.Forms.DialogResult.OK)
             {
-                object TDirectory = Strings.Split(OpenFileDialog1.FileName, @"\");
-                TDirectory = Strings.Split(Conversions.ToString(NewLateBinding.LateIndexGet(TDirectory, new object[] { Information.UBound((Array)TDirectory, 1) }, null)), ".");
-                sDirectory = Conversions.ToString(NewLateBinding.LateIndexGet(TDirectory, new object[] { 0 }, null));
+                string[] TDirectory = Strings.Split(OpenFileDialog1.FileName, @"\");
+                TDirectory = Strings.Split(TDirectory[Information.UBound(TDirectory)], ".");
+                sDirectory = TDirectory[0];
                 if (System.IO.Directory.Exists(OK_Geo.CartellaOK_Geo + @"\risorse\DocfaBackup\" + sDirectory))
 
                     if (Interaction.MsgBox("Backup esistente : " + sDirectory + " Sovrascrivere???", MsgBoxStyle.YesNo) == MsgBoxResult.Yes)
@@ -446,8 +446,8 @@ namespace OK_DocfaBackup
             string sCartella = FolderBrowserDialog1.SelectedPath;
             if (Operators.CompareString(sCartella, "", false) != 0)
             {
-                object TDirectory = Strings.Split(sCartella, @"\");
-                OK_DocfaBackup.My.MyProject.Computer.FileSystem.CopyDirectory(sCartella, Conversions.ToString(Operators.ConcatenateObject(OK_Geo.CartellaOK_Geo + @"\risorse\DocfaBackup\", NewLateBinding.LateIndexGet(TDirectory, new object[] { Information.UBound((Array)TDirectory, 1) }, null))), Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing);
+                string[] TDirectory = Strings.Split(sCartella, @"\");
+                OK_DocfaBackup.My.MyProject.Computer.FileSystem.CopyDirectory(sCartella, OK_Geo.CartellaOK_Geo + @"\risorse\DocfaBackup\" + TDirectory[Information.UBound(TDirectory)], Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing);
                 AggiornaCartelle();
                 Interaction.MsgBox("Fatto!", MsgBoxStyle.OkOnly);
             }
