@@ -193,7 +193,6 @@ namespace OK_DocfaBackup
             {
                 string sDirectory;
                 sDirectory = OK_Geo.CartellaOK_Geo + @"\risorse\DocfaBackup\" + TextBox1.Text;
-                var Process1 = new Process();
                 Process.Start("xdg-open", "\"" + sDirectory + "\"");
                 AggiornaCartelle();
             }
@@ -210,8 +209,7 @@ namespace OK_DocfaBackup
             Module1.CartellaDocfa = "C:\\Docfa4";
             if (Operators.CompareString(FileSystem.Dir(OK_Geo.CartellaOK_Geo + @"\OK_GeoPlan.TXT", FileAttribute.Normal), "", false) != 0)
             {
-                var tt = OK_DocfaBackup.My.MyProject.Computer.FileSystem.ReadAllText(OK_Geo.CartellaOK_Geo + @"\OK_GeoPlan.TXT");
-                Module1.CartellaDocfa = tt;
+                Module1.CartellaDocfa = OK_DocfaBackup.My.MyProject.Computer.FileSystem.ReadAllText(OK_Geo.CartellaOK_Geo + @"\OK_GeoPlan.TXT");
             }
             // CARTELLA DOCFA
             if (Operators.CompareString(FileSystem.Dir(Module1.CartellaDocfa + @"\NCUSTO.DAT", FileAttribute.Normal), "", false) == 0)
