@@ -13,7 +13,6 @@ Public Class Form1
         Dim ProsigleItem As String
         Dim Prosigle As Object
         Dim ProsigleRecord As Object
-        Dim ProsigleFinale As String
         ProsigleAttuale = My.Computer.FileSystem.ReadAllText(CartellaDocfa & "\comuni.dat")
         Prosigle = Split(ProsigleAttuale, "@F", , vbBinaryCompare)
         Pregeo.Prosigle = ""
@@ -140,14 +139,11 @@ salta:
         If Dir(CartellaOK_Geo & "\TempDocfa", vbDirectory) = "" Then MkDir(CartellaOK_Geo & "\TempDocfa")
         VerificaConnessione()
         Dim Percorso, FileLocale, NomeProvincia As String
-        Dim numero As Integer
-        Dim p As Process
         If ListBox2.SelectedIndex < 0 Then
             MsgBox("Selezionare una Provincia!")
             Exit Sub
         End If
         NomeProvincia = Mid(ListBox2.Items(ListBox2.SelectedIndex), 1, 2)
-        numero = ListBox2.SelectedIndex + 1
         Percorso = "https://wwwt.agenziaentrate.gov.it/servizi/ArchiviSW/ricerca.php?sw=docfa4004&prov=ark_" & LCase(NomeProvincia) & ".exe"
         ChDir(CartellaOK_Geo & "\TempDocfa")
         FileLocale = CartellaOK_Geo & "\TempDocfa\ark_" & LCase(NomeProvincia) & ".exe"
