@@ -138,15 +138,15 @@ salta:
     Public Sub ScaricaProvince()
         If Dir(CartellaOK_Geo & "\TempDocfa", vbDirectory) = "" Then MkDir(CartellaOK_Geo & "\TempDocfa")
         VerificaConnessione()
-        Dim Percorso, FileLocale, NomeProvincia As String
+        Dim Percorso, FileLocale, SiglaProvincia As String
         If ListBox2.SelectedIndex < 0 Then
             MsgBox("Selezionare una Provincia!")
             Exit Sub
         End If
-        NomeProvincia = Mid(ListBox2.Items(ListBox2.SelectedIndex), 1, 2)
-        Percorso = "https://wwwt.agenziaentrate.gov.it/servizi/ArchiviSW/ricerca.php?sw=docfa4004&prov=ark_" & LCase(NomeProvincia) & ".exe"
+        SiglaProvincia = Mid(ListBox2.Items(ListBox2.SelectedIndex), 1, 2)
+        Percorso = "https://wwwt.agenziaentrate.gov.it/servizi/ArchiviSW/ricerca.php?sw=docfa4004&prov=ark_" & LCase(SiglaProvincia) & ".exe"
         ChDir(CartellaOK_Geo & "\TempDocfa")
-        FileLocale = CartellaOK_Geo & "\TempDocfa\ark_" & LCase(NomeProvincia) & ".exe"
+        FileLocale = CartellaOK_Geo & "\TempDocfa\ark_" & LCase(SiglaProvincia) & ".exe"
         OK_Geo.FileRemoto = Percorso
         OK_Geo.FileLocale = FileLocale
         OK_Geo.DownLoadDiretto()
@@ -157,7 +157,7 @@ salta:
         If Dir(FileLocale) = "" Then OK_Geo.DownLoadDiretto()
         If Dir(FileLocale) = "" Then OK_Geo.DownLoadDiretto()
         If Dir(FileLocale) <> "" Then
-            Percorso = OK_Geo.CartellaOK_Geo & "\TempDocfa\ark_" & LCase(NomeProvincia) & ".exe"
+            Percorso = OK_Geo.CartellaOK_Geo & "\TempDocfa\ark_" & LCase(SiglaProvincia) & ".exe"
             Dim myProcess As Process = Process.Start(Percorso)
             myProcess.WaitForExit()
         Else
@@ -166,11 +166,11 @@ salta:
         End If
         CaricaProvinceEsistenti()
         Clipboard.Clear()
-        Percorso = OK_Geo.CartellaOK_Geo & "\TempDocfa\" & UCase(NomeProvincia) & "\" & UCase(NomeProvincia) & "-TAR.DAT"
+        Percorso = OK_Geo.CartellaOK_Geo & "\TempDocfa\" & UCase(SiglaProvincia) & "\" & UCase(SiglaProvincia) & "-TAR.DAT"
         Clipboard.SetText(Percorso)
         If CheckBox1.Checked Then
             If Dir(Application.StartupPath & "\aggiornadocfa.exe") <> "" Then
-                Process.Start(Application.StartupPath & "\aggiornadocfa.exe", UCase(NomeProvincia) & "|" & CartellaDocfa & "\PGM" & "|" & OK_Geo.CartellaOK_Geo & "\TempDocfa")
+                Process.Start(Application.StartupPath & "\aggiornadocfa.exe", UCase(SiglaProvincia) & "|" & CartellaDocfa & "\PGM" & "|" & OK_Geo.CartellaOK_Geo & "\TempDocfa")
             Else
                 MsgBox("copiato " & Percorso)
 
