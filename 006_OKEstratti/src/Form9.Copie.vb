@@ -69,34 +69,34 @@ Partial Public Class Form9
 
 
         ' Reorders the field as DDMMYYYY to YYYYMMDD, so copies sort by date in the file name.
-        Dim NomeFileEstratto = Mid(TestoFP(1), 5, 4) + Mid(TestoFP(1), 3, 2) + Mid(TestoFP(1), 1, 2)
+        Dim Data = Mid(TestoFP(1), 5, 4) + Mid(TestoFP(1), 3, 2) + Mid(TestoFP(1), 1, 2)
 
         ' Appending "0" and taking 5 characters pads a 4-character field to 5 and cuts a longer
         ' one, so "1234" becomes "12340" and "123456" becomes "12345".
-        Dim fpoint As String = TestoFP(6) & "_" &
+        Dim NomeCopia As String = TestoFP(6) & "_" &
                 Mid(TestoFP(3) & "0", 1, 5) & "_" &
-                TestoFP(4) & "_" & NomeFileEstratto & "_" &
+                TestoFP(4) & "_" & Data & "_" &
                 Mid(NumFP(0), 3)
 
         ' Dir returns an empty string when no file matches, so an existing extract is never
         ' overwritten.
-        If Dir(Label1.Text + "\" + fpoint + ".EMP") <> "" Then
-            MsgBox("L'Estratto " + fpoint + vbCrLf + "è esistente!" + vbCrLf + "Impossibile continuare!")
+        If Dir(Label1.Text + "\" + NomeCopia + ".EMP") <> "" Then
+            MsgBox("L'Estratto " + NomeCopia + vbCrLf + "è esistente!" + vbCrLf + "Impossibile continuare!")
             Exit Sub
         End If
         ' ASCII encoding turns any non-ASCII character into "?".
-        My.Computer.FileSystem.WriteAllText(Label1.Text + "\" + fpoint + ".EMP", Testo, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(Label1.Text + "\" + NomeCopia + ".EMP", Testo, False, System.Text.Encoding.ASCII)
 
         ' Uppercasing lets Replace find ".EMP" whatever the case. The PNG is copied only after the
         ' EMP is written, so a missing image leaves a new EMP with no picture.
         Nomefile = UCase(Nomefile)
         Nomefile = Replace(Nomefile, ".EMP", ".PNG")
-        FileCopy(Label1.Text + "\" + Nomefile, Label1.Text + "\" + fpoint + ".PNG")
+        FileCopy(Label1.Text + "\" + Nomefile, Label1.Text + "\" + NomeCopia + ".PNG")
         AggiornaListon()
 
 
         ' The new copy is selected by its name.
-        ListBox1.SelectedIndex = ListBox1.FindString(fpoint & ".")
+        ListBox1.SelectedIndex = ListBox1.FindString(NomeCopia & ".")
 
     End Sub
 
@@ -134,29 +134,29 @@ Partial Public Class Form9
         LinPreDoppioFP = Split(TestoFP(2), "/")
 
 
-        Dim NomeFileEstratto = Mid(TestoFP(1), 5, 4) + Mid(TestoFP(1), 3, 2) + Mid(TestoFP(1), 1, 2)
+        Dim Data = Mid(TestoFP(1), 5, 4) + Mid(TestoFP(1), 3, 2) + Mid(TestoFP(1), 1, 2)
 
-        Dim fpoint As String = TestoFP(6) & "_" &
+        Dim NomeCopia As String = TestoFP(6) & "_" &
                 Mid(TestoFP(3) & "0", 1, 5) & "_" &
-                TestoFP(4) & "_" & NomeFileEstratto & "_" &
+                TestoFP(4) & "_" & Data & "_" &
                 Mid(NumFP(0), 3)
 
-        If Dir(Label1.Text + "\" + fpoint + ".EMP") <> "" Then
-            MsgBox("L'Estratto " + fpoint + vbCrLf + "è esistente!" + vbCrLf + "Impossibile continuare!")
+        If Dir(Label1.Text + "\" + NomeCopia + ".EMP") <> "" Then
+            MsgBox("L'Estratto " + NomeCopia + vbCrLf + "è esistente!" + vbCrLf + "Impossibile continuare!")
             Exit Sub
         End If
-        My.Computer.FileSystem.WriteAllText(Label1.Text + "\" + fpoint + ".EMP", Testo, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(Label1.Text + "\" + NomeCopia + ".EMP", Testo, False, System.Text.Encoding.ASCII)
 
         Nomefile = UCase(Nomefile)
         Nomefile = Replace(Nomefile, ".EMP", ".PNG")
-        FileCopy(Label1.Text + "\" + Nomefile, Label1.Text + "\" + fpoint + ".PNG")
+        FileCopy(Label1.Text + "\" + Nomefile, Label1.Text + "\" + NomeCopia + ".PNG")
         AggiornaListon()
 
 
         ' Selects the copy just created where it is listed, then rewrites it with only its first
         ' line and the line before the final empty element; a text without a final CRLF gets one.
-        ListBox1.SelectedIndex = ListBox1.FindString(fpoint & ".")
-        Nomefile = fpoint & ".EMP"
+        ListBox1.SelectedIndex = ListBox1.FindString(NomeCopia & ".")
+        Nomefile = NomeCopia & ".EMP"
 
 
         Testo = My.Computer.FileSystem.ReadAllText(Label1.Text + "\" + Nomefile)

@@ -14,7 +14,7 @@ Partial Public Class Form9
         Dim FileEstratto As String
         Dim Aux, NomeOrig As String
         Dim Buff
-        Dim Lungh
+        Dim Estensione
 
         OpenDialog.Filter = "EMP-ZIP files (*.EMP;*.ZIP)|*.EMP;*.ZIP"
         OpenDialog.RestoreDirectory = False
@@ -27,9 +27,9 @@ Partial Public Class Form9
 
             ' The extension is the text after the last dot.
             Buff = Split(FileEstratto, ".")
-            Lungh = UCase(Buff(UBound(Buff)))
+            Estensione = UCase(Buff(UBound(Buff)))
 
-            Select Case Lungh
+            Select Case Estensione
                 Case "EMP"
                     'se c'è EXT
                     If (UCase(Replace(FileEstratto, "\", "/")) = UCase(Replace(Aux, "\", "/"))) Then

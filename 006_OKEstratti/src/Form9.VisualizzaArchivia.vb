@@ -10,7 +10,7 @@ Partial Public Class Form9
         Dim Riga As String
         Dim UltimaRiga As String
         Dim Campo As Object
-        Dim Scala As String
+        Dim Foglio As String
         Dim Anno As String
         Dim FileLocale As String
         Dim elencoestratti As Object
@@ -116,13 +116,13 @@ Partial Public Class Form9
                 Label5.Text = Label5.Text & "-" & Campo(2)
             End If
 
-            ' From here Elenco holds the fields of the first record, not the lines; field 3 is
-            ' used both as quality and, by its first four characters, as the municipality key.
+            ' From here Elenco holds the fields of the first record, not the lines: field 3 is the
+            ' comune code (its first four characters the municipality key), field 4 the foglio.
             Elenco = Split(Riga, "|")
 
-            Dim Ql As String
-            Ql = Elenco(3)
-            Scala = Elenco(4)
+            Dim Comune As String
+            Comune = Elenco(3)
+            Foglio = Elenco(4)
 
             'recupera info comune
             Riga = Elenco(3)
@@ -162,13 +162,13 @@ Partial Public Class Form9
 
                 End If
 
-                Label4.Text = Elenco(i) & "   " & Trim(Label4.Text) & "   " & Ql & "   " & Scala
+                Label4.Text = Elenco(i) & "   " & Trim(Label4.Text) & "   " & Comune & "   " & Foglio
 
                 ' Assigning by index replaces items, so ListBox6 must already hold at least four
                 ' items.
                 ListBox6.Items(0) = Mid(Label4.Text, 1, 2)
-                ListBox6.Items(1) = Ql
-                ListBox6.Items(2) = Scala
+                ListBox6.Items(1) = Comune
+                ListBox6.Items(2) = Foglio
                 ListBox6.Items(3) = "Qualità"
 
             Next i
@@ -234,10 +234,10 @@ Partial Public Class Form9
 
             Elenco = Split(Riga, "|")
 
-            Dim Ql As String
+            Dim Comune As String
 
-            Ql = Elenco(3)
-            Scala = Elenco(4)
+            Comune = Elenco(3)
+            Foglio = Elenco(4)
 
             'recupera info comune
             Riga = Elenco(3)
@@ -270,7 +270,7 @@ Partial Public Class Form9
                 If InStr(Elenco(i), Label2.Text & ",") <> 0 Then
 
                     'PRENDE PROSIGLA DAL CODICE COMUNE
-                    Label4.Text = Elenco(i) & "    " & Trim(Label4.Text) & "   " & Ql & "   " & Scala
+                    Label4.Text = Elenco(i) & "    " & Trim(Label4.Text) & "   " & Comune & "   " & Foglio
 
                 End If
 
@@ -297,7 +297,7 @@ Partial Public Class Form9
 
         Dim TESTO As String
 
-        Dim Orario As Object
+        Dim Parti As Object
 
         Dim p As New Process()
 
@@ -307,11 +307,11 @@ Partial Public Class Form9
 
         TESTO = Label1.Text & "\" & ListBox1.Items(ListBox1.SelectedIndex)
 
-        Orario = Split(TESTO, ".")
+        Parti = Split(TESTO, ".")
 
         ' The extension is compared upper-cased; PNG files go to xdg-open (the shell's Print verb),
         ' everything else opens in Notepad.
-        Select Case UCase(Orario(UBound(Orario)))
+        Select Case UCase(Parti(UBound(Parti)))
             Case "PNG"
 
                 p.StartInfo.Verb = "Print"
@@ -359,14 +359,14 @@ Partial Public Class Form9
         End If
 
         Dim Vecchionome As String = ListBox1.Items(ListBox1.SelectedIndex)
-        Dim frmTitolo As String = "Nuovo Nome Estratto"
-        Dim NomeAppLanciata As String = "Rinomina EStratto"
+        Dim Msg As String = "Nuovo Nome Estratto"
+        Dim Titolo As String = "Rinomina EStratto"
         Dim newName As String
 
         ' The base name is everything before the last dot.
         Dim Campi = {IO.Path.GetFileNameWithoutExtension(Vecchionome)}
 
-        newName = InputBox(frmTitolo, NomeAppLanciata, Campi(0), -1, -1)
+        newName = InputBox(Msg, Titolo, Campi(0), -1, -1)
 
         If newName = "" Then Exit Sub
 
@@ -397,9 +397,9 @@ Partial Public Class Form9
         Dim Elenco As String
         Dim Campi
 
-        Dim CodComune As String = ""
+        Dim Foglio As String = ""
         Dim Anno As String = ""
-        Dim Ql As String = ""
+        Dim Provincia As String = ""
         Dim Scala As String = ""
 
         ' Archiving from inside the archive tree is refused, which keeps it from copying into
@@ -459,8 +459,8 @@ Partial Public Class Form9
 
             If Campi(0) = "0" Then
                 ' Ho un File Da Archiviare
-                Ql = Campi(6)
-                CodComune = Campi(4)   'COMUNE ARCHIVIAZIONE
+                Provincia = Campi(6)
+                Foglio = Campi(4)   'FOGLIO ARCHIVIAZIONE
 
                 ListaEstratti = Split(Campi(2), "/")
 
@@ -468,11 +468,11 @@ Partial Public Class Form9
                 ' so "12345678" becomes "56783412".
                 Anno = Mid(Campi(1), 5, 4) & Mid(Campi(1), 3, 2) & Mid(Campi(1), 1, 2) 'Anno
 
-                ' Archive name is Ql_first five chars of Campi(3) padded with
-                ' "0"_CodComune_reordered date_Campi(2) before "/" minus its first two chars.
-                ' Example: Ql "QQ", Campi(3) "1234", CodComune "XY", Campi(1) "12345678", Campi(2)
+                ' Archive name is Provincia_first five chars of Campi(3) padded with
+                ' "0"_Foglio_reordered date_Campi(2) before "/" minus its first two chars.
+                ' Example: Provincia "QQ", Campi(3) "1234", Foglio "XY", Campi(1) "12345678", Campi(2)
                 ' "ab567/9" give "QQ_12340_XY_56783412_567".
-                Codice3 = Ql & "_" & Mid(Campi(3) & "0", 1, 5) & "_" & CodComune & "_" & Anno & "_" & Mid(ListaEstratti(0), 3)
+                Codice3 = Provincia & "_" & Mid(Campi(3) & "0", 1, 5) & "_" & Foglio & "_" & Anno & "_" & Mid(ListaEstratti(0), 3)
 
                 'avanti controllo se anche PNG esiste( Ho l'estratto da Archiviare )
                 If Dir(Label1.Text & "\" & Riga & ".PNG", vbNormal) <> "" Then
@@ -480,7 +480,7 @@ Partial Public Class Form9
 
                     Dim Cartella As String
 
-                    ' The sub-folder is the first two characters of Codice3, which come from Ql.
+                    ' The sub-folder is the first two characters of Codice3, which come from Provincia.
                     Cartella = Mid(Codice3, 1, 2)
 
                     'crea struttura Cartella partiere degli Archivatori
