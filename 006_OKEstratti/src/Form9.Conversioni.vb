@@ -41,9 +41,7 @@ Partial Public Class Form9
                 NuovaStringa = NuovaStringa & ArraySplit(indice) & vbCrLf
             End If
         Next
-        Dim text As String = Nothing
-        text = "Rendere l'estratto Autoallestito ? : " & vbCrLf & vbCrLf & NuovaStringa
-        If MsgBox(text, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+        If MsgBox("Rendere l'estratto Autoallestito ? : " & vbCrLf & vbCrLf & NuovaStringa, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
             My.Computer.FileSystem.WriteAllText(FileRemoto, NuovaStringa, False, System.Text.Encoding.ASCII)
         End If
     End Sub
@@ -95,7 +93,6 @@ Partial Public Class Form9
             Dim ImmagineFile As Image = Image.FromFile(Replace(fila, "\", "/"))
             Clipboard.SetImage(ImmagineFile)
             Dim OriginalImage As Bitmap = New Bitmap(Replace(fila, "\", "/"))
-            Dim CloneRectangle As New Rectangle(0, 0, OriginalImage.Width, OriginalImage.Height)
             Dim ClonedDuplicate As Bitmap = Clone1bpp(OriginalImage)
             OriginalImage.Dispose()
             ' The copy is saved under the same name, which is how ToolStripButton28 copies it back

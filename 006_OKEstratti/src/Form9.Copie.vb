@@ -11,12 +11,10 @@ Partial Public Class Form9
 
             'listbox1 indice selezionato lista estratti
             Dim NomeFile As String = ListBox1.Items(ListBox1.SelectedIndex)
-            Dim SplitFile = Split(NomeFile, ".")
 
 
             ' Only the text after the last dot is replaced.
             NomeFile = Label1.Text + "\" & IO.Path.ChangeExtension(NomeFile, "EMP")
-            Dim CartellaSistema As String = Environment.GetFolderPath(Environment.SpecialFolder.System)
             Dim exp As Process = Process.Start("notepad", """" & NomeFile & """")
             ' Blocks this form until Notepad is closed.
             exp.WaitForExit()
@@ -40,12 +38,9 @@ Partial Public Class Form9
             Exit Sub
         End If
 
-        Dim LineaSelezionata As String 'l'indice della linea scelta
         Dim Nomefile As String
         Dim Testo As String
-        Dim LinPreDoppioFP
 
-        LineaSelezionata = ListBox1.SelectedIndex
         Nomefile = ListBox1.Items(ListBox1.SelectedIndex)
         ' Replaces only the last extension, so dots elsewhere in the name are kept.
         Dim oldspl = Split(Nomefile, ".")
@@ -65,7 +60,6 @@ Partial Public Class Form9
         linedo(0) = Join(TestoFP, "|")
 
         Testo = Join(linedo, vbCrLf)
-        LinPreDoppioFP = Split(TestoFP(2), "/")
 
 
         ' Reorders the field as DDMMYYYY to YYYYMMDD, so copies sort by date in the file name.
@@ -109,12 +103,9 @@ Partial Public Class Form9
         End If
 
 
-        Dim LineaSelezionata As String 'l'indice della linea scelta
         Dim Nomefile As String
         Dim Testo As String
-        Dim LinPreDoppioFP
 
-        LineaSelezionata = ListBox1.SelectedIndex
         Nomefile = ListBox1.Items(ListBox1.SelectedIndex)
         Dim oldspl = Split(Nomefile, ".")
         oldspl(UBound(oldspl)) = "EMP"
@@ -131,7 +122,6 @@ Partial Public Class Form9
         linedo(0) = Join(TestoFP, "|")
 
         Testo = Join(linedo, vbCrLf)
-        LinPreDoppioFP = Split(TestoFP(2), "/")
 
 
         Dim Data = Mid(TestoFP(1), 5, 4) + Mid(TestoFP(1), 3, 2) + Mid(TestoFP(1), 1, 2)

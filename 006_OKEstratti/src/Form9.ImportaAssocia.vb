@@ -222,11 +222,8 @@ Partial Public Class Form9
     Private Sub ListBox2_Click(sender As Object, e As EventArgs) Handles ListBox2.Click
         If ListBox2.Visible = False Then Exit Sub
         Dim Ss As String = ListBox1.Items(ListBox1.SelectedIndex)
-        Dim Buff As Object
-        Buff = Split(Ss, ".")
         ' Only the text after the last dot is replaced.
         Ss = Label1.Text & "\" & IO.Path.ChangeExtension(Ss, "EMP")
-        Dim Percorso As String = Environment.GetFolderPath(Environment.SpecialFolder.System)
 
         Dim objProc As Process = System.Diagnostics.Process.Start("notepad", """" & Ss & """")
         ' The dialog is blocked until Notepad closes.

@@ -63,7 +63,6 @@ Partial Public Class Form9
         ' Bitmap.FromFile keeps the PNG locked while the image lives. OK_SalvaIstantanea is
         ' started through AttivaModulo, not waited for.
         Clipboard.SetImage(Bitmap.FromFile(Replace(A, "\", "/")))
-        Dim proces As Process
         ModuloDaAttivare = "OK_SalvaIstantanea.EXE" : AttivaModulo()
 
     End Sub
@@ -117,13 +116,9 @@ Partial Public Class Form9
         Dim A As String
         Dim B
         Dim C As String
-        Dim DaTrovare As String
         Dim D
         Dim D2
-        Dim Dadata As String
-        Dim F As String
         Dim Sig As String
-        Dim G As String
 
         Select Case ListBox6.SelectedIndex
             Case 0, 1, 2
