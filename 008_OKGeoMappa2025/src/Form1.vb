@@ -122,14 +122,14 @@ Partial Public Class Form1
 
             ' ParseExact reads it day first (dd/MM/yy). Non-digit characters in those positions
             ' throw a FormatException, which nothing here catches.
-            Dim today5 As DateTime = DateTime.ParseExact(misurata, "dd/MM/yy", Nothing)
-            Dim today7 As DateTime = CDate(oggi)
+            Dim DataMisurate As DateTime = DateTime.ParseExact(misurata, "dd/MM/yy", Nothing)
+            Dim DataOggi As DateTime = CDate(oggi)
 
-            Dim myint As Long
-            myint = DateDiff(DateInterval.Day, today5, today7)
+            Dim Giorni As Long
+            Giorni = DateDiff(DateInterval.Day, DataMisurate, DataOggi)
 
             ' More than 31 whole days means 32 or more.
-            If myint > 31 Then
+            If Giorni > 31 Then
                 ' oggi is reused as the suppression flag. "0" means ask, and it stays "0" when the
                 ' file does not exist.
                 oggi = "0"
