@@ -21,9 +21,6 @@ Partial Public Class Form1
         '' rutine TEST di CONNESSIONE collegamento INTERNET
         VerificaConnessione()
 
-        Dim MYCOMMAND As String
-        MYCOMMAND = UCase(Command())
-
         ' Kill raises an error when the pattern matches no file, so Dir is checked first; the same
         ' guard protects the other wildcard Kill calls.
         If Dir(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\OK_pdftopng.*") <> "" Then
@@ -342,12 +339,10 @@ Partial Public Class Form1
 
     Private Sub Button28_Click(sender As Object, e As EventArgs) Handles Button28.Click
 
-        Dim temp As String
-        temp = "0"
         ' Resets the flag to "0" so TafScaduta asks again. WriteAllText throws
         ' DirectoryNotFoundException if risorse\cfg does not exist.
         My.Computer.FileSystem.WriteAllText(CartellaOK_Geo + "\risorse\cfg\NONCHIEDERMELOPIUAggiornaTaf.TXT",
-                                                temp, False, System.Text.Encoding.ASCII)
+                                                "0", False, System.Text.Encoding.ASCII)
 
         ModuloDaAttivare = "OK_TAFMIS"
 
@@ -531,21 +526,14 @@ Partial Public Class Form1
     End Sub
 
     Private Sub QuoteMedieComuniToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles QuoteMedieComuniToolStripMenuItem.Click
-        Dim startPath As String
-        startPath = Application.StartupPath + "\quotamedia.txt"
-
-        Process.Start("NOTEPAD.EXE", """" + startPath + """")
+        Process.Start("NOTEPAD.EXE", """" + Application.StartupPath + "\quotamedia.txt""")
 
     End Sub
 
     Private Sub DocumentiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DocumentiToolStripMenuItem.Click
         '' apre documents dell'utente...
 
-        Dim startPath As String
-        startPath = System.Environment.GetFolderPath(
-            System.Environment.SpecialFolder.Personal
-        )
-        Process.Start("xdg-open", """" + startPath + """")
+        Process.Start("xdg-open", """" + System.Environment.GetFolderPath(System.Environment.SpecialFolder.Personal) + """")
 
     End Sub
 
@@ -604,10 +592,7 @@ Partial Public Class Form1
     Private Sub ToolStripMenuItem8_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem8.Click
 
 
-        Dim startPath As String
-        startPath = Application.StartupPath + "\quotamedia.estesa.txt"
-
-        Process.Start("NOTEPAD.EXE", """" + startPath + """")
+        Process.Start("NOTEPAD.EXE", """" + Application.StartupPath + "\quotamedia.estesa.txt""")
 
     End Sub
 
