@@ -14,7 +14,7 @@ Partial Public Class Form9
         Dim FileEstratto As String
         Dim Aux, NomeOrig As String
         Dim Buff
-        Dim Lungh
+        Dim Estensione
 
         OpenDialog.Filter = "EMP-ZIP files (*.EMP;*.ZIP)|*.EMP;*.ZIP"
         OpenDialog.RestoreDirectory = False
@@ -27,9 +27,9 @@ Partial Public Class Form9
 
             ' The extension is the text after the last dot.
             Buff = Split(FileEstratto, ".")
-            Lungh = UCase(Buff(UBound(Buff)))
+            Estensione = UCase(Buff(UBound(Buff)))
 
-            Select Case Lungh
+            Select Case Estensione
                 Case "EMP"
                     'se c'è EXT
                     If (UCase(Replace(FileEstratto, "\", "/")) = UCase(Replace(Aux, "\", "/"))) Then
@@ -222,11 +222,8 @@ Partial Public Class Form9
     Private Sub ListBox2_Click(sender As Object, e As EventArgs) Handles ListBox2.Click
         If ListBox2.Visible = False Then Exit Sub
         Dim Ss As String = ListBox1.Items(ListBox1.SelectedIndex)
-        Dim Buff As Object
-        Buff = Split(Ss, ".")
         ' Only the text after the last dot is replaced.
         Ss = Label1.Text & "\" & IO.Path.ChangeExtension(Ss, "EMP")
-        Dim Percorso As String = Environment.GetFolderPath(Environment.SpecialFolder.System)
 
         Dim objProc As Process = System.Diagnostics.Process.Start("notepad", """" & Ss & """")
         ' The dialog is blocked until Notepad closes.
