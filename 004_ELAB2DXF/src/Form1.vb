@@ -316,14 +316,14 @@ Public Class Form1
     ''' description, taken from text on the configured layers.
     ''' </summary>
     Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
-        Dim Indice As Integer, IndiceNomi As Integer
-        Dim Appoggio, EstrattoNomi, EstrattoQuote, AppoggioQuote As Object
+        Dim Indice As Integer, IndiceEtichetta As Integer
+        Dim Appoggio, CampiEtichetta, Elenco, CampiPunto As Object
         Dim DialogoFile As New OpenFileDialog()
         Dim Riga As String
         Dim X, Y As String
         Dim N, VX, VY As Double
         Dim Scelto As Integer
-        Dim DescX, DescY As Double
+        Dim EtichettaX, EtichettaY As Double
         Dim Layer As String, QuotaGir As String
         Dim DescrizioneGir As String
         Dim ID, Nomino As String
@@ -409,27 +409,27 @@ Public Class Form1
             DistanzaDescr = Val(DistanzaDescrizioni)
 
             Appoggio = Split(PuntiNOK, vbCrLf)
-            EstrattoQuote = Split(NomiNOK, vbCrLf)
+            Elenco = Split(NomiNOK, vbCrLf)
             PuntiNOK = ""
 
             ' When CercaIlPiuVicino is not 0, each point takes the nearest name, height and
             ' description instead of the ones at the set distances.
                 For Indice = 0 To UBound(Appoggio) - 1
-                    AppoggioQuote = Split(Appoggio(Indice), "|")
-                    VX = Val(AppoggioQuote(1))
-                    VY = Val(AppoggioQuote(2))
-                    Scelto = IlPiuVicino(EstrattoQuote, VX, VY)
-                    For IndiceNomi = 0 To UBound(EstrattoQuote) - 1
-                        EstrattoNomi = Split(EstrattoQuote(IndiceNomi), "|")
-                        DescX = Val(EstrattoNomi(1))
-                        DescY = Val(EstrattoNomi(2))
+                    CampiPunto = Split(Appoggio(Indice), "|")
+                    VX = Val(CampiPunto(1))
+                    VY = Val(CampiPunto(2))
+                    Scelto = IlPiuVicino(Elenco, VX, VY)
+                    For IndiceEtichetta = 0 To UBound(Elenco) - 1
+                        CampiEtichetta = Split(Elenco(IndiceEtichetta), "|")
+                        EtichettaX = Val(CampiEtichetta(1))
+                        EtichettaY = Val(CampiEtichetta(2))
                         ' A name matches when its distance from the point is within 0.1 of
                         ' DistanzaNomi. The first match wins. For example, with a distance of 1.5,
                         ' a point at (0,0) and a name at (0.9,1.2) give N = 1.5, which matches.
                         ' Points with no match are dropped.
-                        N = Math.Sqrt((DescX - VX) ^ 2 + (DescY - VY) ^ 2)
-                        If IndiceNomi = Scelto Or Scelto = -1 And Math.Abs(N - DistNomi) < 0.1 Then
-                            PuntiNOK = PuntiNOK & EstrattoNomi(0) & Appoggio(Indice) & vbCrLf
+                        N = Math.Sqrt((EtichettaX - VX) ^ 2 + (EtichettaY - VY) ^ 2)
+                        If IndiceEtichetta = Scelto Or Scelto = -1 And Math.Abs(N - DistNomi) < 0.1 Then
+                            PuntiNOK = PuntiNOK & CampiEtichetta(0) & Appoggio(Indice) & vbCrLf
                             Exit For
                         End If
                     Next
@@ -438,22 +438,22 @@ Public Class Form1
             ' The row "name|X|Y|" gains a height here, matched within 0.01 of DistanzaQuote. Rows
             ' with no match are dropped.
                 Appoggio = Split(PuntiNOK, vbCrLf)
-                EstrattoQuote = Split(Quoteok, vbCrLf)
+                Elenco = Split(Quoteok, vbCrLf)
                 PuntiNOK = ""
                 For Indice = 0 To UBound(Appoggio) - 1
                     ' When AzzeraQuote is not 0, every row gets height 0.000 and none is dropped.
                     If AzzeraQuote = 0 Then
-                        AppoggioQuote = Split(Appoggio(Indice), "|")
-                        VX = Val(AppoggioQuote(1))
-                        VY = Val(AppoggioQuote(2))
-                        Scelto = IlPiuVicino(EstrattoQuote, VX, VY)
-                        For IndiceNomi = 0 To UBound(EstrattoQuote) - 1
-                            EstrattoNomi = Split(EstrattoQuote(IndiceNomi), "|")
-                            DescX = Val(EstrattoNomi(1))
-                            DescY = Val(EstrattoNomi(2))
-                            N = Math.Sqrt((DescX - VX) ^ 2 + (DescY - VY) ^ 2)
-                            If IndiceNomi = Scelto Or Scelto = -1 And Math.Abs(N - DistQuote) < 0.01 Then
-                                PuntiNOK = PuntiNOK & Appoggio(Indice) & EstrattoNomi(0) & "|" & vbCrLf
+                        CampiPunto = Split(Appoggio(Indice), "|")
+                        VX = Val(CampiPunto(1))
+                        VY = Val(CampiPunto(2))
+                        Scelto = IlPiuVicino(Elenco, VX, VY)
+                        For IndiceEtichetta = 0 To UBound(Elenco) - 1
+                            CampiEtichetta = Split(Elenco(IndiceEtichetta), "|")
+                            EtichettaX = Val(CampiEtichetta(1))
+                            EtichettaY = Val(CampiEtichetta(2))
+                            N = Math.Sqrt((EtichettaX - VX) ^ 2 + (EtichettaY - VY) ^ 2)
+                            If IndiceEtichetta = Scelto Or Scelto = -1 And Math.Abs(N - DistQuote) < 0.01 Then
+                                PuntiNOK = PuntiNOK & Appoggio(Indice) & CampiEtichetta(0) & "|" & vbCrLf
                                 Exit For
                             End If
                         Next
@@ -467,21 +467,21 @@ Public Class Form1
             ' Unmatched rows are dropped unless EliminaDescrizione is not 0, in which case the
             ' description is left empty.
                 Appoggio = Split(PuntiNOK, vbCrLf)
-                EstrattoQuote = Split(DescrizioniNOK, vbCrLf)
+                Elenco = Split(DescrizioniNOK, vbCrLf)
                 PuntiNOK = ""
                 For Indice = 0 To UBound(Appoggio) - 1
                     If EliminaDescrizione = 0 Then
-                        AppoggioQuote = Split(Appoggio(Indice), "|")
-                        VX = Val(AppoggioQuote(1))
-                        VY = Val(AppoggioQuote(2))
-                        Scelto = IlPiuVicino(EstrattoQuote, VX, VY)
-                        For IndiceNomi = 0 To UBound(EstrattoQuote) - 1
-                            EstrattoNomi = Split(EstrattoQuote(IndiceNomi), "|")
-                            DescX = Val(EstrattoNomi(1))
-                            DescY = Val(EstrattoNomi(2))
-                            N = Math.Sqrt((DescX - VX) ^ 2 + (DescY - VY) ^ 2)
-                            If IndiceNomi = Scelto Or Scelto = -1 And Math.Abs(N - DistanzaDescr) < 0.01 Then
-                                PuntiNOK = PuntiNOK & Appoggio(Indice) & EstrattoNomi(0) & vbCrLf
+                        CampiPunto = Split(Appoggio(Indice), "|")
+                        VX = Val(CampiPunto(1))
+                        VY = Val(CampiPunto(2))
+                        Scelto = IlPiuVicino(Elenco, VX, VY)
+                        For IndiceEtichetta = 0 To UBound(Elenco) - 1
+                            CampiEtichetta = Split(Elenco(IndiceEtichetta), "|")
+                            EtichettaX = Val(CampiEtichetta(1))
+                            EtichettaY = Val(CampiEtichetta(2))
+                            N = Math.Sqrt((EtichettaX - VX) ^ 2 + (EtichettaY - VY) ^ 2)
+                            If IndiceEtichetta = Scelto Or Scelto = -1 And Math.Abs(N - DistanzaDescr) < 0.01 Then
+                                PuntiNOK = PuntiNOK & Appoggio(Indice) & CampiEtichetta(0) & vbCrLf
                                 Exit For
                             End If
                         Next
@@ -492,9 +492,9 @@ Public Class Form1
             If Export = 1 Then
                 Appoggio = Split(PuntiNOK, vbCrLf)
                 For Indice = 0 To UBound(Appoggio) - 1
-                    EstrattoQuote = Split(Appoggio(Indice), "|")
+                    Elenco = Split(Appoggio(Indice), "|")
                     ' Export = 1 writes Y before X. Each row must already hold five fields.
-                    Appoggio(Indice) = EstrattoQuote(0) & "|" & EstrattoQuote(2) & "|" & EstrattoQuote(1) & "|" & EstrattoQuote(3) & "|" & EstrattoQuote(4)
+                    Appoggio(Indice) = Elenco(0) & "|" & Elenco(2) & "|" & Elenco(1) & "|" & Elenco(3) & "|" & Elenco(4)
                 Next
                 PuntiNOK = Join(Appoggio, vbCrLf)
             End If
