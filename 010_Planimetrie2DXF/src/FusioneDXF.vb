@@ -17,7 +17,7 @@ Public Class FusioneDXF
         Dim Parti
         Dim layer As String
         Dim IMAGEDEF, IMAGEDEFEL As String
-        Dim el, DPP
+        Dim el, VoceDizionario
         Dim elempolylayer As String
         Dim ellayer, linea8 As Object
         Dim x1, x2, y1, y2 As Double
@@ -44,7 +44,7 @@ Public Class FusioneDXF
         IMAGEDEF = "  0|IMAGEDEF|  5|24C|102|{ACAD_REACTORS|330|7F|330|24D|102|}|330|7F|100|AcDbRasterImageDef| 90|        0|  1|C:\PREGEO\ESTRATTI\PC_A2230_00030_20160126_0009414.PNG| 280|     1|281|     2|"
         el = Split(IMAGEDEF, "|")
         IMAGEDEFEL = "  3|BL_A9820_00210_20190704_0034393|350|249|"
-        DPP = Split(IMAGEDEFEL, "|")
+        VoceDizionario = Split(IMAGEDEFEL, "|")
         elempolylayer = "  0|LWPOLYLINE|  5|249|330|1F|100|AcDbEntity|  8|0|100|AcDbPolyline| 90|        6| 70|     0| 43|0.0|"
         linea8 = Split(elempolylayer, "|")
         Linea = Replace(layer, "|", vbCrLf)
@@ -57,7 +57,7 @@ Public Class FusioneDXF
 
         Dim MappeTXT As Object = Split(Module1.MappeTXT, vbCrLf)
         Dim readText As String
-        Dim altezzaImg, LarghezzaImg, PosX, PosY, ScalaXSuY, RaggruppataScala As Double
+        Dim altezzaImg, LarghezzaImg, PosX, PosY, YSuperiore, DimensionePixel As Double
         Dim percorsoNomeImage As String
         Dim MM As Bitmap
         Dim Pezzo
@@ -71,7 +71,7 @@ Public Class FusioneDXF
 
             ' Pezzo(2) is the sheet's top Y, Pezzo(3) its left X, Pezzo(4) one pixel's size in
             ' drawing units and Pezzo(5) the image path. Val needs a dot as decimal separator.
-            ScalaXSuY = Val(Pezzo(2))
+            YSuperiore = Val(Pezzo(2))
             percorsoNomeImage = Pezzo(5)
             ' The previous sheet's image is released before the next is opened; the last one below.
             If MM IsNot Nothing Then MM.Dispose()
@@ -79,23 +79,23 @@ Public Class FusioneDXF
             altezzaImg = MM.Height
             LarghezzaImg = MM.Width
             If indice = 0 Then
-                RaggruppataScala = Val(Pezzo(4))
+                DimensionePixel = Val(Pezzo(4))
                 x1 = Val(Pezzo(3))
-                y1 = Val(Pezzo(2)) - altezzaImg * RaggruppataScala
+                y1 = Val(Pezzo(2)) - altezzaImg * DimensionePixel
                 x2 = x1
                 y2 = y1
             End If
 
-            RaggruppataScala = Val(Pezzo(4))
+            DimensionePixel = Val(Pezzo(4))
             PosX = Val(Pezzo(3))
-            PosY = Val(Pezzo(2)) - altezzaImg * RaggruppataScala
+            PosY = Val(Pezzo(2)) - altezzaImg * DimensionePixel
             If PosX < x1 Then
                 x1 = PosX
             End If
             If PosY < y1 Then
                 y1 = PosY
             End If
-            PosX = Val(Pezzo(3)) + LarghezzaImg * RaggruppataScala
+            PosX = Val(Pezzo(3)) + LarghezzaImg * DimensionePixel
             PosY = Val(Pezzo(2))
             If PosX > x2 Then
                 x2 = PosX
@@ -112,7 +112,7 @@ Public Class FusioneDXF
             ' DXF places an image by its lower-left corner, but the record gives the top edge, so
             ' Y = top − pixel height × pixel size. For example, top 1000, 3510 px and 0.1 give
             ' 649.000000.
-            ellayer(19) = Trim(Replace(Format((ScalaXSuY - altezzaImg * RaggruppataScala), "#######0.000000"), ",", "."))
+            ellayer(19) = Trim(Replace(Format((YSuperiore - altezzaImg * DimensionePixel), "#######0.000000"), ",", "."))
             ellayer(23) = Pezzo(4)
             ellayer(31) = Pezzo(4)
             ' The image size in pixels (13/23) and its clip corners (14/24) are the PNG's own.
@@ -122,7 +122,7 @@ Public Class FusioneDXF
             ' This second handle is shared by the IMAGEDEF, its dictionary entry and the image's
             ' 340 pointer, which links the image to its definition.
             el(3) = EsaCodice5
-            DPP(3) = EsaCodice5
+            VoceDizionario(3) = EsaCodice5
             el(9) = EsaCodice5
             ellayer(39) = EsaCodice5
 
@@ -132,13 +132,13 @@ Public Class FusioneDXF
             PezziMappa(UBound(PezziMappa)) = Nomefile(UBound(Nomefile))
             Pezzo(5) = Join(PezziMappa, System.IO.Path.DirectorySeparatorChar)
             ellayer(9) = Replace(UCase(Nomefile(UBound(Nomefile))), ".PNG", "")
-            DPP(1) = Nomefile(UBound(Nomefile))
+            VoceDizionario(1) = Nomefile(UBound(Nomefile))
             el(19) = Pezzo(5)
             IMAGEDEF = Join(el, vbCrLf)
             layer = Join(ellayer, vbCrLf)
 
             TextBox6.Text = TextBox6.Text & IMAGEDEF
-            TextBox4.Text = TextBox4.Text & Join(DPP, vbCrLf)
+            TextBox4.Text = TextBox4.Text & Join(VoceDizionario, vbCrLf)
             TextBox2.Text = TextBox2.Text & layer
 
             NomeDElLayer = System.IO.Path.GetFileNameWithoutExtension(percorsoNomeImage)
@@ -168,21 +168,21 @@ Public Class FusioneDXF
 
     End Sub
 
-    Sub ElaboraEMP(pippo As String)
+    Sub ElaboraEMP(TestoEMP As String)
         Dim Parti, Sottoparti, el8
         Dim s1, Linea, ELEMENTO8, codice1 As String
         Dim indice, numero, indice2 As Long
         Dim VecchioElemento As String = ""
 
         ELEMENTO8 = "  0|LWPOLYLINE|  5|249|330|1F|100|AcDbEntity|  8|0|100|AcDbPolyline| 90|        6| 70|     0| 43|0.0|62|3|"
-        Parti = Split(pippo, vbCrLf)
+        Parti = Split(TestoEMP, vbCrLf)
         ' A file with fewer than four lines gets two points, 1% and 2%, at its second line's
         ' coordinates and a 7 record joining them, so it still yields an outline. It needs at
         ' least two lines.
         If UBound(Parti) < 3 Then
             Sottoparti = Split(Parti(1), "|")
-            pippo = Parti(0) & vbCrLf & "8|1%|" & Sottoparti(2) & "|" & Sottoparti(3) & "|" & vbCrLf & "8|2%|" & Sottoparti(2) & "|" & Sottoparti(3) & "|" & vbCrLf & "7|2|1%|2%|1%|NC|1|1|1|" & vbCrLf & Parti(1) & vbCrLf
-            Parti = Split(pippo, vbCrLf)
+            TestoEMP = Parti(0) & vbCrLf & "8|1%|" & Sottoparti(2) & "|" & Sottoparti(3) & "|" & vbCrLf & "8|2%|" & Sottoparti(2) & "|" & Sottoparti(3) & "|" & vbCrLf & "7|2|1%|2%|1%|NC|1|1|1|" & vbCrLf & Parti(1) & vbCrLf
+            Parti = Split(TestoEMP, vbCrLf)
         End If
         SETTE.Items.Clear()
         SETTEU.Items.Clear()
