@@ -56,7 +56,6 @@ Public Class FusioneDXF
         TextBox6.Text = ""
 
         Dim MappeTXT As Object = Split(Module1.MappeTXT, vbCrLf)
-        Dim readText As String
         Dim altezzaImg, LarghezzaImg, PosX, PosY, YSuperiore, DimensionePixel As Double
         Dim percorsoNomeImage As String
         Dim MM As Bitmap
@@ -143,10 +142,7 @@ Public Class FusioneDXF
 
             NomeDElLayer = System.IO.Path.GetFileNameWithoutExtension(percorsoNomeImage)
 
-            Dim fname As String = System.IO.Path.ChangeExtension(percorsoNomeImage, "EMP")
-
-            readText = My.Computer.FileSystem.ReadAllText(fname)
-            ElaboraEMP(readText)
+            ElaboraEMP(My.Computer.FileSystem.ReadAllText(System.IO.Path.ChangeExtension(percorsoNomeImage, "EMP")))
             Me.Refresh()
         Next
         ' At least one sheet line is required; otherwise MM is still Nothing here.
@@ -170,7 +166,7 @@ Public Class FusioneDXF
 
     Sub ElaboraEMP(TestoEMP As String)
         Dim Parti, Sottoparti, el8
-        Dim s1, Linea, ELEMENTO8, codice1 As String
+        Dim s1, Linea, ELEMENTO8 As String
         Dim indice, numero, indice2 As Long
         Dim VecchioElemento As String = ""
 
@@ -265,8 +261,7 @@ Public Class FusioneDXF
 
 
             VecchioElemento = Parti(UBound(Parti))
-            codice1 = Trim(Str(UBound(Parti) - 1))
-            el8(13) = codice1
+            el8(13) = Trim(Str(UBound(Parti) - 1))
             el8(9) = NomeDElLayer
 
 
@@ -304,11 +299,8 @@ Public Class FusioneDXF
     End Sub
 
     Sub EseguiComando()
-        Dim STAMPA1 As String
-
-        STAMPA1 = TextBox1.Text & TextBox2.Text & TextBox3.Text & TextBox4.Text & TextBox5.Text & TextBox6.Text & TextBox7.Text
         ' ASCII turns any non-ASCII character, such as an accented path, into "?".
-        My.Computer.FileSystem.WriteAllText(NomeDelFileFusione, STAMPA1, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(NomeDelFileFusione, TextBox1.Text & TextBox2.Text & TextBox3.Text & TextBox4.Text & TextBox5.Text & TextBox6.Text & TextBox7.Text, False, System.Text.Encoding.ASCII)
 
         Me.Dispose()
     End Sub
