@@ -196,10 +196,10 @@ Public Class Form1
         Adata = Split(ComboBox1.Text, ",")
         LibrettoSplit.PregeoSiglaProvDiComp = Adata(0)
 
-        Dim NomeFileDA As String
-        NomeFileDA = "Scarico Misurate di : " & Adata(1) & " " & "(" & LibrettoSplit.PregeoSiglaProvDiComp & ")"
+        Dim InfoScarico As String
+        InfoScarico = "Scarico Misurate di : " & Adata(1) & " " & "(" & LibrettoSplit.PregeoSiglaProvDiComp & ")"
 
-        Label1.Text = NomeFileDA
+        Label1.Text = InfoScarico
         Me.Refresh()
         Dim oProcess As New Process()
 
@@ -288,8 +288,8 @@ Public Class Form1
         Label9.Visible = False
 
         If Dir(FileLocale) = "" Then
-            NomeFileDA = NomeFileDA & "Scarico DIST di : " & Adata(1) & " " & "(" & LibrettoSplit.PregeoSiglaProvDiComp & ")" & "NON RIUSCITO!" & vbNewLine & vbNewLine & "Riprova. Di solito funziona!" & vbNewLine
-            Label1.Text = NomeFileDA
+            InfoScarico = InfoScarico & "Scarico DIST di : " & Adata(1) & " " & "(" & LibrettoSplit.PregeoSiglaProvDiComp & ")" & "NON RIUSCITO!" & vbNewLine & vbNewLine & "Riprova. Di solito funziona!" & vbNewLine
+            Label1.Text = InfoScarico
             Me.Refresh()
             Exit Sub
         End If
@@ -297,8 +297,8 @@ Public Class Form1
         ' Sizes are in bytes. A file under 1000 bytes gets this warning and then also fails the
         ' 10485-byte check, so it always ends at the message box.
         If FileLen(FileLocale) < 1000 Then
-            NomeFileDA = NomeFileDA & vbNewLine & "Il file DIST.ZIP di " & Adata(1) & " " & "(" & LibrettoSplit.PregeoSiglaProvDiComp & ")" & "POTREBBE NON ESSERE VALIDO!" & vbNewLine
-            Label1.Text = NomeFileDA
+            InfoScarico = InfoScarico & vbNewLine & "Il file DIST.ZIP di " & Adata(1) & " " & "(" & LibrettoSplit.PregeoSiglaProvDiComp & ")" & "POTREBBE NON ESSERE VALIDO!" & vbNewLine
+            Label1.Text = InfoScarico
             Me.Refresh()
         End If
 
@@ -308,14 +308,14 @@ Public Class Form1
         Else
             ' Converts bytes to megabytes with two decimals, e.g. 2,621,440 / 1024^2 = 2.50. The
             ' decimal separator follows the current culture.
-            NomeFileDA = NomeFileDA & " " & Format((FileLen(FileLocale) / 1024 ^ 2), "#####0.00") & " MB" & vbNewLine
-            Label1.Text = NomeFileDA
+            InfoScarico = InfoScarico & " " & Format((FileLen(FileLocale) / 1024 ^ 2), "#####0.00") & " MB" & vbNewLine
+            Label1.Text = InfoScarico
             Me.Refresh()
         End If
 
         '##################################### scarica TAF
-        NomeFileDA = NomeFileDA & "Scarico TAF di : " & Adata(1) & " " & "(" & LibrettoSplit.PregeoSiglaProvDiComp & ")"
-        Label1.Text = NomeFileDA
+        InfoScarico = InfoScarico & "Scarico TAF di : " & Adata(1) & " " & "(" & LibrettoSplit.PregeoSiglaProvDiComp & ")"
+        Label1.Text = InfoScarico
         Me.Refresh()
 
         'Direttorio Remoto File
@@ -402,8 +402,8 @@ Public Class Form1
         Label9.Visible = False
 
         If Dir(FileLocale) = "" Then
-            NomeFileDA = NomeFileDA & "Scarico TAF di : " & Adata(1) & " " & "(" & LibrettoSplit.PregeoSiglaProvDiComp & ")" & "NON RIUSCITO!" & vbNewLine & vbNewLine & "Riprova. Di solito funziona!" & vbNewLine
-            Label1.Text = NomeFileDA
+            InfoScarico = InfoScarico & "Scarico TAF di : " & Adata(1) & " " & "(" & LibrettoSplit.PregeoSiglaProvDiComp & ")" & "NON RIUSCITO!" & vbNewLine & vbNewLine & "Riprova. Di solito funziona!" & vbNewLine
+            Label1.Text = InfoScarico
             Me.Refresh()
             Exit Sub
         End If
@@ -412,14 +412,14 @@ Public Class Form1
             MsgBox("Il file scaricato non è corretto!")
             Exit Sub
         Else
-            NomeFileDA = NomeFileDA & " " & Format((FileLen(FileLocale) / 1024 ^ 2), "#####0.00") & " MB" & vbNewLine
-            Label1.Text = NomeFileDA
+            InfoScarico = InfoScarico & " " & Format((FileLen(FileLocale) / 1024 ^ 2), "#####0.00") & " MB" & vbNewLine
+            Label1.Text = InfoScarico
             Me.Refresh()
         End If
 
         '############ Estraggo DIST E TAF ###################
-        NomeFileDA = NomeFileDA & "Esplodi Taf-Mis di : " & Adata(1) & " " & "(" & Adata(0) & ")" & vbNewLine
-        Label1.Text = NomeFileDA
+        InfoScarico = InfoScarico & "Esplodi Taf-Mis di : " & Adata(1) & " " & "(" & Adata(0) & ")" & vbNewLine
+        Label1.Text = InfoScarico
         Me.Refresh()
 
         Dim DestinationDirectory As String
@@ -446,24 +446,24 @@ Public Class Form1
         NomeFileDis = Dir(DestinationDirectory & "\*.DIS")
 
         FileCopy(DestinationDirectory & "\" & NomeFileDis, DrivePregeoProg & "\pregeo\arch\" & NomeFileDis)
-        NomeFileDA = NomeFileDA & "Creato : " & DrivePregeoProg & "\pregeo\arch\" & NomeFileDis & vbNewLine
-        Label1.Text = NomeFileDA
+        InfoScarico = InfoScarico & "Creato : " & DrivePregeoProg & "\pregeo\arch\" & NomeFileDis & vbNewLine
+        Label1.Text = InfoScarico
         Me.Refresh()
 
         ' The working copy is named from the first two characters of the archive name, e.g.
         ' ABCDE.DIS becomes AB.DIS. It replaces any earlier copy with that prefix.
         FileCopy(DestinationDirectory & "\" & NomeFileDis, DrivePregeoProg & "\FIDUCIAL\DATI\" & Mid(NomeFileDis, 1, 2) & ".DIS")
-        NomeFileDA = NomeFileDA & "Creato : " & DrivePregeoProg & "\fiducial\dati\" & Mid(NomeFileDis, 1, 2) & ".DIS" & vbNewLine
-        Label1.Text = NomeFileDA
+        InfoScarico = InfoScarico & "Creato : " & DrivePregeoProg & "\fiducial\dati\" & Mid(NomeFileDis, 1, 2) & ".DIS" & vbNewLine
+        Label1.Text = InfoScarico
 
         ZipFile.ExtractToDirectory(DrivePregeoProg & "\pregeo\arch\TAF.zip", DestinationDirectory)
         NomeFileTaf = Dir(DestinationDirectory & "\*.TAF")
         FileCopy(DestinationDirectory & "\" & NomeFileTaf, DrivePregeoProg & "\pregeo\arch\" & NomeFileTaf)
-        NomeFileDA = NomeFileDA & "Creato : " & DrivePregeoProg & "\pregeo\arch\" & NomeFileTaf & vbNewLine
-        Label1.Text = NomeFileDA
+        InfoScarico = InfoScarico & "Creato : " & DrivePregeoProg & "\pregeo\arch\" & NomeFileTaf & vbNewLine
+        Label1.Text = InfoScarico
 
-        NomeFileDA = NomeFileDA & "Creato : " & DrivePregeoProg & "\pregeo\arch\" & LibrettoSplit.PregeoSiglaProvDiComp & "_COMUNI.DAT" & vbNewLine
-        Label1.Text = NomeFileDA
+        InfoScarico = InfoScarico & "Creato : " & DrivePregeoProg & "\pregeo\arch\" & LibrettoSplit.PregeoSiglaProvDiComp & "_COMUNI.DAT" & vbNewLine
+        Label1.Text = InfoScarico
 
         Me.Refresh()
 
@@ -483,8 +483,8 @@ Public Class Form1
         If CheckBox1.Checked = True Then
             If Dir(DrivePregeoProg & "\FIDUCIAL\DATI\TAF.DB") <> "" Then
                 Kill(DrivePregeoProg & "\FIDUCIAL\DATI\TAF.DB")
-                NomeFileDA = NomeFileDA & vbNewLine & "Eliminato file " & DrivePregeoProg & "\fiducial\dati\TAF.DB!" & vbNewLine
-                Label1.Text = NomeFileDA
+                InfoScarico = InfoScarico & vbNewLine & "Eliminato file " & DrivePregeoProg & "\fiducial\dati\TAF.DB!" & vbNewLine
+                Label1.Text = InfoScarico
                 Me.Refresh()
             End If
         End If
@@ -492,10 +492,10 @@ Public Class Form1
         If CheckBox2.Checked = True Then
             MisurateAssociate = DrivePregeoProg & "\pregeo\arch\" & NomeFileDis
             Label10.Text = DrivePregeoProg & "\pregeo\arch\" & NomeFileDis
-            NomeFileDA = NomeFileDA & "Aggiornato Distanze in " & PercorsoWindows & "\pregeo.ini!" & vbNewLine
-            NomeFileDA = NomeFileDA & "Aggiornato Provincia in " & DrivePregeoProg & "\Pregeo\Default!" & vbNewLine
+            InfoScarico = InfoScarico & "Aggiornato Distanze in " & PercorsoWindows & "\pregeo.ini!" & vbNewLine
+            InfoScarico = InfoScarico & "Aggiornato Provincia in " & DrivePregeoProg & "\Pregeo\Default!" & vbNewLine
 
-            Label1.Text = NomeFileDA
+            Label1.Text = InfoScarico
             SalvaProvinciaCompetenza()
             Me.Refresh()
 
@@ -582,8 +582,8 @@ Public Class Form1
                 ListBox8.Items.Add(Comune)
             End If
 
-            NomeFileDA = NomeFileDA & "Creato TAF per Comuni in " & DrivePregeoProg & "\FIDUCIAL\dati\" & vbNewLine
-            Label1.Text = NomeFileDA
+            InfoScarico = InfoScarico & "Creato TAF per Comuni in " & DrivePregeoProg & "\FIDUCIAL\dati\" & vbNewLine
+            Label1.Text = InfoScarico
             Me.Refresh()
             '################################################################################
 
@@ -599,20 +599,20 @@ Public Class Form1
 
             Label9.Visible = False
 
-            NomeFileDA = NomeFileDA & "Creato : " & DrivePregeoProg & "\FIDUCIAL\dati\" & Mid(NomeFileDis, 1, 2) & ".DDD"
-            Label1.Text = NomeFileDA
+            InfoScarico = InfoScarico & "Creato : " & DrivePregeoProg & "\FIDUCIAL\dati\" & Mid(NomeFileDis, 1, 2) & ".DDD"
+            Label1.Text = InfoScarico
 
         End If
-        NomeFileDA = NomeFileDA & vbNewLine
-        Label1.Text = NomeFileDA
+        InfoScarico = InfoScarico & vbNewLine
+        Label1.Text = InfoScarico
 
         CaricaListaMisurate()
 
-        NomeFileDA = NomeFileDA & "Fatto!"
-        Label1.Text = NomeFileDA
+        InfoScarico = InfoScarico & "Fatto!"
+        Label1.Text = InfoScarico
 
 
-        MsgBox(NomeFileDA)
+        MsgBox(InfoScarico)
 
     End Sub
 
