@@ -557,9 +557,9 @@ Public Class Form1
                     ' A change of code writes the collected records to <code>.TAF. The current
                     ' record then starts the next group.
                     Codice = ListaTaf.Count - 1
-                    Dim NomeFileTaf As String
-                    NomeFileTaf = DrivePregeoProg & "\FIDUCIAL\DATI\" & Comune & ".TAF"
-                    Dim objWriter As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(NomeFileTaf, False, System.Text.Encoding.ASCII)
+                    Dim FileComune As String
+                    FileComune = DrivePregeoProg & "\FIDUCIAL\DATI\" & Comune & ".TAF"
+                    Dim objWriter As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(FileComune, False, System.Text.Encoding.ASCII)
                     For B = 0 To Codice
                         objWriter.Write(ListaTaf(B) & vbCrLf)
                     Next B
@@ -633,18 +633,18 @@ Public Class Form1
     Sub AggiornaComuneCombo1()
 
         Dim B As Long
-        Dim Combo3 As String
+        Dim Provincia As String
         Dim Adata
         Adata = Split(ComboBox1.Text, ",")
 
-        Combo3 = Adata(0)
+        Provincia = Adata(0)
 
         Button4.Text = "Scarica (TAF - MIS) " & ComboBox1.Text
 
         ListBox2.Items.Clear()
         For B = 0 To ListBox5.Items.Count - 1
-            If Mid(ListBox5.Items(B), 25, 2) = Combo3 Then
-                ListBox2.Items.Add(Combo3 & "|" & Mid(ListBox5.Items(B), 2, 4) & "|" & Microsoft.VisualBasic.Left(ListBox5.Items(B), 1) & "|" & Mid(ListBox5.Items(B), 63, 4) & "|" & Mid(ListBox5.Items(B), 29, 34) & "|")
+            If Mid(ListBox5.Items(B), 25, 2) = Provincia Then
+                ListBox2.Items.Add(Provincia & "|" & Mid(ListBox5.Items(B), 2, 4) & "|" & Microsoft.VisualBasic.Left(ListBox5.Items(B), 1) & "|" & Mid(ListBox5.Items(B), 63, 4) & "|" & Mid(ListBox5.Items(B), 29, 34) & "|")
             End If
         Next B
 
