@@ -713,7 +713,6 @@ Public Class Form1
         If ListBox9.SelectedIndex < 0 Then Exit Sub
         Dim cFile As String
         cFile = DrivePregeoProg & "\FIDUCIAL\DATI\" & ListBox9.Items(ListBox9.SelectedIndex)
-        Dim appPath As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.System)
         System.Diagnostics.Process.Start("NOTEPAD.EXE", """" & cFile & """")
     End Sub
     Private Sub ListBox2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ListBox2.Click
@@ -722,7 +721,6 @@ Public Class Form1
         ' before the comma has two characters.
         cFile = DrivePregeoProg & "\pregeo\arch\" & Microsoft.VisualBasic.Left(ComboBox1.Text, 2) & "_COMUNI.DAT"
 
-        Dim appPath As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.System)
         System.Diagnostics.Process.Start("NOTEPAD.EXE", """" & cFile & """")
     End Sub
     '#######################################################################################################################################################################'
@@ -747,7 +745,6 @@ Public Class Form1
         Dim cFile As String
         cFile = CartellaOK_Geo & "\temp\Fiducial88.TXT"
 
-        Dim appPath As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.System)
         System.Diagnostics.Process.Start("NOTEPAD.EXE", """" & cFile & """")
     End Sub
 
@@ -804,7 +801,6 @@ Public Class Form1
                 cFile = PercorsoWindows & "\pregeo.ini"
         End Select
 
-        Dim appPath As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.System)
         System.Diagnostics.Process.Start("NOTEPAD.EXE", """" & cFile & """")
     End Sub
 
@@ -821,7 +817,6 @@ Public Class Form1
         End If
 
         cFile = Label10.Text
-        Dim appPath As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.System)
         System.Diagnostics.Process.Start("NOTEPAD.EXE", """" & cFile & """")
     End Sub
 
