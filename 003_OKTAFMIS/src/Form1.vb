@@ -836,9 +836,8 @@ Public Class Form1
     End Sub
 
     Private Sub Label1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label1.Click
-        Dim Dato As String = Label1.Text
         ' ASCII encoding turns any non-ASCII character of the log into '?'.
-        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\temp\InfoScaricoTAF_DIS.TXT", Dato, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\temp\InfoScaricoTAF_DIS.TXT", Label1.Text, False, System.Text.Encoding.ASCII)
         System.Diagnostics.Process.Start("NOTEPAD.EXE", """" & CartellaOK_Geo & "\temp\InfoScaricoTAF_DIS.TXT""")
     End Sub
 
