@@ -67,8 +67,7 @@ Public Class Form2
         FileRemoto = "https://www1.agenziaentrate.gov.it/servizi/Monografie/risultato.php?provincia=" & Replace(Mid(ListBox3.Text, 4), " ", "") & "&co=" & CoCo & "&foglio=" & Foglio
         Clipboard.Clear()
         Clipboard.SetText(FileRemoto)
-        Dim FileLocale As String = CartellaOK_Geo & "\temp\info.txt"
-        OK_Geo.FileLocale = FileLocale
+        OK_Geo.FileLocale = CartellaOK_Geo & "\temp\info.txt"
         OK_Geo.FileRemoto = FileRemoto
         DownLoadDiretto()
         If Not File.Exists(CartellaOK_Geo & "\temp\info.txt") Then
