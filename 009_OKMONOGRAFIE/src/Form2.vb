@@ -351,8 +351,7 @@ Public Class Form2
     End Sub
 
     Private Sub ToolStripButton4_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton4.Click
-        Dim FileRemoto As String = "http://www1.agenziaentrate.gov.it/servizi/Monografie/ricerca.php"
-        System.Diagnostics.Process.Start("xdg-open", FileRemoto)
+        System.Diagnostics.Process.Start("xdg-open", "http://www1.agenziaentrate.gov.it/servizi/Monografie/ricerca.php")
 
     End Sub
 
