@@ -196,10 +196,10 @@ Public Class Form1
         Adata = Split(ComboBox1.Text, ",")
         LibrettoSplit.PregeoSiglaProvDiComp = Adata(0)
 
-        Dim NomeFileDA As String
-        NomeFileDA = "Scarico Misurate di : " & Adata(1) & " " & "(" & LibrettoSplit.PregeoSiglaProvDiComp & ")"
+        Dim InfoScarico As String
+        InfoScarico = "Scarico Misurate di : " & Adata(1) & " " & "(" & LibrettoSplit.PregeoSiglaProvDiComp & ")"
 
-        Label1.Text = NomeFileDA
+        Label1.Text = InfoScarico
         Me.Refresh()
         Dim oProcess As New Process()
 
@@ -288,8 +288,8 @@ Public Class Form1
         Label9.Visible = False
 
         If Dir(FileLocale) = "" Then
-            NomeFileDA = NomeFileDA & "Scarico DIST di : " & Adata(1) & " " & "(" & LibrettoSplit.PregeoSiglaProvDiComp & ")" & "NON RIUSCITO!" & vbNewLine & vbNewLine & "Riprova. Di solito funziona!" & vbNewLine
-            Label1.Text = NomeFileDA
+            InfoScarico = InfoScarico & "Scarico DIST di : " & Adata(1) & " " & "(" & LibrettoSplit.PregeoSiglaProvDiComp & ")" & "NON RIUSCITO!" & vbNewLine & vbNewLine & "Riprova. Di solito funziona!" & vbNewLine
+            Label1.Text = InfoScarico
             Me.Refresh()
             Exit Sub
         End If
@@ -297,8 +297,8 @@ Public Class Form1
         ' Sizes are in bytes. A file under 1000 bytes gets this warning and then also fails the
         ' 10485-byte check, so it always ends at the message box.
         If FileLen(FileLocale) < 1000 Then
-            NomeFileDA = NomeFileDA & vbNewLine & "Il file DIST.ZIP di " & Adata(1) & " " & "(" & LibrettoSplit.PregeoSiglaProvDiComp & ")" & "POTREBBE NON ESSERE VALIDO!" & vbNewLine
-            Label1.Text = NomeFileDA
+            InfoScarico = InfoScarico & vbNewLine & "Il file DIST.ZIP di " & Adata(1) & " " & "(" & LibrettoSplit.PregeoSiglaProvDiComp & ")" & "POTREBBE NON ESSERE VALIDO!" & vbNewLine
+            Label1.Text = InfoScarico
             Me.Refresh()
         End If
 
@@ -308,14 +308,14 @@ Public Class Form1
         Else
             ' Converts bytes to megabytes with two decimals, e.g. 2,621,440 / 1024^2 = 2.50. The
             ' decimal separator follows the current culture.
-            NomeFileDA = NomeFileDA & " " & Format((FileLen(FileLocale) / 1024 ^ 2), "#####0.00") & " MB" & vbNewLine
-            Label1.Text = NomeFileDA
+            InfoScarico = InfoScarico & " " & Format((FileLen(FileLocale) / 1024 ^ 2), "#####0.00") & " MB" & vbNewLine
+            Label1.Text = InfoScarico
             Me.Refresh()
         End If
 
         '##################################### scarica TAF
-        NomeFileDA = NomeFileDA & "Scarico TAF di : " & Adata(1) & " " & "(" & LibrettoSplit.PregeoSiglaProvDiComp & ")"
-        Label1.Text = NomeFileDA
+        InfoScarico = InfoScarico & "Scarico TAF di : " & Adata(1) & " " & "(" & LibrettoSplit.PregeoSiglaProvDiComp & ")"
+        Label1.Text = InfoScarico
         Me.Refresh()
 
         'Direttorio Remoto File
@@ -402,8 +402,8 @@ Public Class Form1
         Label9.Visible = False
 
         If Dir(FileLocale) = "" Then
-            NomeFileDA = NomeFileDA & "Scarico TAF di : " & Adata(1) & " " & "(" & LibrettoSplit.PregeoSiglaProvDiComp & ")" & "NON RIUSCITO!" & vbNewLine & vbNewLine & "Riprova. Di solito funziona!" & vbNewLine
-            Label1.Text = NomeFileDA
+            InfoScarico = InfoScarico & "Scarico TAF di : " & Adata(1) & " " & "(" & LibrettoSplit.PregeoSiglaProvDiComp & ")" & "NON RIUSCITO!" & vbNewLine & vbNewLine & "Riprova. Di solito funziona!" & vbNewLine
+            Label1.Text = InfoScarico
             Me.Refresh()
             Exit Sub
         End If
@@ -412,14 +412,14 @@ Public Class Form1
             MsgBox("Il file scaricato non è corretto!")
             Exit Sub
         Else
-            NomeFileDA = NomeFileDA & " " & Format((FileLen(FileLocale) / 1024 ^ 2), "#####0.00") & " MB" & vbNewLine
-            Label1.Text = NomeFileDA
+            InfoScarico = InfoScarico & " " & Format((FileLen(FileLocale) / 1024 ^ 2), "#####0.00") & " MB" & vbNewLine
+            Label1.Text = InfoScarico
             Me.Refresh()
         End If
 
         '############ Estraggo DIST E TAF ###################
-        NomeFileDA = NomeFileDA & "Esplodi Taf-Mis di : " & Adata(1) & " " & "(" & Adata(0) & ")" & vbNewLine
-        Label1.Text = NomeFileDA
+        InfoScarico = InfoScarico & "Esplodi Taf-Mis di : " & Adata(1) & " " & "(" & Adata(0) & ")" & vbNewLine
+        Label1.Text = InfoScarico
         Me.Refresh()
 
         Dim DestinationDirectory As String
@@ -446,24 +446,24 @@ Public Class Form1
         NomeFileDis = Dir(DestinationDirectory & "\*.DIS")
 
         FileCopy(DestinationDirectory & "\" & NomeFileDis, DrivePregeoProg & "\pregeo\arch\" & NomeFileDis)
-        NomeFileDA = NomeFileDA & "Creato : " & DrivePregeoProg & "\pregeo\arch\" & NomeFileDis & vbNewLine
-        Label1.Text = NomeFileDA
+        InfoScarico = InfoScarico & "Creato : " & DrivePregeoProg & "\pregeo\arch\" & NomeFileDis & vbNewLine
+        Label1.Text = InfoScarico
         Me.Refresh()
 
         ' The working copy is named from the first two characters of the archive name, e.g.
         ' ABCDE.DIS becomes AB.DIS. It replaces any earlier copy with that prefix.
         FileCopy(DestinationDirectory & "\" & NomeFileDis, DrivePregeoProg & "\FIDUCIAL\DATI\" & Mid(NomeFileDis, 1, 2) & ".DIS")
-        NomeFileDA = NomeFileDA & "Creato : " & DrivePregeoProg & "\fiducial\dati\" & Mid(NomeFileDis, 1, 2) & ".DIS" & vbNewLine
-        Label1.Text = NomeFileDA
+        InfoScarico = InfoScarico & "Creato : " & DrivePregeoProg & "\fiducial\dati\" & Mid(NomeFileDis, 1, 2) & ".DIS" & vbNewLine
+        Label1.Text = InfoScarico
 
         ZipFile.ExtractToDirectory(DrivePregeoProg & "\pregeo\arch\TAF.zip", DestinationDirectory)
         NomeFileTaf = Dir(DestinationDirectory & "\*.TAF")
         FileCopy(DestinationDirectory & "\" & NomeFileTaf, DrivePregeoProg & "\pregeo\arch\" & NomeFileTaf)
-        NomeFileDA = NomeFileDA & "Creato : " & DrivePregeoProg & "\pregeo\arch\" & NomeFileTaf & vbNewLine
-        Label1.Text = NomeFileDA
+        InfoScarico = InfoScarico & "Creato : " & DrivePregeoProg & "\pregeo\arch\" & NomeFileTaf & vbNewLine
+        Label1.Text = InfoScarico
 
-        NomeFileDA = NomeFileDA & "Creato : " & DrivePregeoProg & "\pregeo\arch\" & LibrettoSplit.PregeoSiglaProvDiComp & "_COMUNI.DAT" & vbNewLine
-        Label1.Text = NomeFileDA
+        InfoScarico = InfoScarico & "Creato : " & DrivePregeoProg & "\pregeo\arch\" & LibrettoSplit.PregeoSiglaProvDiComp & "_COMUNI.DAT" & vbNewLine
+        Label1.Text = InfoScarico
 
         Me.Refresh()
 
@@ -483,8 +483,8 @@ Public Class Form1
         If CheckBox1.Checked = True Then
             If Dir(DrivePregeoProg & "\FIDUCIAL\DATI\TAF.DB") <> "" Then
                 Kill(DrivePregeoProg & "\FIDUCIAL\DATI\TAF.DB")
-                NomeFileDA = NomeFileDA & vbNewLine & "Eliminato file " & DrivePregeoProg & "\fiducial\dati\TAF.DB!" & vbNewLine
-                Label1.Text = NomeFileDA
+                InfoScarico = InfoScarico & vbNewLine & "Eliminato file " & DrivePregeoProg & "\fiducial\dati\TAF.DB!" & vbNewLine
+                Label1.Text = InfoScarico
                 Me.Refresh()
             End If
         End If
@@ -492,10 +492,10 @@ Public Class Form1
         If CheckBox2.Checked = True Then
             MisurateAssociate = DrivePregeoProg & "\pregeo\arch\" & NomeFileDis
             Label10.Text = DrivePregeoProg & "\pregeo\arch\" & NomeFileDis
-            NomeFileDA = NomeFileDA & "Aggiornato Distanze in " & PercorsoWindows & "\pregeo.ini!" & vbNewLine
-            NomeFileDA = NomeFileDA & "Aggiornato Provincia in " & DrivePregeoProg & "\Pregeo\Default!" & vbNewLine
+            InfoScarico = InfoScarico & "Aggiornato Distanze in " & PercorsoWindows & "\pregeo.ini!" & vbNewLine
+            InfoScarico = InfoScarico & "Aggiornato Provincia in " & DrivePregeoProg & "\Pregeo\Default!" & vbNewLine
 
-            Label1.Text = NomeFileDA
+            Label1.Text = InfoScarico
             SalvaProvinciaCompetenza()
             Me.Refresh()
 
@@ -557,9 +557,9 @@ Public Class Form1
                     ' A change of code writes the collected records to <code>.TAF. The current
                     ' record then starts the next group.
                     Codice = ListaTaf.Count - 1
-                    Dim NomeFileTaf As String
-                    NomeFileTaf = DrivePregeoProg & "\FIDUCIAL\DATI\" & Comune & ".TAF"
-                    Dim objWriter As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(NomeFileTaf, False, System.Text.Encoding.ASCII)
+                    Dim FileComune As String
+                    FileComune = DrivePregeoProg & "\FIDUCIAL\DATI\" & Comune & ".TAF"
+                    Dim objWriter As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(FileComune, False, System.Text.Encoding.ASCII)
                     For B = 0 To Codice
                         objWriter.Write(ListaTaf(B) & vbCrLf)
                     Next B
@@ -582,8 +582,8 @@ Public Class Form1
                 ListBox8.Items.Add(Comune)
             End If
 
-            NomeFileDA = NomeFileDA & "Creato TAF per Comuni in " & DrivePregeoProg & "\FIDUCIAL\dati\" & vbNewLine
-            Label1.Text = NomeFileDA
+            InfoScarico = InfoScarico & "Creato TAF per Comuni in " & DrivePregeoProg & "\FIDUCIAL\dati\" & vbNewLine
+            Label1.Text = InfoScarico
             Me.Refresh()
             '################################################################################
 
@@ -599,20 +599,20 @@ Public Class Form1
 
             Label9.Visible = False
 
-            NomeFileDA = NomeFileDA & "Creato : " & DrivePregeoProg & "\FIDUCIAL\dati\" & Mid(NomeFileDis, 1, 2) & ".DDD"
-            Label1.Text = NomeFileDA
+            InfoScarico = InfoScarico & "Creato : " & DrivePregeoProg & "\FIDUCIAL\dati\" & Mid(NomeFileDis, 1, 2) & ".DDD"
+            Label1.Text = InfoScarico
 
         End If
-        NomeFileDA = NomeFileDA & vbNewLine
-        Label1.Text = NomeFileDA
+        InfoScarico = InfoScarico & vbNewLine
+        Label1.Text = InfoScarico
 
         CaricaListaMisurate()
 
-        NomeFileDA = NomeFileDA & "Fatto!"
-        Label1.Text = NomeFileDA
+        InfoScarico = InfoScarico & "Fatto!"
+        Label1.Text = InfoScarico
 
 
-        MsgBox(NomeFileDA)
+        MsgBox(InfoScarico)
 
     End Sub
 
@@ -633,18 +633,18 @@ Public Class Form1
     Sub AggiornaComuneCombo1()
 
         Dim B As Long
-        Dim Combo3 As String
+        Dim Provincia As String
         Dim Adata
         Adata = Split(ComboBox1.Text, ",")
 
-        Combo3 = Adata(0)
+        Provincia = Adata(0)
 
         Button4.Text = "Scarica (TAF - MIS) " & ComboBox1.Text
 
         ListBox2.Items.Clear()
         For B = 0 To ListBox5.Items.Count - 1
-            If Mid(ListBox5.Items(B), 25, 2) = Combo3 Then
-                ListBox2.Items.Add(Combo3 & "|" & Mid(ListBox5.Items(B), 2, 4) & "|" & Microsoft.VisualBasic.Left(ListBox5.Items(B), 1) & "|" & Mid(ListBox5.Items(B), 63, 4) & "|" & Mid(ListBox5.Items(B), 29, 34) & "|")
+            If Mid(ListBox5.Items(B), 25, 2) = Provincia Then
+                ListBox2.Items.Add(Provincia & "|" & Mid(ListBox5.Items(B), 2, 4) & "|" & Microsoft.VisualBasic.Left(ListBox5.Items(B), 1) & "|" & Mid(ListBox5.Items(B), 63, 4) & "|" & Mid(ListBox5.Items(B), 29, 34) & "|")
             End If
         Next B
 
@@ -713,7 +713,6 @@ Public Class Form1
         If ListBox9.SelectedIndex < 0 Then Exit Sub
         Dim cFile As String
         cFile = DrivePregeoProg & "\FIDUCIAL\DATI\" & ListBox9.Items(ListBox9.SelectedIndex)
-        Dim appPath As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.System)
         System.Diagnostics.Process.Start("NOTEPAD.EXE", """" & cFile & """")
     End Sub
     Private Sub ListBox2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ListBox2.Click
@@ -722,7 +721,6 @@ Public Class Form1
         ' before the comma has two characters.
         cFile = DrivePregeoProg & "\pregeo\arch\" & Microsoft.VisualBasic.Left(ComboBox1.Text, 2) & "_COMUNI.DAT"
 
-        Dim appPath As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.System)
         System.Diagnostics.Process.Start("NOTEPAD.EXE", """" & cFile & """")
     End Sub
     '#######################################################################################################################################################################'
@@ -747,7 +745,6 @@ Public Class Form1
         Dim cFile As String
         cFile = CartellaOK_Geo & "\temp\Fiducial88.TXT"
 
-        Dim appPath As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.System)
         System.Diagnostics.Process.Start("NOTEPAD.EXE", """" & cFile & """")
     End Sub
 
@@ -804,7 +801,6 @@ Public Class Form1
                 cFile = PercorsoWindows & "\pregeo.ini"
         End Select
 
-        Dim appPath As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.System)
         System.Diagnostics.Process.Start("NOTEPAD.EXE", """" & cFile & """")
     End Sub
 
@@ -821,7 +817,6 @@ Public Class Form1
         End If
 
         cFile = Label10.Text
-        Dim appPath As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.System)
         System.Diagnostics.Process.Start("NOTEPAD.EXE", """" & cFile & """")
     End Sub
 
@@ -841,9 +836,8 @@ Public Class Form1
     End Sub
 
     Private Sub Label1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Label1.Click
-        Dim Dato As String = Label1.Text
         ' ASCII encoding turns any non-ASCII character of the log into '?'.
-        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\temp\InfoScaricoTAF_DIS.TXT", Dato, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\temp\InfoScaricoTAF_DIS.TXT", Label1.Text, False, System.Text.Encoding.ASCII)
         System.Diagnostics.Process.Start("NOTEPAD.EXE", """" & CartellaOK_Geo & "\temp\InfoScaricoTAF_DIS.TXT""")
     End Sub
 

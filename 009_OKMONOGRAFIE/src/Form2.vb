@@ -67,8 +67,7 @@ Public Class Form2
         FileRemoto = "https://www1.agenziaentrate.gov.it/servizi/Monografie/risultato.php?provincia=" & Replace(Mid(ListBox3.Text, 4), " ", "") & "&co=" & CoCo & "&foglio=" & Foglio
         Clipboard.Clear()
         Clipboard.SetText(FileRemoto)
-        Dim FileLocale As String = CartellaOK_Geo & "\temp\info.txt"
-        OK_Geo.FileLocale = FileLocale
+        OK_Geo.FileLocale = CartellaOK_Geo & "\temp\info.txt"
         OK_Geo.FileRemoto = FileRemoto
         DownLoadDiretto()
         If Not File.Exists(CartellaOK_Geo & "\temp\info.txt") Then
@@ -352,8 +351,7 @@ Public Class Form2
     End Sub
 
     Private Sub ToolStripButton4_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton4.Click
-        Dim FileRemoto As String = "http://www1.agenziaentrate.gov.it/servizi/Monografie/ricerca.php"
-        System.Diagnostics.Process.Start("xdg-open", FileRemoto)
+        System.Diagnostics.Process.Start("xdg-open", "http://www1.agenziaentrate.gov.it/servizi/Monografie/ricerca.php")
 
     End Sub
 
