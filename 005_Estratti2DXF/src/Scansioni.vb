@@ -613,16 +613,16 @@ Public Class Scansioni
         ' which the Trim below removes.
         Dim allegato = DecoMappa.ParolaFoglio
         If allegato = "" Then allegato = "0"
-        Dim allegato1 = DecoMappa.ParolaFoglio
+        Dim foglio = DecoMappa.ParolaFoglio
 
-        If Not IsNumeric(Microsoft.VisualBasic.Right(allegato1, 1)) Then
-            allegato = Microsoft.VisualBasic.Right(allegato1, 1)
-            allegato1 = Str(Val(allegato1))
+        If Not IsNumeric(Microsoft.VisualBasic.Right(foglio, 1)) Then
+            allegato = Microsoft.VisualBasic.Right(foglio, 1)
+            foglio = Str(Val(foglio))
         Else
             allegato = "0"
         End If
 
-        allegato1 = Trim(allegato1)
+        foglio = Trim(foglio)
         ' The letter found above reaches TextBox8. MosaicatoSiNo above 2 overrides both types, and
         ' "MOSAICATO" sends Button1_Click down the mosaic archive path.
         If DecoMappa.NuparX > 10 Or DecoMappa.NuparY > 10 Then
@@ -650,7 +650,7 @@ Public Class Scansioni
         ' Setting these boxes fires their TextChanged handlers, so the municipality lookup and
         ' ComponiNome run before the explicit call below.
         TextBox2.Text = comune1
-        TextBox3.Text = allegato1
+        TextBox3.Text = foglio
         TextBox8.Text = allegato
         ComponiNome()
 
