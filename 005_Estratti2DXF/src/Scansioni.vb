@@ -270,9 +270,7 @@ Public Class Scansioni
 
         FileCopy(Path.ChangeExtension(NomeFilePNG, "PNG"), FileRemoto)
 
-        Dim EMP As String
-        EMP = Label12.Text
-        My.Computer.FileSystem.WriteAllText(Path.ChangeExtension(FileRemoto, "EMP"), EMP, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(Path.ChangeExtension(FileRemoto, "EMP"), Label12.Text, False, System.Text.Encoding.ASCII)
 
 
         ' The PDF is moved (copied, then deleted) under the new name beside the archived PNG. Once
@@ -332,9 +330,7 @@ Public Class Scansioni
 
         ' The EMP places the first picture, the one the scan analysed, so it takes that picture's
         ' name; the PDF is moved beside the pictures under the new name.
-        Dim EMP As String
-        EMP = Label12.Text
-        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\ASEDM\0 Solo Mosaicati\" & NomeFilePiano & "1.EMP", EMP, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\ASEDM\0 Solo Mosaicati\" & NomeFilePiano & "1.EMP", Label12.Text, False, System.Text.Encoding.ASCII)
         If Dir(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileName(NomeFilePNG), vbNormal) <> "" Then
             FileCopy(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileName(NomeFilePNG), CartellaOK_Geo & "\ASEDM\0 Solo Mosaicati\" & NomeFilePiano & ".PDF")
             Kill(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileName(NomeFilePNG))
