@@ -496,8 +496,7 @@ Public Class Scansioni
             Exit Sub
         End If
 
-        Dim data_mappa1 As Date = FileDateTime(NomeFilePNG)
-        DecoMappa.ParolaData = Format(data_mappa1, "dd/MM/yyyy")
+        DecoMappa.ParolaData = Format(FileDateTime(NomeFilePNG), "dd/MM/yyyy")
 
         ' PDFtoIMG.exe gets no arguments. The only input prepared for it is this fixed-name copy.
         File.Copy(NomeFilePNG, CartellaOK_Geo & "\docs\OK_pdftopng.PDF", True)
