@@ -248,10 +248,10 @@ Public Class Particelle
             Me.Refresh()
 
 
-            Dim ListaTy
-            ListaTy = openFileDialog1.FileNames.ToArray()
-            For w = 0 To UBound(ListaTy)
-                FileRemoto = ListaTy(w)
+            Dim ListaFile
+            ListaFile = openFileDialog1.FileNames.ToArray()
+            For w = 0 To UBound(ListaFile)
+                FileRemoto = ListaFile(w)
                 ' A file already inside CartellaOK_Geo\P7M would be copied onto itself, so it is skipped.
                 If InStr(UCase(Replace(FileRemoto, "\", "/")), UCase(Replace(CartellaOK_Geo & "\P7M\", "\", "/"))) > 0 Then
                     MsgBox("Impossibile copiare i file su se stessi!")
@@ -327,15 +327,15 @@ Public Class Particelle
 
             Dim DatiEstratti As String
 
-            Dim ListaTy
+            Dim ListaFile
             Dim NomePDFin As String
             Dim NomePDFout As String
             Dim PDFtoTXT As String = Application.StartupPath & "\pdftotext.exe"
 
-            ListaTy = openFileDialog1.FileNames.ToArray()
+            ListaFile = openFileDialog1.FileNames.ToArray()
 
-            For w = 0 To UBound(ListaTy)
-                FileRemoto = ListaTy(w)
+            For w = 0 To UBound(ListaFile)
+                FileRemoto = ListaFile(w)
 
                 NomePDFin = FileRemoto
                 NomePDFout = IO.Path.ChangeExtension(FileRemoto, "TXT")
