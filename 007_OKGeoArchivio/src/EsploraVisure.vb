@@ -224,7 +224,7 @@ Public Class EsploraVisure
             .RestoreDirectory = False
             ' Mostra la finestra di dialogo
             If .ShowDialog() = DialogResult.OK Then
-                R = .FileNames.ToArray
+                R = .FileNames
                 For K = 0 To UBound(R)
                     FileRemoto = R(K)
                     'Copia tutti i file in CartellaOK_Geo\P7M

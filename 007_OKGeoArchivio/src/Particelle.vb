@@ -249,7 +249,7 @@ Public Class Particelle
 
 
             Dim ListaFile
-            ListaFile = openFileDialog1.FileNames.ToArray()
+            ListaFile = openFileDialog1.FileNames
             For w = 0 To UBound(ListaFile)
                 FileRemoto = ListaFile(w)
                 ' A file already inside CartellaOK_Geo\P7M would be copied onto itself, so it is skipped.
@@ -332,7 +332,7 @@ Public Class Particelle
             Dim NomePDFout As String
             Dim PDFtoTXT As String = Application.StartupPath & "\pdftotext.exe"
 
-            ListaFile = openFileDialog1.FileNames.ToArray()
+            ListaFile = openFileDialog1.FileNames
 
             For w = 0 To UBound(ListaFile)
                 FileRemoto = ListaFile(w)
