@@ -12,7 +12,7 @@ Public Class Particelle
     End Sub
     Public Sub CaricaParticelleDaEstratti()
 
-        Dim Puntatore, NomeFile, NomeFilePart As String
+        Dim Puntatore, TestoEstratto, TestoArchivio As String
 
         Dim w As Long
         Dim i As Long
@@ -31,9 +31,9 @@ Public Class Particelle
             If InStr(UCase(foundFile), ".EMP") Then ListBox1.Items.Add(foundFile)
         Next
         For w = 0 To ListBox1.Items.Count - 1
-            NomeFile = My.Computer.FileSystem.ReadAllText(ListBox1.Items(w))
-            NomeFilePart = ""
-            x = Split(NomeFile, vbCrLf)
+            TestoEstratto = My.Computer.FileSystem.ReadAllText(ListBox1.Items(w))
+            TestoArchivio = ""
+            x = Split(TestoEstratto, vbCrLf)
 
             ' Three empty fields are appended before splitting. Fields 3 and 4 of the first line
             ' name the target file, e.g. "PARTICELLE-" & s(3) & "-" & s(4) & ".txt".
@@ -46,7 +46,7 @@ Public Class Particelle
                 ' An existing archive is read first so that new rows are added to it.
                 If Dir(CartellaParticelle & "PARTICELLE-" & s(3) & "-" & s(4) & ".txt") = "" Then
                 Else
-                    NomeFilePart = My.Computer.FileSystem.ReadAllText(CartellaParticelle & "PARTICELLE-" & s(3) & "-" & s(4) & ".txt")
+                    TestoArchivio = My.Computer.FileSystem.ReadAllText(CartellaParticelle & "PARTICELLE-" & s(3) & "-" & s(4) & ".txt")
                 End If
 
 
@@ -55,17 +55,17 @@ Public Class Particelle
                 For i = 0 To UBound(x)
                     If InStr(x(i), "6|PARTICELLA|") > 0 Then
                         ' The match is on whole stored lines, each ending with CRLF.
-                        If InStr(vbCrLf & NomeFilePart, vbCrLf & x(i) & vbCrLf) > 0 Then
+                        If InStr(vbCrLf & TestoArchivio, vbCrLf & x(i) & vbCrLf) > 0 Then
                             'nn faccio nulla
                         Else
-                            NomeFilePart = NomeFilePart & x(i) & vbCrLf
+                            TestoArchivio = TestoArchivio & x(i) & vbCrLf
                         End If
                     End If
 
                 Next
 
                 ' The whole archive file is rewritten in UTF-8, as ReadAllText reads it back.
-                My.Computer.FileSystem.WriteAllText(CartellaParticelle & "PARTICELLE-" & s(3) & "-" & s(4) & ".txt", NomeFilePart, False, System.Text.Encoding.UTF8)
+                My.Computer.FileSystem.WriteAllText(CartellaParticelle & "PARTICELLE-" & s(3) & "-" & s(4) & ".txt", TestoArchivio, False, System.Text.Encoding.UTF8)
             End If
 
 
@@ -131,17 +131,17 @@ Public Class Particelle
     Private Sub ToolStripButton5_Click(sender As Object, e As EventArgs) Handles ToolStripButton5.Click
         Clipboard.Clear()
         Dim w As Long
-        Dim NomeFile As String
+        Dim Riga As String
         Dim Buffer As String = ""
         For w = 0 To ListBox2.Items.Count - 1
-            NomeFile = ListBox2.Items(w)
+            Riga = ListBox2.Items(w)
             ' Pipes, "per " and commas become tabs so that a spreadsheet splits each row into
             ' columns, e.g. "6|PARTICELLA|12,3" gives "6", "PARTICELLA", "12" and "3" in four
             ' cells.
-            NomeFile = Replace(NomeFile, "|", vbTab)
-            NomeFile = Replace(NomeFile, "per ", "per" & vbTab)
-            NomeFile = Replace(NomeFile, ",", vbTab)
-            Buffer = Buffer & NomeFile & vbCrLf
+            Riga = Replace(Riga, "|", vbTab)
+            Riga = Replace(Riga, "per ", "per" & vbTab)
+            Riga = Replace(Riga, ",", vbTab)
+            Buffer = Buffer & Riga & vbCrLf
         Next w
         If Buffer = "" Then Exit Sub
         Clipboard.SetText(Buffer)
@@ -150,15 +150,15 @@ Public Class Particelle
 
     Private Sub ToolStripButton6_Click(sender As Object, e As EventArgs) Handles ToolStripButton6.Click
         Dim w As Long
-        Dim NomeFile As String = ""
+        Dim Riga As String = ""
         ArchivioDitte = ""
         For w = 0 To ListBox2.Items.Count - 1
-            NomeFile = ListBox2.Items(w)
+            Riga = ListBox2.Items(w)
             ' This is also a substring check. ArchivioDitte is cleared first, so whatever it held
             ' before is lost.
-            If InStr(ArchivioDitte, NomeFile) > 0 Then
+            If InStr(ArchivioDitte, Riga) > 0 Then
             Else
-                ArchivioDitte = ArchivioDitte & NomeFile & vbCrLf
+                ArchivioDitte = ArchivioDitte & Riga & vbCrLf
             End If
 
 
