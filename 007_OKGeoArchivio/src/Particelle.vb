@@ -94,10 +94,8 @@ Public Class Particelle
         If ListBox1.SelectedIndex < 0 Then Exit Sub
         ListBox2.Items.Clear()
         Me.Text = "Archivio Particelle : " & ListBox1.Items.Item(ListBox1.SelectedIndex)
-        Dim NomeFile As String
-        NomeFile = My.Computer.FileSystem.ReadAllText(CartellaParticelle & ListBox1.Items(ListBox1.SelectedIndex))
         Dim w As Long, x As Object
-        x = Split(NomeFile, vbCrLf)
+        x = Split(My.Computer.FileSystem.ReadAllText(CartellaParticelle & ListBox1.Items(ListBox1.SelectedIndex)), vbCrLf)
         For w = 0 To UBound(x) - 1
             ListBox2.Items.Add(x(w))
         Next
