@@ -6,9 +6,7 @@ Public Class FusioneEStratti
         ListBox1.Items.Clear()
         For Each FileF As String In My.Computer.FileSystem.GetDirectories(CartellaOK_Geo & "\ARCHIVI\FUSIONI\")
             Dim vettore As Object
-            Dim stringa As String
-            stringa = FileF
-            vettore = Split(stringa, IO.Path.DirectorySeparatorChar)
+            vettore = Split(FileF, IO.Path.DirectorySeparatorChar)
             ' The last path segment is the folder name, shown as it is spelt.
             ListBox1.Items.Add(vettore(UBound(vettore)))
         Next
@@ -17,11 +15,9 @@ Public Class FusioneEStratti
 
     Private Sub ListBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListBox1.SelectedIndexChanged
         Dim vettore As Object
-        Dim stringa As String
         ListBox2.Items.Clear()
         For Each FileF As String In My.Computer.FileSystem.GetFiles(CartellaOK_Geo & "\ARCHIVI\FUSIONI\" & ListBox1.Items(ListBox1.SelectedIndex) & "\")
-            stringa = FileF
-            vettore = Split(stringa, IO.Path.DirectorySeparatorChar)
+            vettore = Split(FileF, IO.Path.DirectorySeparatorChar)
             ListBox2.Items.Add(vettore(UBound(vettore)))
         Next
         TextBox1.Visible = False
