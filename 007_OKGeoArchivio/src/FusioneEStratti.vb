@@ -58,9 +58,7 @@ Public Class FusioneEStratti
                 ListBox3.Left = TextBox1.Left
                 ListBox3.Height = TextBox1.Height
                 ListBox3.Width = TextBox1.Width
-                Dim aCapo As String
-                aCapo = My.Computer.FileSystem.ReadAllText(stringa)
-                vettore = Split(aCapo, vbCrLf)
+                vettore = Split(My.Computer.FileSystem.ReadAllText(stringa), vbCrLf)
                 ListBox3.Items.Clear()
                 ' The last piece is added only when not empty, so text ending in CRLF adds no
                 ' blank line: "A" CRLF "B" CRLF gives A, B, and so does "A" CRLF "B".
