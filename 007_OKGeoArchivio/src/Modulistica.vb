@@ -247,7 +247,7 @@ Public Class Modulistica
     Private Sub ToolStripButton9_Click(sender As Object, e As EventArgs) Handles ToolStripButton9.Click
 
         If ListBox1.SelectedIndex < 0 Then Exit Sub
-        Dim Contenuto As String, FileName As String, A
+        Dim FileName As String, A
         FileName = DrivePregeoProg & "\fiducial\modulistica\" & ListBox1.Items(ListBox1.SelectedIndex)
 
         A = Split(FileName, ".")
@@ -259,8 +259,7 @@ Public Class Modulistica
         ' The selected PDF is parsed again, as an import may have parsed another file since.
         PDF_Modulistica = My.Computer.FileSystem.ReadAllText(DrivePregeoProg & "\fiducial\modulistica\" & ListBox1.Items(ListBox1.SelectedIndex))
         EsplodiPDFPubblicoPregeo()
-        Contenuto = PDF_TempLibretto + PDF_Proposta
-        My.Computer.FileSystem.WriteAllText(FileName, Contenuto, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(FileName, PDF_TempLibretto + PDF_Proposta, False, System.Text.Encoding.ASCII)
 
         Dim myProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start(IO.Path.Combine(Application.StartupPath, "OK_GeoVisualizza.exe"), """" & FileName & """")
 
