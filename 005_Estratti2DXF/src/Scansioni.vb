@@ -270,9 +270,7 @@ Public Class Scansioni
 
         FileCopy(Path.ChangeExtension(NomeFilePNG, "PNG"), FileRemoto)
 
-        Dim EMP As String
-        EMP = Label12.Text
-        My.Computer.FileSystem.WriteAllText(Path.ChangeExtension(FileRemoto, "EMP"), EMP, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(Path.ChangeExtension(FileRemoto, "EMP"), Label12.Text, False, System.Text.Encoding.ASCII)
 
 
         ' The PDF is moved (copied, then deleted) under the new name beside the archived PNG. Once
@@ -332,9 +330,7 @@ Public Class Scansioni
 
         ' The EMP places the first picture, the one the scan analysed, so it takes that picture's
         ' name; the PDF is moved beside the pictures under the new name.
-        Dim EMP As String
-        EMP = Label12.Text
-        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\ASEDM\0 Solo Mosaicati\" & NomeFilePiano & "1.EMP", EMP, False, System.Text.Encoding.ASCII)
+        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\ASEDM\0 Solo Mosaicati\" & NomeFilePiano & "1.EMP", Label12.Text, False, System.Text.Encoding.ASCII)
         If Dir(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileName(NomeFilePNG), vbNormal) <> "" Then
             FileCopy(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileName(NomeFilePNG), CartellaOK_Geo & "\ASEDM\0 Solo Mosaicati\" & NomeFilePiano & ".PDF")
             Kill(CartellaOK_Geo & "\ASEDM\PDF\" & IO.Path.GetFileName(NomeFilePNG))
@@ -500,8 +496,7 @@ Public Class Scansioni
             Exit Sub
         End If
 
-        Dim data_mappa1 As Date = FileDateTime(NomeFilePNG)
-        DecoMappa.ParolaData = Format(data_mappa1, "dd/MM/yyyy")
+        DecoMappa.ParolaData = Format(FileDateTime(NomeFilePNG), "dd/MM/yyyy")
 
         ' PDFtoIMG.exe gets no arguments. The only input prepared for it is this fixed-name copy.
         File.Copy(NomeFilePNG, CartellaOK_Geo & "\docs\OK_pdftopng.PDF", True)
@@ -613,16 +608,16 @@ Public Class Scansioni
         ' which the Trim below removes.
         Dim allegato = DecoMappa.ParolaFoglio
         If allegato = "" Then allegato = "0"
-        Dim allegato1 = DecoMappa.ParolaFoglio
+        Dim foglio = DecoMappa.ParolaFoglio
 
-        If Not IsNumeric(Microsoft.VisualBasic.Right(allegato1, 1)) Then
-            allegato = Microsoft.VisualBasic.Right(allegato1, 1)
-            allegato1 = Str(Val(allegato1))
+        If Not IsNumeric(Microsoft.VisualBasic.Right(foglio, 1)) Then
+            allegato = Microsoft.VisualBasic.Right(foglio, 1)
+            foglio = Str(Val(foglio))
         Else
             allegato = "0"
         End If
 
-        allegato1 = Trim(allegato1)
+        foglio = Trim(foglio)
         ' The letter found above reaches TextBox8. MosaicatoSiNo above 2 overrides both types, and
         ' "MOSAICATO" sends Button1_Click down the mosaic archive path.
         If DecoMappa.NuparX > 10 Or DecoMappa.NuparY > 10 Then
@@ -650,7 +645,7 @@ Public Class Scansioni
         ' Setting these boxes fires their TextChanged handlers, so the municipality lookup and
         ' ComponiNome run before the explicit call below.
         TextBox2.Text = comune1
-        TextBox3.Text = allegato1
+        TextBox3.Text = foglio
         TextBox8.Text = allegato
         ComponiNome()
 

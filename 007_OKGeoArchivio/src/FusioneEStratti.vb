@@ -6,9 +6,7 @@ Public Class FusioneEStratti
         ListBox1.Items.Clear()
         For Each FileF As String In My.Computer.FileSystem.GetDirectories(CartellaOK_Geo & "\ARCHIVI\FUSIONI\")
             Dim vettore As Object
-            Dim stringa As String
-            stringa = FileF
-            vettore = Split(stringa, IO.Path.DirectorySeparatorChar)
+            vettore = Split(FileF, IO.Path.DirectorySeparatorChar)
             ' The last path segment is the folder name, shown as it is spelt.
             ListBox1.Items.Add(vettore(UBound(vettore)))
         Next
@@ -17,11 +15,9 @@ Public Class FusioneEStratti
 
     Private Sub ListBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListBox1.SelectedIndexChanged
         Dim vettore As Object
-        Dim stringa As String
         ListBox2.Items.Clear()
         For Each FileF As String In My.Computer.FileSystem.GetFiles(CartellaOK_Geo & "\ARCHIVI\FUSIONI\" & ListBox1.Items(ListBox1.SelectedIndex) & "\")
-            stringa = FileF
-            vettore = Split(stringa, IO.Path.DirectorySeparatorChar)
+            vettore = Split(FileF, IO.Path.DirectorySeparatorChar)
             ListBox2.Items.Add(vettore(UBound(vettore)))
         Next
         TextBox1.Visible = False
@@ -62,9 +58,7 @@ Public Class FusioneEStratti
                 ListBox3.Left = TextBox1.Left
                 ListBox3.Height = TextBox1.Height
                 ListBox3.Width = TextBox1.Width
-                Dim aCapo As String
-                aCapo = My.Computer.FileSystem.ReadAllText(stringa)
-                vettore = Split(aCapo, vbCrLf)
+                vettore = Split(My.Computer.FileSystem.ReadAllText(stringa), vbCrLf)
                 ListBox3.Items.Clear()
                 ' The last piece is added only when not empty, so text ending in CRLF adds no
                 ' blank line: "A" CRLF "B" CRLF gives A, B, and so does "A" CRLF "B".
