@@ -1,5 +1,5 @@
 ''' <summary>
-''' The code-behind of Form1 that the other parts lack: the start (folders, settings, the file or the
+''' The code-behind of Form1 that its other files lack: the start (folders, settings, the file or the
 ''' mosaic of the command line), the mouse, the size, the closing, the files dropped on the form and
 ''' the menu items whose handlers no file holds.
 ''' </summary>
