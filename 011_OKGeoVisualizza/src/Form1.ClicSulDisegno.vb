@@ -613,7 +613,6 @@ Fine:
                         Clipboard.SetText(Tosto)
                         My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\temp\INFO.TXT", Tosto, False, System.Text.Encoding.ASCII)
                         TmpS = OK_Geo.CartellaOK_Geo & "\temp\INFO.TXT"
-                        Dim Percorso As String = System.Environment.GetFolderPath(Environment.SpecialFolder.System)
                         ' The result file is opened in Notepad.
                         Process.Start("NOTEPAD.EXE", """" & TmpS & """")
                     Case Cornice

@@ -432,11 +432,10 @@ Partial Public Class Form1
         ' Overwrites the previous report each run; the temp folder must already exist.
         My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\temp\INFO.TXT", INFO, False, System.Text.Encoding.ASCII)
 
-        Dim NomeFileTesto, NomeEseguibile As String
+        Dim NomeFileTesto As String
 
         NomeFileTesto = CartellaOK_Geo & "\temp\INFO.TXT"
         ' Notepad is started by name; the process is not waited on.
-        NomeEseguibile = Environment.GetFolderPath(Environment.SpecialFolder.System)
 
         Dim StartProgramProcessInfo As New ProcessStartInfo("NOTEPAD.EXE", """" & NomeFileTesto & """")
         Dim m_StartProgramProcess = New Process

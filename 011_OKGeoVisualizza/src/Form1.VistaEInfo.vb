@@ -235,9 +235,8 @@ Partial Public Class Form1
         ' ASCII encoding turns any non-ASCII character into '?' in the file. The clipboard copy
         ' keeps the original characters.
         My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\temp\INFO.TXT", INFO, False, System.Text.Encoding.ASCII)
-        Dim s, s2 As String
+        Dim s As String
         s = CartellaOK_Geo & "\temp\INFO.TXT"
-        s2 = System.Environment.GetFolderPath(Environment.SpecialFolder.System)
         Process.Start("NOTEPAD.EXE", """" & s & """")
 
     End Sub
@@ -320,9 +319,8 @@ Partial Public Class Form1
     ''' Opens DISTANZE.TXT as it is. Nothing is written to it here.
     ''' </summary>
     Private Sub ElencoDistanzeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ElencoDistanzeToolStripMenuItem.Click
-        Dim s, s2 As String
+        Dim s As String
         s = CartellaOK_Geo & "\temp\DISTANZE.txt"
-        s2 = System.Environment.GetFolderPath(Environment.SpecialFolder.System)
         Process.Start("NOTEPAD.EXE", """" & s & """")
     End Sub
 
@@ -330,7 +328,7 @@ Partial Public Class Form1
 
         Dim x As Integer
         Dim FOR_CONTROSIGLE As Object
-        Dim RISULTATO, s2 As String
+        Dim RISULTATO As String
         RISULTATO = ""
         If SplitEMP Is Nothing Then
             MsgBox("Nessuna Particella nel Libretto o nell'Estratto!")
@@ -356,7 +354,6 @@ Partial Public Class Form1
         Clipboard.SetText(RISULTATO)
         My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\temp\INFO.TXT", RISULTATO, False, System.Text.Encoding.ASCII)
         RISULTATO = CartellaOK_Geo & "\temp\INFO.TXT"
-        s2 = System.Environment.GetFolderPath(Environment.SpecialFolder.System)
         Process.Start("NOTEPAD.EXE", """" & RISULTATO & """")
     End Sub
 
