@@ -595,7 +595,7 @@ Module Ridisegna
             ' Disposes the Graphics even when drawing throws. In that case the exception leaves
             ' the method before the assignment below, so the previous image stays on screen.
             If g IsNot Nothing Then
-                CType(g, IDisposable).Dispose()
+                g.Dispose()
             End If
             drawFontballo.Dispose() : drawFontballo2.Dispose() : PennaPNG.Dispose()
         End Try
