@@ -22,7 +22,7 @@ Module Ridisegna
         Dim drawFontballo As New Font("Calibri", AltezzaFont, FontStyle.Regular)
         Dim drawFontballo2 As New Font("Calibri", AltezzaFont, FontStyle.Regular)
 
-        Dim Centinaia, Visibile As Integer
+        Dim Raggio, Visibile As Integer
         Dim PartiNome As Object
 
         Dim PCx, PCy As Single
@@ -190,12 +190,12 @@ Module Ridisegna
                             PennaLinea.Width = 4
                             PennaLinea.DashStyle = DashStyle.Solid
                             ' The radius is the full segment length, rounded to a whole pixel
-                            ' because Centinaia is an Integer, and the circle is centred on the
+                            ' because Raggio is an Integer, and the circle is centred on the
                             ' midpoint. For example, endpoints (0,0) and (30,40) give radius 50
                             ' around (15,20). The circle is drawn before the off-canvas test and
                             ' ignores Congela.
-                            Centinaia = Math.Sqrt((Px2 - Px1) ^ 2 + (Py2 - Py1) ^ 2)
-                            g.DrawEllipse(PennaLinea, (Px1 + Px2) / 2 - Centinaia, (Py1 + Py2) / 2 - Centinaia, Centinaia * 2, Centinaia * 2)
+                            Raggio = Math.Sqrt((Px2 - Px1) ^ 2 + (Py2 - Py1) ^ 2)
+                            g.DrawEllipse(PennaLinea, (Px1 + Px2) / 2 - Raggio, (Py1 + Py2) / 2 - Raggio, Raggio * 2, Raggio * 2)
                         Case "RILIEVO_RC"
                             PennaLinea.Color = Color.Red
                             PennaLinea.Width = 2
