@@ -146,11 +146,11 @@ Module ConfiguraGrafica
         I = 0
         ' The search is seeded with point 0, so index 0 is read even when PuntoNumero is zero.
         Distanza = Math.Sqrt((PuntoX(I) - IncrocioXX) ^ 2 + (PuntoY(I) - IncrocioYY) ^ 2)
-        Dim Minimo As Double
+        Dim DistanzaPunto As Double
         For I = 0 To PuntoNumero - 1
-            Minimo = Math.Sqrt((PuntoX(I) - IncrocioXX) ^ 2 + (PuntoY(I) - IncrocioYY) ^ 2)
-            If Minimo < Distanza Then
-                Distanza = Minimo
+            DistanzaPunto = Math.Sqrt((PuntoX(I) - IncrocioXX) ^ 2 + (PuntoY(I) - IncrocioYY) ^ 2)
+            If DistanzaPunto < Distanza Then
+                Distanza = DistanzaPunto
                 P1 = I
             End If
         Next
@@ -190,13 +190,13 @@ Module ConfiguraGrafica
         P1 = 0
         I = 0
         Distanza = Math.Sqrt((PuntoX(I) - IncrocioXX) ^ 2 + (PuntoY(I) - IncrocioYY) ^ 2)
-        Dim Minimo As Double
+        Dim DistanzaPunto As Double
         Select Case Comando_Disegno
             Case Disegna_Punto_Estratto
                 For I = 0 To PuntoNumero - 1
-                    Minimo = Math.Sqrt((PuntoX(I) - IncrocioXX) ^ 2 + (PuntoY(I) - IncrocioYY) ^ 2)
-                    If Minimo < Distanza Then
-                        Distanza = Minimo
+                    DistanzaPunto = Math.Sqrt((PuntoX(I) - IncrocioXX) ^ 2 + (PuntoY(I) - IncrocioYY) ^ 2)
+                    If DistanzaPunto < Distanza Then
+                        Distanza = DistanzaPunto
                         P1 = I
                     End If
                 Next
@@ -215,9 +215,9 @@ Module ConfiguraGrafica
                 ' The survey points are searched, so the seed is not a distance from the extract's.
                 Distanza = Double.MaxValue
                 For I = 0 To PuntoTot - 1
-                    Minimo = Math.Sqrt((Punto(I).X1 - IncrocioXX) ^ 2 + (Punto(I).Y1 - IncrocioYY) ^ 2)
-                    If Minimo < Distanza Then
-                        Distanza = Minimo
+                    DistanzaPunto = Math.Sqrt((Punto(I).X1 - IncrocioXX) ^ 2 + (Punto(I).Y1 - IncrocioYY) ^ 2)
+                    If DistanzaPunto < Distanza Then
+                        Distanza = DistanzaPunto
                         P1 = I
                     End If
                 Next
@@ -546,15 +546,15 @@ Module ConfiguraGrafica
         PuntoMouseX = IncrocioXX
         PuntoMouseY = IncrocioYY
         PuntoMouseZ = IncrocioZZ
-        Dim Minimo As Double
+        Dim DistanzaPunto As Double
         ' Start value for the minimum search. Points coded KILL are never picked.
         Distanza = 50000000
         PuntoIndice = -1
         For I = 0 To PuntoTot - 1
             If Punto(I).Codice <> "KILL" Then
-                Minimo = Math.Sqrt((Punto(I).X1 - IncrocioXX) ^ 2 + (Punto(I).Y1 - IncrocioYY) ^ 2)
-                If Minimo < Distanza Then
-                    Distanza = Minimo
+                DistanzaPunto = Math.Sqrt((Punto(I).X1 - IncrocioXX) ^ 2 + (Punto(I).Y1 - IncrocioYY) ^ 2)
+                If DistanzaPunto < Distanza Then
+                    Distanza = DistanzaPunto
                     PuntoMouseNome = Punto(I).Nome
                     PuntoMouseX = Punto(I).X1
                     PuntoMouseY = Punto(I).Y1
