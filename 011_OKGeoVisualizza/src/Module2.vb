@@ -141,7 +141,7 @@ Module Module2
         Dim fd_out As SaveFileDialog = New SaveFileDialog()
         Dim strFileDXF As String
         Dim ElencoMappe As String
-        Dim Punto As Integer
+        Dim IdRaster As Integer
 
         fd_out.Title = "Inserisci il Nome della Mappa DXF da creare"
         fd_out.Filter = "File DXF (*.DXF)|*.DXF"
@@ -161,28 +161,28 @@ Module Module2
         End If
 
         ElencoMappe = ""
-        For Punto = 0 To RasterTot - 1
-            FileRemoto = System.IO.Path.GetDirectoryName(PNG(Punto).PNGNome) + "\" + System.IO.Path.GetFileName(PNG(Punto).PNGNome)
-            FileLocale = System.IO.Path.GetDirectoryName(strFileDXF) + "\" + System.IO.Path.GetFileName(PNG(Punto).PNGNome)
+        For IdRaster = 0 To RasterTot - 1
+            FileRemoto = System.IO.Path.GetDirectoryName(PNG(IdRaster).PNGNome) + "\" + System.IO.Path.GetFileName(PNG(IdRaster).PNGNome)
+            FileLocale = System.IO.Path.GetDirectoryName(strFileDXF) + "\" + System.IO.Path.GetFileName(PNG(IdRaster).PNGNome)
             ' Each raster and its EMP are copied next to the DXF, and FileCopy raises an error if
             ' either file is missing.
             FileCopy(FileRemoto, FileLocale)
             FileCopy(System.IO.Path.ChangeExtension(FileRemoto, "EMP"), System.IO.Path.ChangeExtension(FileLocale, "EMP"))
-            ComponiRigaMappeTXT(PNG(Punto).EMP)
+            ComponiRigaMappeTXT(PNG(IdRaster).EMP)
             ' Each row is the RigaMappe set by ComponiRigaMappeTXT, then the local path, then "|".
             ElencoMappe = ElencoMappe + RigaMappe + System.IO.Path.GetFullPath(FileLocale) + "|" + vbCrLf
             'TRATTO SAVE RASTER 28.11.23 Trasformazione Mappa Scala Padre originale
             'TRATTO SAVE RASTER XX.12.23 Trasformazione Mappa Fg
-            FileRemoto = System.IO.Path.GetDirectoryName(PNG(Punto).PNGNome) + "\" + System.IO.Path.GetFileNameWithoutExtension(PNG(Punto).PNGNome) + "_SC.PNG"
-            FileLocale = System.IO.Path.GetDirectoryName(strFileDXF) + "\" + System.IO.Path.GetFileNameWithoutExtension(PNG(Punto).PNGNome) + "_SC.PNG"
+            FileRemoto = System.IO.Path.GetDirectoryName(PNG(IdRaster).PNGNome) + "\" + System.IO.Path.GetFileNameWithoutExtension(PNG(IdRaster).PNGNome) + "_SC.PNG"
+            FileLocale = System.IO.Path.GetDirectoryName(strFileDXF) + "\" + System.IO.Path.GetFileNameWithoutExtension(PNG(IdRaster).PNGNome) + "_SC.PNG"
             ' The _SC companion is optional, but when it exists its EMP must exist too.
             If Dir(FileRemoto) <> "" Then
                 FileCopy(FileRemoto, FileLocale)
                 FileCopy(System.IO.Path.ChangeExtension(FileRemoto, "EMP"), System.IO.Path.ChangeExtension(FileLocale, "EMP"))
-                ComponiRigaMappeTXT(PNG(Punto).EMP)
+                ComponiRigaMappeTXT(PNG(IdRaster).EMP)
                 ElencoMappe = ElencoMappe + RigaMappe + System.IO.Path.GetFullPath(FileLocale) + "|" + vbCrLf
             End If
-        Next Punto
+        Next IdRaster
 
         ' The list is never empty here because at least one raster exists.
         Clipboard.SetText(ElencoMappe) 'Copio nella Clipboard la Riga del Layer Locale
