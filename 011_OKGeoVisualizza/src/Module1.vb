@@ -893,7 +893,7 @@ Module Module1
         ' rimumera i punti dell'estratto a partire dall'ultimo numero più uno
         ' questo serve per non avere che alcuni punti dell'estratto siano uguali a punti originali
         Dim i As Long
-        Dim CoordinatePunto As String
+        Dim VecchioNome As String
         Dim NuovoNome As String
         Dim SplitI
         Dim Temp As String = ""
@@ -912,12 +912,12 @@ Module Module1
         For i = 0 To UBound(SplitEMP) - 1
             If Val(SplitEMP(i)) = 8 Then
                 SplitI = Split(SplitEMP(i), "|")
-                CoordinatePunto = SplitI(1)
-                Lettera = Microsoft.VisualBasic.Right(CoordinatePunto, 1)
+                VecchioNome = SplitI(1)
+                Lettera = Microsoft.VisualBasic.Right(VecchioNome, 1)
                 NuovoNome = "|" & Temp & Lettera & "|"
                 ' Replacing with the bars on both sides only swaps whole fields, never part of a
                 ' longer name.
-                EMP = Replace(EMP, "|" & CoordinatePunto & "|", NuovoNome)
+                EMP = Replace(EMP, "|" & VecchioNome & "|", NuovoNome)
                 Temp = Trim(Str(Val(Temp) + 1))
             End If
         Next
@@ -1002,7 +1002,7 @@ Module Module1
         ' estraggo i punti
         Dim QuotaRiferimento As Double
         Dim TipoPunto As String
-        Const CoordinatePunto As String = ""
+        Const DescrizionePunto As String = ""
         Dim i As Long
 
         For i = 0 To PuntoNumero - 1
@@ -1010,24 +1010,24 @@ Module Module1
             TipoPunto = Microsoft.VisualBasic.Right(PuntoNome(i), 1)
             Select Case TipoPunto
                 Case "S"
-                    AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, CoordinatePunto, "ESTRATTO_SS", "ESTRATTO_SS")
+                    AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, DescrizionePunto, "ESTRATTO_SS", "ESTRATTO_SS")
                 Case "T"
-                    AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, CoordinatePunto, "ESTRATTO_TT", "ESTRATTO_TT")
+                    AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, DescrizionePunto, "ESTRATTO_TT", "ESTRATTO_TT")
                 Case "%"
-                    AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, CoordinatePunto, "ESTRATTO_%%", "ESTRATTO_%%")
+                    AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, DescrizionePunto, "ESTRATTO_%%", "ESTRATTO_%%")
                 Case "L"
-                    AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, CoordinatePunto, "ESTRATTO_LL", "ESTRATTO_LL")
+                    AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, DescrizionePunto, "ESTRATTO_LL", "ESTRATTO_LL")
                 Case "#"
-                    AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, CoordinatePunto, "ESTRATTO_##", "ESTRATTO_##")
+                    AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, DescrizionePunto, "ESTRATTO_##", "ESTRATTO_##")
                 Case "@"
-                    AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, CoordinatePunto, "ESTRATTO_@@", "ESTRATTO_@@")
+                    AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, DescrizionePunto, "ESTRATTO_@@", "ESTRATTO_@@")
                 Case "*"
-                    AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, CoordinatePunto, "ESTRATTO_**", "ESTRATTO_**")
+                    AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, DescrizionePunto, "ESTRATTO_**", "ESTRATTO_**")
                 Case Else
                     If Microsoft.VisualBasic.Left(PuntoNome(i), 2) = "PF" Then
-                        AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, CoordinatePunto, "ESTRATTO_PF", "ESTRATTO_PF")
+                        AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, DescrizionePunto, "ESTRATTO_PF", "ESTRATTO_PF")
                     Else
-                        AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, CoordinatePunto, "RILIEVO_**", "RILIEVO_**")
+                        AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, DescrizionePunto, "RILIEVO_**", "RILIEVO_**")
                     End If
             End Select
         Next
@@ -1037,9 +1037,9 @@ Module Module1
             For i = 0 To NumeroParticelle - 1
                 ' A "+" in the name marks a building centre, which goes to its own layer.
                 If InStr(NParticella(i), "+") > 0 Then
-                    AggiungiPunto(NParticella(i), XParticella(i), YParticella(i), QuotaRiferimento, CoordinatePunto, "ESTRATTO_FF", "ESTRATTO_FF")
+                    AggiungiPunto(NParticella(i), XParticella(i), YParticella(i), QuotaRiferimento, DescrizionePunto, "ESTRATTO_FF", "ESTRATTO_FF")
                 Else
-                    AggiungiPunto(NParticella(i), XParticella(i), YParticella(i), QuotaRiferimento, CoordinatePunto, "ESTRATTO_PP", "ESTRATTO_PP")
+                    AggiungiPunto(NParticella(i), XParticella(i), YParticella(i), QuotaRiferimento, DescrizionePunto, "ESTRATTO_PP", "ESTRATTO_PP")
                 End If
             Next
 
