@@ -1307,13 +1307,13 @@ Module Module1
     ''' </summary>
     Sub SalvaConNome()
 
-        Dim openFileDialog1 As New SaveFileDialog
-        openFileDialog1.Filter = "Team Geo File (*.TGF)|*.TGF"
-        openFileDialog1.FilterIndex = 1
-        openFileDialog1.RestoreDirectory = False
+        Dim saveFileDialog1 As New SaveFileDialog
+        saveFileDialog1.Filter = "Team Geo File (*.TGF)|*.TGF"
+        saveFileDialog1.FilterIndex = 1
+        saveFileDialog1.RestoreDirectory = False
         Dim percorso As String
-        If openFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-            percorso = openFileDialog1.FileName
+        If saveFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            percorso = saveFileDialog1.FileName
             If Dir(percorso) <> "" Then
                 FileCopy(percorso, System.IO.Path.ChangeExtension(percorso, "TGK"))
             End If
