@@ -1213,7 +1213,7 @@ Module Module1
         Dim rr As String
         Dim Vector
         Dim r
-        Dim TempCartella As String
+        Dim FileRasterSC As String
         Dim TempEMP As String
 
         RasterTot = 0
@@ -1221,17 +1221,17 @@ Module Module1
         LineaTot = 0
         DXC = ""
 
-        For Each Cartella As String In My.Computer.FileSystem.GetFiles(
+        For Each FileRaster As String In My.Computer.FileSystem.GetFiles(
       CartellaLavoro,
     FileIO.SearchOption.SearchTopLevelOnly, "*.PNG")
 
             ' This read also runs for "_SC" images before they are skipped, which is why
             ' EliminaCartiglioGrafica copies the EMP to a "_SC.EMP".
-            TempEMP = My.Computer.FileSystem.ReadAllText(System.IO.Path.ChangeExtension(Cartella, "EMP"))
+            TempEMP = My.Computer.FileSystem.ReadAllText(System.IO.Path.ChangeExtension(FileRaster, "EMP"))
 
 
             '. il PNG deve arrivare fino a qui e non locale
-            If InStr(UCase(Cartella), "_SC.PNG") > 0 Then
+            If InStr(UCase(FileRaster), "_SC.PNG") > 0 Then
             Else
                 Vector = Split(TempEMP, vbCrLf)
                 ' Fields 2, 3 and 4 of the last line are north, east and scale, as written by
@@ -1239,23 +1239,23 @@ Module Module1
                 r = Split(Vector(UBound(Vector) - 1), "|")
 
                 ' aggiunta ridimensiona
-                PNG(RasterTot).PNGNome = Cartella
+                PNG(RasterTot).PNGNome = FileRaster
                 PNG(RasterTot).YPNG = Val(r(2))
                 PNG(RasterTot).XPNG = Val(r(3))
                 ' Image.FromFile keeps the file open while the image is alive, so these files
                 ' cannot be deleted or replaced meanwhile; the image the slot held is released.
                 If PNG(RasterTot).PNGImmagine IsNot Nothing Then PNG(RasterTot).PNGImmagine.Dispose()
-                PNG(RasterTot).PNGImmagine = Image.FromFile(Cartella)
+                PNG(RasterTot).PNGImmagine = Image.FromFile(FileRaster)
                 PNG(RasterTot).ScalaPNG = Val(r(4))
 
                 PNG(RasterTot).Base = PNG(RasterTot).PNGImmagine.Width
                 PNG(RasterTot).Altezza = PNG(RasterTot).PNGImmagine.Height
                 PNG(RasterTot).EMP = TempEMP
 
-                TempCartella = System.IO.Path.GetDirectoryName(Cartella) & "\" & System.IO.Path.GetFileNameWithoutExtension(Cartella) & "_SC.PNG"
-                If Dir(TempCartella) <> "" Then
+                FileRasterSC = System.IO.Path.GetDirectoryName(FileRaster) & "\" & System.IO.Path.GetFileNameWithoutExtension(FileRaster) & "_SC.PNG"
+                If Dir(FileRasterSC) <> "" Then
                     If PNG(RasterTot).PNGImmagineSC IsNot Nothing Then PNG(RasterTot).PNGImmagineSC.Dispose()
-                    PNG(RasterTot).PNGImmagineSC = Image.FromFile(TempCartella)
+                    PNG(RasterTot).PNGImmagineSC = Image.FromFile(FileRasterSC)
                 End If
                 RasterTot = RasterTot + 1
             End If
@@ -1263,28 +1263,28 @@ Module Module1
 
 
         ' finestra in salita ..
-        For Each Cartella As String In My.Computer.FileSystem.GetFiles(
+        For Each FileRaster As String In My.Computer.FileSystem.GetFiles(
       CartellaLavoro,
     FileIO.SearchOption.SearchTopLevelOnly, "*.JPG", "*.TIF")
 
-            TempEMP = My.Computer.FileSystem.ReadAllText(System.IO.Path.ChangeExtension(Cartella, If(UCase(System.IO.Path.GetExtension(Cartella)) = ".TIF", "EMF", "EMG")))
+            TempEMP = My.Computer.FileSystem.ReadAllText(System.IO.Path.ChangeExtension(FileRaster, If(UCase(System.IO.Path.GetExtension(FileRaster)) = ".TIF", "EMF", "EMG")))
 
             Vector = Split(TempEMP, vbCrLf)
             r = Split(Vector(UBound(Vector) - 1), "|")
 
             ' *** aggiunta ridimensiona
-            PNG(RasterTot).PNGNome = Cartella
+            PNG(RasterTot).PNGNome = FileRaster
             PNG(RasterTot).YPNG = Val(r(2))
             PNG(RasterTot).XPNG = Val(r(3))
 
             ' The JPG passes through the clipboard, so whatever the user had copied is lost, and
             ' the clipboard is cleared afterwards.
-            Using Copia As Image = System.Drawing.Image.FromFile(Cartella)
+            Using Copia As Image = System.Drawing.Image.FromFile(FileRaster)
                 Clipboard.SetImage(Copia)
             End Using
 
             If PNG(RasterTot).PNGImmagine IsNot Nothing Then PNG(RasterTot).PNGImmagine.Dispose()
-            PNG(RasterTot).PNGImmagine = System.Drawing.Image.FromFile(Cartella)
+            PNG(RasterTot).PNGImmagine = System.Drawing.Image.FromFile(FileRaster)
             PNG(RasterTot).Base = PNG(RasterTot).PNGImmagine.Width
             PNG(RasterTot).Altezza = PNG(RasterTot).PNGImmagine.Height
 
