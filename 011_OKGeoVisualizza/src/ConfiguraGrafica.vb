@@ -447,16 +447,16 @@ Module ConfiguraGrafica
         ' When the count is a multiple of ten, the last name has already ended a line, and this
         ' drops the blank line that follows.
         Contorno = Replace(Contorno, vbCrLf & vbCrLf, vbCrLf)
-        Dim spazio As Object
-        spazio = Split(Contorno, vbCrLf)
+        Dim RigheContorno As Object
+        RigheContorno = Split(Contorno, vbCrLf)
         ' Only the first line carries the vertex count and the name and area fields. Continuation
         ' lines get count 0 and a closing NC.
-        spazio(0) = spazio(0) & "NC|" & StringaPubblica & "|" & StringaPubblica & "|" & TempEstrattoParticelle & "|"
+        RigheContorno(0) = RigheContorno(0) & "NC|" & StringaPubblica & "|" & StringaPubblica & "|" & TempEstrattoParticelle & "|"
         ' UBound - 1 skips the empty element after the final line break.
-        For I = 1 To UBound(spazio) - 1
-            spazio(I) = "7|0|" & spazio(I) & "NC|"
+        For I = 1 To UBound(RigheContorno) - 1
+            RigheContorno(I) = "7|0|" & RigheContorno(I) & "NC|"
         Next
-        Contorno = Join(spazio, vbCrLf)
+        Contorno = Join(RigheContorno, vbCrLf)
 
         TempNuoviContorni = TempNuoviContorni & Replace(Contorno, ",", ".")
         NumeroAnteprimaContorno = 0
