@@ -568,7 +568,7 @@ Fine:
                         ' which the averaging loop relies on.
                         ListaMisurate.Sort()
                         Dim Tosto, TmpS As String
-                        Dim V, Vprec As Array
+                        Dim V, Vsucc As Array
                         Tosto = ""
                         Dim Contamedie As Long = 0
                         Dim somma As Double = 0
@@ -578,8 +578,8 @@ Fine:
                         ' 25.120 over 2, then 30.000 over 1.
                         For i = 0 To ListaMisurate.Count - 2
                             V = Split(ListaMisurate(i), " ")
-                            Vprec = Split(ListaMisurate(i + 1), " ")
-                            If V(0) <> Vprec(0) Then
+                            Vsucc = Split(ListaMisurate(i + 1), " ")
+                            If V(0) <> Vsucc(0) Then
                                 ' V(1) is the first value after the pair key, taken from field 4
                                 ' of the record.
                                 somma += Val(V(1))
@@ -604,8 +604,8 @@ Fine:
                         ' After the For loop, i equals Count-1 (or 0 when Count is 1), so this is
                         ' the last line. somma and Contamedie still hold its open group.
                         Tosto = Tosto + ListaMisurate(i) + vbCrLf
-                        Vprec = Split(ListaMisurate(i), " ")
-                        somma += Val(Vprec(1))
+                        Vsucc = Split(ListaMisurate(i), " ")
+                        somma += Val(Vsucc(1))
                         Contamedie += 1
                         somma = somma / Contamedie
                         Tosto = Tosto + "                      Media = " + Replace(Format(somma, "########0.000"), ",", ".") + " " + Format(Contamedie, "####0") + vbCrLf
