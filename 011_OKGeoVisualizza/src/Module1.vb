@@ -893,7 +893,7 @@ Module Module1
         ' rimumera i punti dell'estratto a partire dall'ultimo numero più uno
         ' questo serve per non avere che alcuni punti dell'estratto siano uguali a punti originali
         Dim i As Long
-        Dim CoordinatePunto As String
+        Dim VecchioNome As String
         Dim NuovoNome As String
         Dim SplitI
         Dim Temp As String = ""
@@ -912,12 +912,12 @@ Module Module1
         For i = 0 To UBound(SplitEMP) - 1
             If Val(SplitEMP(i)) = 8 Then
                 SplitI = Split(SplitEMP(i), "|")
-                CoordinatePunto = SplitI(1)
-                Lettera = Microsoft.VisualBasic.Right(CoordinatePunto, 1)
+                VecchioNome = SplitI(1)
+                Lettera = Microsoft.VisualBasic.Right(VecchioNome, 1)
                 NuovoNome = "|" & Temp & Lettera & "|"
                 ' Replacing with the bars on both sides only swaps whole fields, never part of a
                 ' longer name.
-                EMP = Replace(EMP, "|" & CoordinatePunto & "|", NuovoNome)
+                EMP = Replace(EMP, "|" & VecchioNome & "|", NuovoNome)
                 Temp = Trim(Str(Val(Temp) + 1))
             End If
         Next
@@ -1002,7 +1002,7 @@ Module Module1
         ' estraggo i punti
         Dim QuotaRiferimento As Double
         Dim TipoPunto As String
-        Const CoordinatePunto As String = ""
+        Const DescrizionePunto As String = ""
         Dim i As Long
 
         For i = 0 To PuntoNumero - 1
@@ -1010,24 +1010,24 @@ Module Module1
             TipoPunto = Microsoft.VisualBasic.Right(PuntoNome(i), 1)
             Select Case TipoPunto
                 Case "S"
-                    AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, CoordinatePunto, "ESTRATTO_SS", "ESTRATTO_SS")
+                    AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, DescrizionePunto, "ESTRATTO_SS", "ESTRATTO_SS")
                 Case "T"
-                    AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, CoordinatePunto, "ESTRATTO_TT", "ESTRATTO_TT")
+                    AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, DescrizionePunto, "ESTRATTO_TT", "ESTRATTO_TT")
                 Case "%"
-                    AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, CoordinatePunto, "ESTRATTO_%%", "ESTRATTO_%%")
+                    AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, DescrizionePunto, "ESTRATTO_%%", "ESTRATTO_%%")
                 Case "L"
-                    AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, CoordinatePunto, "ESTRATTO_LL", "ESTRATTO_LL")
+                    AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, DescrizionePunto, "ESTRATTO_LL", "ESTRATTO_LL")
                 Case "#"
-                    AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, CoordinatePunto, "ESTRATTO_##", "ESTRATTO_##")
+                    AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, DescrizionePunto, "ESTRATTO_##", "ESTRATTO_##")
                 Case "@"
-                    AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, CoordinatePunto, "ESTRATTO_@@", "ESTRATTO_@@")
+                    AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, DescrizionePunto, "ESTRATTO_@@", "ESTRATTO_@@")
                 Case "*"
-                    AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, CoordinatePunto, "ESTRATTO_**", "ESTRATTO_**")
+                    AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, DescrizionePunto, "ESTRATTO_**", "ESTRATTO_**")
                 Case Else
                     If Microsoft.VisualBasic.Left(PuntoNome(i), 2) = "PF" Then
-                        AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, CoordinatePunto, "ESTRATTO_PF", "ESTRATTO_PF")
+                        AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, DescrizionePunto, "ESTRATTO_PF", "ESTRATTO_PF")
                     Else
-                        AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, CoordinatePunto, "RILIEVO_**", "RILIEVO_**")
+                        AggiungiPunto(PuntoNome(i), PuntoX(i), PuntoY(i), QuotaRiferimento, DescrizionePunto, "RILIEVO_**", "RILIEVO_**")
                     End If
             End Select
         Next
@@ -1037,9 +1037,9 @@ Module Module1
             For i = 0 To NumeroParticelle - 1
                 ' A "+" in the name marks a building centre, which goes to its own layer.
                 If InStr(NParticella(i), "+") > 0 Then
-                    AggiungiPunto(NParticella(i), XParticella(i), YParticella(i), QuotaRiferimento, CoordinatePunto, "ESTRATTO_FF", "ESTRATTO_FF")
+                    AggiungiPunto(NParticella(i), XParticella(i), YParticella(i), QuotaRiferimento, DescrizionePunto, "ESTRATTO_FF", "ESTRATTO_FF")
                 Else
-                    AggiungiPunto(NParticella(i), XParticella(i), YParticella(i), QuotaRiferimento, CoordinatePunto, "ESTRATTO_PP", "ESTRATTO_PP")
+                    AggiungiPunto(NParticella(i), XParticella(i), YParticella(i), QuotaRiferimento, DescrizionePunto, "ESTRATTO_PP", "ESTRATTO_PP")
                 End If
             Next
 
@@ -1213,7 +1213,7 @@ Module Module1
         Dim rr As String
         Dim Vector
         Dim r
-        Dim TempCartella As String
+        Dim FileRasterSC As String
         Dim TempEMP As String
 
         RasterTot = 0
@@ -1221,17 +1221,17 @@ Module Module1
         LineaTot = 0
         DXC = ""
 
-        For Each Cartella As String In My.Computer.FileSystem.GetFiles(
+        For Each FileRaster As String In My.Computer.FileSystem.GetFiles(
       CartellaLavoro,
     FileIO.SearchOption.SearchTopLevelOnly, "*.PNG")
 
             ' This read also runs for "_SC" images before they are skipped, which is why
             ' EliminaCartiglioGrafica copies the EMP to a "_SC.EMP".
-            TempEMP = My.Computer.FileSystem.ReadAllText(System.IO.Path.ChangeExtension(Cartella, "EMP"))
+            TempEMP = My.Computer.FileSystem.ReadAllText(System.IO.Path.ChangeExtension(FileRaster, "EMP"))
 
 
             '. il PNG deve arrivare fino a qui e non locale
-            If InStr(UCase(Cartella), "_SC.PNG") > 0 Then
+            If InStr(UCase(FileRaster), "_SC.PNG") > 0 Then
             Else
                 Vector = Split(TempEMP, vbCrLf)
                 ' Fields 2, 3 and 4 of the last line are north, east and scale, as written by
@@ -1239,23 +1239,23 @@ Module Module1
                 r = Split(Vector(UBound(Vector) - 1), "|")
 
                 ' aggiunta ridimensiona
-                PNG(RasterTot).PNGNome = Cartella
+                PNG(RasterTot).PNGNome = FileRaster
                 PNG(RasterTot).YPNG = Val(r(2))
                 PNG(RasterTot).XPNG = Val(r(3))
                 ' Image.FromFile keeps the file open while the image is alive, so these files
                 ' cannot be deleted or replaced meanwhile; the image the slot held is released.
                 If PNG(RasterTot).PNGImmagine IsNot Nothing Then PNG(RasterTot).PNGImmagine.Dispose()
-                PNG(RasterTot).PNGImmagine = Image.FromFile(Cartella)
+                PNG(RasterTot).PNGImmagine = Image.FromFile(FileRaster)
                 PNG(RasterTot).ScalaPNG = Val(r(4))
 
                 PNG(RasterTot).Base = PNG(RasterTot).PNGImmagine.Width
                 PNG(RasterTot).Altezza = PNG(RasterTot).PNGImmagine.Height
                 PNG(RasterTot).EMP = TempEMP
 
-                TempCartella = System.IO.Path.GetDirectoryName(Cartella) & "\" & System.IO.Path.GetFileNameWithoutExtension(Cartella) & "_SC.PNG"
-                If Dir(TempCartella) <> "" Then
+                FileRasterSC = System.IO.Path.GetDirectoryName(FileRaster) & "\" & System.IO.Path.GetFileNameWithoutExtension(FileRaster) & "_SC.PNG"
+                If Dir(FileRasterSC) <> "" Then
                     If PNG(RasterTot).PNGImmagineSC IsNot Nothing Then PNG(RasterTot).PNGImmagineSC.Dispose()
-                    PNG(RasterTot).PNGImmagineSC = Image.FromFile(TempCartella)
+                    PNG(RasterTot).PNGImmagineSC = Image.FromFile(FileRasterSC)
                 End If
                 RasterTot = RasterTot + 1
             End If
@@ -1263,28 +1263,28 @@ Module Module1
 
 
         ' finestra in salita ..
-        For Each Cartella As String In My.Computer.FileSystem.GetFiles(
+        For Each FileRaster As String In My.Computer.FileSystem.GetFiles(
       CartellaLavoro,
     FileIO.SearchOption.SearchTopLevelOnly, "*.JPG", "*.TIF")
 
-            TempEMP = My.Computer.FileSystem.ReadAllText(System.IO.Path.ChangeExtension(Cartella, If(UCase(System.IO.Path.GetExtension(Cartella)) = ".TIF", "EMF", "EMG")))
+            TempEMP = My.Computer.FileSystem.ReadAllText(System.IO.Path.ChangeExtension(FileRaster, If(UCase(System.IO.Path.GetExtension(FileRaster)) = ".TIF", "EMF", "EMG")))
 
             Vector = Split(TempEMP, vbCrLf)
             r = Split(Vector(UBound(Vector) - 1), "|")
 
             ' *** aggiunta ridimensiona
-            PNG(RasterTot).PNGNome = Cartella
+            PNG(RasterTot).PNGNome = FileRaster
             PNG(RasterTot).YPNG = Val(r(2))
             PNG(RasterTot).XPNG = Val(r(3))
 
             ' The JPG passes through the clipboard, so whatever the user had copied is lost, and
             ' the clipboard is cleared afterwards.
-            Using Copia As Image = System.Drawing.Image.FromFile(Cartella)
+            Using Copia As Image = System.Drawing.Image.FromFile(FileRaster)
                 Clipboard.SetImage(Copia)
             End Using
 
             If PNG(RasterTot).PNGImmagine IsNot Nothing Then PNG(RasterTot).PNGImmagine.Dispose()
-            PNG(RasterTot).PNGImmagine = System.Drawing.Image.FromFile(Cartella)
+            PNG(RasterTot).PNGImmagine = System.Drawing.Image.FromFile(FileRaster)
             PNG(RasterTot).Base = PNG(RasterTot).PNGImmagine.Width
             PNG(RasterTot).Altezza = PNG(RasterTot).PNGImmagine.Height
 
@@ -1307,13 +1307,13 @@ Module Module1
     ''' </summary>
     Sub SalvaConNome()
 
-        Dim openFileDialog1 As New SaveFileDialog
-        openFileDialog1.Filter = "Team Geo File (*.TGF)|*.TGF"
-        openFileDialog1.FilterIndex = 1
-        openFileDialog1.RestoreDirectory = False
+        Dim saveFileDialog1 As New SaveFileDialog
+        saveFileDialog1.Filter = "Team Geo File (*.TGF)|*.TGF"
+        saveFileDialog1.FilterIndex = 1
+        saveFileDialog1.RestoreDirectory = False
         Dim percorso As String
-        If openFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-            percorso = openFileDialog1.FileName
+        If saveFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            percorso = saveFileDialog1.FileName
             If Dir(percorso) <> "" Then
                 FileCopy(percorso, System.IO.Path.ChangeExtension(percorso, "TGK"))
             End If
