@@ -195,8 +195,9 @@ Public Module DecoMappa
     End Function
 
     ' 011: the map frame found by CaricaCartiglio on the 1-bit Immagine: CorX1/CorY1 the left and top
-    ' offsets of the frame, CorX2/CorY2 the right and bottom margins, XXX/YYY the picture's size (px).
-    Public CorX1, CorY1, CorX2, CorY2, XXX, YYY As Integer
+    ' offsets of the frame, CorX2/CorY2 the right and bottom margins, LarghezzaImmagine/AltezzaImmagine
+    ' the picture's size (px).
+    Public CorX1, CorY1, CorX2, CorY2, LarghezzaImmagine, AltezzaImmagine As Integer
     Public NomePNG As String
 
     ''' <summary>
@@ -205,25 +206,25 @@ Public Module DecoMappa
     ''' A side without such a line keeps margin 0.
     ''' </summary>
     Public Sub CaricaCartiglio()
-        XXX = Immagine.Width
-        YYY = Immagine.Height
+        LarghezzaImmagine = Immagine.Width
+        AltezzaImmagine = Immagine.Height
         CorX1 = 0 : CorY1 = 0 : CorX2 = 0 : CorY2 = 0
-        For i As Integer = 0 To XXX \ 4
+        For i As Integer = 0 To LarghezzaImmagine \ 4
             If LineaScura(i, True) Then CorX1 = i : Exit For
         Next
-        For i As Integer = 0 To XXX \ 4
-            If LineaScura(XXX - 1 - i, True) Then CorX2 = i : Exit For
+        For i As Integer = 0 To LarghezzaImmagine \ 4
+            If LineaScura(LarghezzaImmagine - 1 - i, True) Then CorX2 = i : Exit For
         Next
-        For i As Integer = 0 To YYY \ 4
+        For i As Integer = 0 To AltezzaImmagine \ 4
             If LineaScura(i, False) Then CorY1 = i : Exit For
         Next
-        For i As Integer = 0 To YYY \ 4
-            If LineaScura(YYY - 1 - i, False) Then CorY2 = i : Exit For
+        For i As Integer = 0 To AltezzaImmagine \ 4
+            If LineaScura(AltezzaImmagine - 1 - i, False) Then CorY2 = i : Exit For
         Next
     End Sub
 
     Private Function LineaScura(Posizione As Integer, Colonna As Boolean) As Boolean
-        Dim Lunghezza As Integer = If(Colonna, YYY, XXX)
+        Dim Lunghezza As Integer = If(Colonna, AltezzaImmagine, LarghezzaImmagine)
         Dim Scuri As Integer = 0
         For k As Integer = 0 To Lunghezza - 1
             Dim Colore As System.Drawing.Color = If(Colonna, Immagine.GetPixel(Posizione, k), Immagine.GetPixel(k, Posizione))

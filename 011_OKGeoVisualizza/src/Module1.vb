@@ -1431,13 +1431,13 @@ Module Module1
 
 
         ' A new Bitmap starts fully transparent, so only the copied middle area carries the map.
-        Dim img As New Bitmap(DecoMappa.XXX, DecoMappa.YYY)
+        Dim img As New Bitmap(DecoMappa.LarghezzaImmagine, DecoMappa.AltezzaImmagine)
         Dim gr As Graphics = Graphics.FromImage(img)
         ' la parte non interessata vada a fare in fondo alla fiera
         gr.InterpolationMode = Drawing2D.InterpolationMode.Default
         ' Source and target rectangles are the same, so the map keeps its position and only the
-        ' border is cut away. E.g. XXX 4000 with margins 100 and 150 keeps 3750 pixels across.
-        gr.DrawImage(bb, New Rectangle(PossXPunto1, PossYPunto1, DecoMappa.XXX - (PossXPunto1 + PossXPunto2), DecoMappa.YYY - (PossYPunto1 + PossYPunto2)), New Rectangle(PossXPunto1, PossYPunto1, DecoMappa.XXX - (PossXPunto1 + PossXPunto2), DecoMappa.YYY - (PossYPunto1 + PossYPunto2)), GraphicsUnit.Pixel)
+        ' border is cut away. E.g. LarghezzaImmagine 4000 with margins 100 and 150 keeps 3750 pixels across.
+        gr.DrawImage(bb, New Rectangle(PossXPunto1, PossYPunto1, DecoMappa.LarghezzaImmagine - (PossXPunto1 + PossXPunto2), DecoMappa.AltezzaImmagine - (PossYPunto1 + PossYPunto2)), New Rectangle(PossXPunto1, PossYPunto1, DecoMappa.LarghezzaImmagine - (PossXPunto1 + PossXPunto2), DecoMappa.AltezzaImmagine - (PossYPunto1 + PossYPunto2)), GraphicsUnit.Pixel)
         gr.Dispose()
         System.Windows.Forms.Clipboard.SetImage(img)
         DecoMappa.Immagine = System.Windows.Forms.Clipboard.GetImage()
@@ -1494,16 +1494,16 @@ Module Module1
                     PossXPunto2 = DecoMappa.CorX2 + 7 + PuntiCartiglio
                     PossYPunto2 = DecoMappa.CorY2 + 7 + PuntiCartiglio
 
-                    Dim img As New Bitmap(DecoMappa.XXX, DecoMappa.YYY)
+                    Dim img As New Bitmap(DecoMappa.LarghezzaImmagine, DecoMappa.AltezzaImmagine)
                     Dim gr As Graphics = Graphics.FromImage(img)
                     gr.InterpolationMode = Drawing2D.InterpolationMode.Default
-                    gr.DrawImage(b, New Rectangle(PossXPunto1, PossYPunto1, DecoMappa.XXX - (PossXPunto1 + PossXPunto2), DecoMappa.YYY - (PossYPunto1 + PossYPunto2)), New Rectangle(PossXPunto1, PossYPunto1, DecoMappa.XXX - (PossXPunto1 + PossXPunto2), DecoMappa.YYY - (PossYPunto1 + PossYPunto2)), GraphicsUnit.Pixel)
+                    gr.DrawImage(b, New Rectangle(PossXPunto1, PossYPunto1, DecoMappa.LarghezzaImmagine - (PossXPunto1 + PossXPunto2), DecoMappa.AltezzaImmagine - (PossYPunto1 + PossYPunto2)), New Rectangle(PossXPunto1, PossYPunto1, DecoMappa.LarghezzaImmagine - (PossXPunto1 + PossXPunto2), DecoMappa.AltezzaImmagine - (PossYPunto1 + PossYPunto2)), GraphicsUnit.Pixel)
                     gr.Dispose()
                     System.Windows.Forms.Clipboard.SetImage(img)
 
                     ' salvataggio 
                     Dim bb As Bitmap = New Bitmap(img)
-                    Dim bigbound2 As New Rectangle(0, 0, DecoMappa.XXX, DecoMappa.YYY)
+                    Dim bigbound2 As New Rectangle(0, 0, DecoMappa.LarghezzaImmagine, DecoMappa.AltezzaImmagine)
                     Dim b2 As Bitmap = bb.Clone(bigbound2, System.Drawing.Imaging.PixelFormat.Format1bppIndexed)
                     bb.Dispose()
                     b = b2
