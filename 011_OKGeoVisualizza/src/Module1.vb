@@ -1436,7 +1436,7 @@ Module Module1
         ' la parte non interessata vada a fare in fondo alla fiera
         gr.InterpolationMode = Drawing2D.InterpolationMode.Default
         ' Source and target rectangles are the same, so the map keeps its position and only the
-        ' border is cut away. E.g. LarghezzaImmagine 4000 with margins 100 and 150 keeps 3750 pixels across.
+        ' border is cut away. E.g. a picture 4000 wide with margins 100 and 150 keeps 3750 pixels across.
         gr.DrawImage(bb, New Rectangle(PossXPunto1, PossYPunto1, DecoMappa.LarghezzaImmagine - (PossXPunto1 + PossXPunto2), DecoMappa.AltezzaImmagine - (PossYPunto1 + PossYPunto2)), New Rectangle(PossXPunto1, PossYPunto1, DecoMappa.LarghezzaImmagine - (PossXPunto1 + PossXPunto2), DecoMappa.AltezzaImmagine - (PossYPunto1 + PossYPunto2)), GraphicsUnit.Pixel)
         gr.Dispose()
         System.Windows.Forms.Clipboard.SetImage(img)
